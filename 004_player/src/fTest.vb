@@ -1,0 +1,6 @@
+''' <summary>
+''' Main creates one instance only to measure DPI and border size.
+''' </summary>
+Public Class fTest
+
+End Class

@@ -1,0 +1,48 @@
+Partial Public Class ucImageButton
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents IcImageBox1 As atsobservercommon.icImageBox
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.IcImageBox1 = New atsobservercommon.icImageBox
+        Me.SuspendLayout()
+        '
+        'IcImageBox1
+        '
+        Me.IcImageBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.IcImageBox1.Image = Nothing
+        Me.IcImageBox1.Location = New System.Drawing.Point(0, 0)
+        Me.IcImageBox1.Name = "IcImageBox1"
+        Me.IcImageBox1.Size = New System.Drawing.Size(32, 32)
+        Me.IcImageBox1.TabIndex = 0
+        Me.IcImageBox1.TabStop = False
+        Me.IcImageBox1.Text = "IcImageBox1"
+        '
+        'ucImageButton
+        '
+        Me.BackColor = System.Drawing.Color.DimGray
+        Me.Controls.Add(Me.IcImageBox1)
+        Me.Name = "ucImageButton"
+        Me.Size = New System.Drawing.Size(32, 32)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class fATSPlayer
+    Inherits telmevia.fSkin
+
+    Friend WithEvents videocorepanel As lanradex.CoreFixPanel
+    Friend WithEvents UcBaseViewer16 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer1 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer15 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer2 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer14 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer3 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer13 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer4 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer12 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer5 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer11 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer6 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer10 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer7 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer9 As pritelio.BaseViewer
+    Friend WithEvents UcBaseViewer8 As pritelio.BaseViewer
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents autobutton As telmevia.SkinButton
+    Friend WithEvents shotbutton As telmevia.SkinButton
+    Friend WithEvents exportbutton As telmevia.SkinButton
+    Friend WithEvents fishbutton As telmevia.SkinButton
+    Friend WithEvents volumebutton As telmevia.SkinButton
+    Friend WithEvents signbutton As telmevia.SkinButton
+    Friend WithEvents contexttimer As System.Windows.Forms.Timer
+    Friend WithEvents playtreelist As telmevia.SkinTreeList
+    Friend WithEvents loadingimage As System.Windows.Forms.PictureBox
+    Friend WithEvents volumepanel As telmevia.DPIPanel
+    Friend WithEvents activepanel As telmevia.DPIPanel
+    Friend WithEvents dropbox As atsobservercommon.SkinImageBox
+    Friend WithEvents controlpanel As lanradex.CoreFixPanel
+    Friend WithEvents configpanel As lanradex.CoreFixPanel
+    Friend WithEvents rightbackpanel As lanradex.CoreFixPanel
+    Friend WithEvents showsidebutton As telmevia.SkinButton
+    Friend WithEvents propertiesbutton As telmevia.SkinButton
+    Friend WithEvents searchbutton As telmevia.SkinButton
+    Friend WithEvents refreshbutton As telmevia.SkinButton
+    Friend WithEvents deletebutton As telmevia.SkinButton
+    Friend WithEvents openmenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents durationlabel As telmevia.SkinGDILabel
+    Friend WithEvents previewer As pritelio.BaseViewer
+    Friend WithEvents imagelistbutton As telmevia.SkinButton
+    Friend WithEvents listbutton As telmevia.SkinButton
+    Friend WithEvents treebutton As telmevia.SkinButton
+    Friend WithEvents playgridcontrol As DevExpress.XtraGrid.GridControl
+    Friend WithEvents playgrid As telmevia.SkinGridView
+End Class

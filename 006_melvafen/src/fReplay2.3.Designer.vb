@@ -1,0 +1,51 @@
+Partial Class fReplay2
+    Inherits telmevia.fSkin
+
+    Friend WithEvents metasearchbutton As telmevia.SkinButton
+    Friend WithEvents searchcontrol As pritelio.MetaSearchControl
+    Friend WithEvents metaelementlistbox As telmevia.SkinListBox
+    Friend WithEvents metapreviewpanel As telmevia.DPIPanel
+    Friend WithEvents noresultlabel As System.Windows.Forms.Label
+    Friend WithEvents searchviewer13 As pritelio.LiveViewer
+    Friend WithEvents searchviewer16 As pritelio.LiveViewer
+    Friend WithEvents searchviewer15 As pritelio.LiveViewer
+    Friend WithEvents searchviewer14 As pritelio.LiveViewer
+    Friend WithEvents searchviewer12 As pritelio.LiveViewer
+    Friend WithEvents searchviewer11 As pritelio.LiveViewer
+    Friend WithEvents searchviewer10 As pritelio.LiveViewer
+    Friend WithEvents searchviewer9 As pritelio.LiveViewer
+    Friend WithEvents searchviewer8 As pritelio.LiveViewer
+    Friend WithEvents searchviewer7 As pritelio.LiveViewer
+    Friend WithEvents searchviewer6 As pritelio.LiveViewer
+    Friend WithEvents searchviewer5 As pritelio.LiveViewer
+    Friend WithEvents searchviewer4 As pritelio.LiveViewer
+    Friend WithEvents searchviewer3 As pritelio.LiveViewer
+    Friend WithEvents searchviewer2 As pritelio.LiveViewer
+    Friend WithEvents searchviewer1 As pritelio.LiveViewer
+    Friend WithEvents navigatepanel As telmevia.DPIPanel
+    Friend WithEvents metanextbutton As telmevia.SkinButton
+    Friend WithEvents metapreviousbutton As telmevia.SkinButton
+    Friend WithEvents metaslider As telmevia.SkinSlider
+    Friend WithEvents metasearchstylepanel As System.Windows.Forms.Panel
+    Friend WithEvents previewcheck As telmevia.SkinRadioButton
+    Friend WithEvents rowscheck As telmevia.SkinRadioButton
+    Friend WithEvents rowscombo As telmevia.SkinComboBox
+    Friend WithEvents metagridcontrol As DevExpress.XtraGrid.GridControl
+    Friend WithEvents metagrid As telmevia.SkinGridView
+    Friend WithEvents metacolumn1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metacolumn2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metacolumn3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metacolumn4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metaloadingimage As System.Windows.Forms.PictureBox
+    Friend WithEvents metacolumn5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metacolumn6 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents metarowspanel As telmevia.DPIPanel
+    Friend WithEvents listsearchbutton As telmevia.SkinButton
+    Friend WithEvents totimeedit As telmevia.SkinTimeEdit
+    Friend WithEvents fromtimeedit As telmevia.SkinTimeEdit
+    Friend WithEvents todateedit As telmevia.SkinDateEdit
+    Friend WithEvents fromdateedit As telmevia.SkinDateEdit
+    Friend WithEvents exportloadingimage As System.Windows.Forms.PictureBox
+    Friend WithEvents builderbutton As telmevia.SkinButton
+    Friend WithEvents markbutton As telmevia.SkinButton
+End Class
