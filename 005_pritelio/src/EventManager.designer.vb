@@ -89,7 +89,7 @@ Partial Class EventManager
         Me.resetbutton.Index = 0
         Me.resetbutton.Location = New System.Drawing.Point(240, 4)
         Me.resetbutton.Name = "resetbutton"
-        Me.resetbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.resetbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.resetbutton.Size = New System.Drawing.Size(28, 28)
         Me.resetbutton.TabIndex = 6
         Me.resetbutton.Tag = ""
@@ -115,7 +115,7 @@ Partial Class EventManager
         Me.scriptbutton.Index = 0
         Me.scriptbutton.Location = New System.Drawing.Point(200, 4)
         Me.scriptbutton.Name = "scriptbutton"
-        Me.scriptbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.scriptbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.scriptbutton.Size = New System.Drawing.Size(28, 28)
         Me.scriptbutton.TabIndex = 5
         Me.scriptbutton.Tag = ""
@@ -142,7 +142,7 @@ Partial Class EventManager
         Me.viewbutton.Index = 0
         Me.viewbutton.Location = New System.Drawing.Point(0, 4)
         Me.viewbutton.Name = "viewbutton"
-        Me.viewbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.viewbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.viewbutton.Size = New System.Drawing.Size(28, 28)
         Me.viewbutton.TabIndex = 0
         Me.viewbutton.Tag = ""
@@ -168,7 +168,7 @@ Partial Class EventManager
         Me.recordbutton.Index = 0
         Me.recordbutton.Location = New System.Drawing.Point(40, 4)
         Me.recordbutton.Name = "recordbutton"
-        Me.recordbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.recordbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.recordbutton.Size = New System.Drawing.Size(28, 28)
         Me.recordbutton.TabIndex = 1
         Me.recordbutton.Tag = ""
@@ -194,7 +194,7 @@ Partial Class EventManager
         Me.ptzbutton.Index = 0
         Me.ptzbutton.Location = New System.Drawing.Point(80, 4)
         Me.ptzbutton.Name = "ptzbutton"
-        Me.ptzbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.ptzbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.ptzbutton.Size = New System.Drawing.Size(28, 28)
         Me.ptzbutton.TabIndex = 2
         Me.ptzbutton.Tag = ""
@@ -220,7 +220,7 @@ Partial Class EventManager
         Me.outputbutton.Index = 0
         Me.outputbutton.Location = New System.Drawing.Point(120, 4)
         Me.outputbutton.Name = "outputbutton"
-        Me.outputbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.outputbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.outputbutton.Size = New System.Drawing.Size(28, 28)
         Me.outputbutton.TabIndex = 3
         Me.outputbutton.Tag = ""
@@ -246,7 +246,7 @@ Partial Class EventManager
         Me.mailbutton.Index = 0
         Me.mailbutton.Location = New System.Drawing.Point(160, 4)
         Me.mailbutton.Name = "mailbutton"
-        Me.mailbutton.PixelAlign = telmevia.SkinButton.PixelAlign.Icon
+        Me.mailbutton.PixelAlign = telmevia.SkinButton.PixelAligns.Icon
         Me.mailbutton.Size = New System.Drawing.Size(28, 28)
         Me.mailbutton.TabIndex = 4
         Me.mailbutton.Tag = ""

@@ -159,9 +159,9 @@ Public Class SkinPanel
 
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' draw the border
-        Dim y As Pen = New Pen(mMaster.KNOWNCOLORS.SKINFACELIGHTCOLOR)
+        Dim y As Pen = New Pen(Skin.KNOWNCOLORS.SKINFACELIGHTCOLOR)
         ' The corner radius is 8 pixels scaled by DPI. For example, a factor of 1.5 gives 12.
-        Dim gb As Drawing2D.GraphicsPath = mMaster.CreateRoundedRectangle(Me.ClientRectangle, CInt(8 * mMaster.monitordpixfactor), CInt(8 * mMaster.monitordpiyfactor))
+        Dim gb As Drawing2D.GraphicsPath = Skin.CreateRoundedRectangle(Me.ClientRectangle, CInt(8 * Skin.monitordpixfactor), CInt(8 * Skin.monitordpiyfactor))
         g.DrawPath(y, gb)
         gb.Dispose()
         y.Dispose()
@@ -172,9 +172,9 @@ Public Class SkinPanel
         Dim r As Rectangle = Me.ClientRectangle
         ' The line is one pixel scaled by DPI. CInt rounds halves to even, so a factor of 1.5
         ' gives 2.
-        r.Height = CInt(1 * mMaster.monitordpiyfactor)
-        ' The brush comes from mMaster and is not created here, so it is not disposed.
-        g.FillRectangle(mMaster.skinfacecheckbrush, r)
+        r.Height = CInt(1 * Skin.monitordpiyfactor)
+        ' The brush comes from Skin and is not created here, so it is not disposed.
+        g.FillRectangle(Skin.skinfacecheckbrush, r)
     End Sub
 
     Private Sub image_Click(sender As Object, e As System.EventArgs) Handles smallimage.Click, largeimage.Click

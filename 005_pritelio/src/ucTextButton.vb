@@ -39,18 +39,18 @@ Public Class ucTextButton
 
     Private Sub mouseenterhandler(sender As Object, e As System.EventArgs) Handles Label1.MouseEnter
         Me.statusmousein = True
-        Me.BackColor = mMaster.KNOWNCOLORS.SKINFACELIGHTCOLOR
+        Me.BackColor = Skin.KNOWNCOLORS.SKINFACELIGHTCOLOR
     End Sub
     Private Sub mouseleavehandler(sender As Object, e As System.EventArgs) Handles Label1.MouseLeave
         Me.statusmousein = False
-        Me.BackColor = mMaster.KNOWNCOLORS.SKINFACEPRESSCOLOR
+        Me.BackColor = Skin.KNOWNCOLORS.SKINFACEPRESSCOLOR
     End Sub
 
     Private Sub mousedownhandler(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseDown
         ' Only the left button changes the pressed state.
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.statusmousedown = True
-            Me.BackColor = mMaster.KNOWNCOLORS.SKINFACEPRESSCOLOR
+            Me.BackColor = Skin.KNOWNCOLORS.SKINFACEPRESSCOLOR
         End If
 
     End Sub
@@ -61,9 +61,9 @@ Public Class ucTextButton
             ' On release, the hover colour returns only if the pointer is still over the label, as
             ' tracked by the enter and leave handlers.
             If Me.statusmousein Then
-                Me.BackColor = mMaster.KNOWNCOLORS.SKINFACELIGHTCOLOR
+                Me.BackColor = Skin.KNOWNCOLORS.SKINFACELIGHTCOLOR
             Else
-                Me.BackColor = mMaster.KNOWNCOLORS.SKINFACEPRESSCOLOR
+                Me.BackColor = Skin.KNOWNCOLORS.SKINFACEPRESSCOLOR
             End If
         End If
 

@@ -20,30 +20,30 @@ Partial Class fATSExport
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label3 = New System.Windows.Forms.Label
-        Me.SFrameLabel3 = New telmevia.sFrameLabel
-        Me.SButton2 = New telmevia.sButton
-        Me.SFrameLabel1 = New telmevia.sFrameLabel
-        Me.SButton3 = New telmevia.sButton
-        Me.SFrameLabel2 = New telmevia.sFrameLabel
+        Me.SFrameLabel3 = New telmevia.SkinGDILabel
+        Me.SButton2 = New telmevia.SkinButton
+        Me.SFrameLabel1 = New telmevia.SkinGDILabel
+        Me.SButton3 = New telmevia.SkinButton
+        Me.SFrameLabel2 = New telmevia.SkinGDILabel
         Me.CheckBox3 = New System.Windows.Forms.CheckBox
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
-        Me.SComboBox1 = New telmevia.sComboBox
+        Me.SComboBox1 = New telmevia.SkinComboBox
         Me.Label7 = New System.Windows.Forms.Label
-        Me.SButton1 = New telmevia.sButton
+        Me.SButton1 = New telmevia.SkinButton
         Me.Label1 = New System.Windows.Forms.Label
         Me.CheckBox1 = New System.Windows.Forms.CheckBox
         Me.Label4 = New System.Windows.Forms.Label
-        Me.SComboBox2 = New telmevia.sComboBox
-        Me.SProgressBar1 = New telmevia.sProgressBar
-        Me.SFrameLabel4 = New telmevia.sFrameLabel
+        Me.SComboBox2 = New telmevia.SkinComboBox
+        Me.SProgressBar1 = New telmevia.SkinProgressBar
+        Me.SFrameLabel4 = New telmevia.SkinGDILabel
         Me.Label5 = New System.Windows.Forms.Label
-        Me.SFrameLabel5 = New telmevia.sFrameLabel
-        Me.SButton4 = New telmevia.sButton
+        Me.SFrameLabel5 = New telmevia.SkinGDILabel
+        Me.SButton4 = New telmevia.SkinButton
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.UcMsgTextBox2 = New lanradex.ucMsgTextBox
         Me.IcImageBox1 = New atsobservercommon.icImageBox
-        Me.SButton10 = New telmevia.sButton
-        Me.SButton5 = New telmevia.sButton
+        Me.SButton10 = New telmevia.SkinButton
+        Me.SButton5 = New telmevia.SkinButton
         Me.IcImageBox2 = New atsobservercommon.icImageBox
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog
         Me.Panel1.SuspendLayout()
@@ -76,7 +76,7 @@ Partial Class fATSExport
         '
         Me.SButton2.AccessibleDescription = "text|4"
         Me.SButton2.BackColor = System.Drawing.Color.DimGray
-        Me.SButton2.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton2.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton2.Checked = False
         Me.SButton2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton2.ForeColor = System.Drawing.Color.White
@@ -110,7 +110,7 @@ Partial Class fATSExport
         Me.SButton3.AccessibleDescription = "text|11"
         Me.SButton3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SButton3.BackColor = System.Drawing.Color.DimGray
-        Me.SButton3.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton3.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton3.Checked = False
         Me.SButton3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton3.ForeColor = System.Drawing.Color.White
@@ -180,7 +180,7 @@ Partial Class fATSExport
         '
         Me.SButton1.AccessibleDescription = "text|9"
         Me.SButton1.BackColor = System.Drawing.Color.DimGray
-        Me.SButton1.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton1.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton1.Checked = False
         Me.SButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton1.Enabled = False
@@ -298,7 +298,7 @@ Partial Class fATSExport
         Me.SButton4.AccessibleDescription = "text|31"
         Me.SButton4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SButton4.BackColor = System.Drawing.Color.DimGray
-        Me.SButton4.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton4.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton4.Checked = False
         Me.SButton4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton4.ForeColor = System.Drawing.Color.White
@@ -361,7 +361,7 @@ Partial Class fATSExport
         '
         Me.SButton10.AccessibleDescription = ""
         Me.SButton10.BackColor = System.Drawing.Color.DimGray
-        Me.SButton10.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton10.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton10.Checked = False
         Me.SButton10.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton10.ForeColor = System.Drawing.Color.WhiteSmoke
@@ -381,7 +381,7 @@ Partial Class fATSExport
         Me.SButton5.AccessibleDescription = "text|30"
         Me.SButton5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SButton5.BackColor = System.Drawing.Color.DimGray
-        Me.SButton5.CheckBoxStyle = telmevia.sButton.enumCheckBoxStyle.NoCheckBox
+        Me.SButton5.CheckBoxStyle = telmevia.SkinButton.enumCheckBoxStyle.NoCheckBox
         Me.SButton5.Checked = False
         Me.SButton5.Cursor = System.Windows.Forms.Cursors.Hand
         Me.SButton5.ForeColor = System.Drawing.Color.White
@@ -441,30 +441,30 @@ Partial Class fATSExport
 
     End Sub
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents SFrameLabel3 As telmevia.sFrameLabel
-    Friend WithEvents SButton2 As telmevia.sButton
-    Friend WithEvents SFrameLabel1 As telmevia.sFrameLabel
-    Friend WithEvents SButton3 As telmevia.sButton
-    Friend WithEvents SFrameLabel2 As telmevia.sFrameLabel
+    Friend WithEvents SFrameLabel3 As telmevia.SkinGDILabel
+    Friend WithEvents SButton2 As telmevia.SkinButton
+    Friend WithEvents SFrameLabel1 As telmevia.SkinGDILabel
+    Friend WithEvents SButton3 As telmevia.SkinButton
+    Friend WithEvents SFrameLabel2 As telmevia.SkinGDILabel
     Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents SComboBox1 As telmevia.sComboBox
+    Friend WithEvents SComboBox1 As telmevia.SkinComboBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents SButton1 As telmevia.sButton
+    Friend WithEvents SButton1 As telmevia.SkinButton
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents SComboBox2 As telmevia.sComboBox
-    Friend WithEvents SProgressBar1 As telmevia.sProgressBar
-    Friend WithEvents SFrameLabel4 As telmevia.sFrameLabel
+    Friend WithEvents SComboBox2 As telmevia.SkinComboBox
+    Friend WithEvents SProgressBar1 As telmevia.SkinProgressBar
+    Friend WithEvents SFrameLabel4 As telmevia.SkinGDILabel
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents SButton10 As telmevia.sButton
+    Friend WithEvents SButton10 As telmevia.SkinButton
     Friend WithEvents IcImageBox1 As atsobservercommon.icImageBox
     Friend WithEvents IcImageBox2 As atsobservercommon.icImageBox
-    Friend WithEvents SFrameLabel5 As telmevia.sFrameLabel
-    Friend WithEvents SButton4 As telmevia.sButton
+    Friend WithEvents SFrameLabel5 As telmevia.SkinGDILabel
+    Friend WithEvents SButton4 As telmevia.SkinButton
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents SButton5 As telmevia.sButton
+    Friend WithEvents SButton5 As telmevia.SkinButton
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents UcMsgTextBox2 As lanradex.ucMsgTextBox
 End Class

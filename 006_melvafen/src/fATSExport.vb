@@ -118,7 +118,7 @@ Public Class fATSExport
         Me.formclosecancelled = False
 
         ' When the application itself is closing, a running export is cancelled without asking.
-        If mMaster.mastercloseflag = True Or ats.closeflag = True Then
+        If Skin.mastercloseflag = True Or ats.closeflag = True Then
             If Me.exportflag = True Then
                 Me.atswriter.CancelExport()
             End If
@@ -189,7 +189,7 @@ Public Class fATSExport
         End If
 
         ' Check master close
-        If mMaster.mastercloseflag = True Then Exit Sub
+        If Skin.mastercloseflag = True Then Exit Sub
 
         ' Show filename dialog
         If Me.exportmultiple = False Then

@@ -380,7 +380,7 @@ namespace telnotro
     {
         private VideoMPEGViewer videoviewer;
 
-        private cMediaType currentmediatype;
+        private BaseMediaType currentmediatype;
         private int nativewidth = 0;
         private int nativeheight = 0;
         private int mpegstatusex = 0;
@@ -402,14 +402,14 @@ namespace telnotro
         private int colorspace = 0;
         private bool decodingblocked = false;
 
-        public VideoMPEGDecoder(MainTimer timer, bool isbuffersynchronous, GPUUnitManager manager, int videotypeid, int usegpu, int highfps, int gpuwidth, int gpuheight, int cudaindex, bool rgbonly, bool keepongpu)
+        public VideoMPEGDecoder(MainTimer timer, bool isbuffersynchronous, GPUUnitManager manager, int videotypeid, int usegpu, int highfps, int gpuwidth, int gpuheight, int cudaindex, bool rgbonly, bool keepongpu, bool forcecpu = false)
         {
             bufferrecycler = new BufferRecycler(timer, isbuffersynchronous);
 
             gpumanager = manager;
 
-            currentmediatype = new cMediaType { mediatypeid = videotypeid };
-            optionusegpu = usegpu;
+            currentmediatype = new BaseMediaType { mediatypeid = videotypeid };
+            optionusegpu = forcecpu ? 0 : usegpu;
             optionhighfps = highfps;
             optionhighfps = highfps;
             optiongpuwidth = gpuwidth;
@@ -443,7 +443,7 @@ namespace telnotro
             return dummybitrate >= 20054016;
         }
 
-        public PointerState DecodeSamplePointer(MediaSample sample, ref int width, ref int height)
+        public PointerState DecodeSamplePointer(MediaSample sample, int orientation, ref int width, ref int height)
         {
             var state = new PointerState();
 
@@ -473,17 +473,17 @@ namespace telnotro
 
             if (sample.videokeyframe)
             {
-                cMediaType mediatype;
+                BaseMediaType mediatype;
                 if (videotypeid != 1)
                 {
                     // The media type is read from the sample itself, just after the 28-byte
                     // header. MJPEG carries none, so one is built from the caller's width and
                     // height, and the flags are forced.
-                    mediatype = cMediaType.FromDataShallow(videotypeid, sample.samplebuffer, 28);
+                    mediatype = BaseMediaType.FromDataShallow(videotypeid, sample.samplebuffer, 28);
                 }
                 else
                 {
-                    mediatype = cMediaType.FromMJPEGVideo(width, height);
+                    mediatype = BaseMediaType.FromVideoType(SAMPLEVIDEOTYPE.MJPG, width, height);
                     sample.flags = 0x0111;
                 }
 
@@ -536,7 +536,7 @@ namespace telnotro
             long pointerdata = 0;
             int datasize = 0;
 
-            videoviewer.RenderMPEGVideoSampleDec1(sample.flags, sample.samplebuffer, sample.mediasize - videooffset, videooffset, 0, ref pointerinfo, ref pointerdata, ref datasize);
+            videoviewer.RenderMPEGVideoSampleDec1(sample.flags, sample.samplebuffer, sample.mediasize - videooffset, videooffset, orientation, ref pointerinfo, ref pointerdata, ref datasize);
             
             // The reported size is the size from the last open, even when this sample decodes to
             // nothing. It is 0 after a reset or a failed open.
@@ -557,7 +557,23 @@ namespace telnotro
 
         public BufferState DecodeSampleBitmap(MediaSample sample, ref int width, ref int height)
         {
-            PointerState pointerstate = DecodeSamplePointer(sample, ref width, ref height);
+            return decodebitmap(sample, 0, ref width, ref height);
+        }
+
+        /// <summary>
+        /// The bitmap with its rows top-down when orientation is not 0 (a negative height in the
+        /// info header).
+        /// </summary>
+        public BufferState DecodeSampleBitmap(MediaSample sample, int orientation, out int width, out int height)
+        {
+            width = 0;
+            height = 0;
+            return decodebitmap(sample, orientation, ref width, ref height);
+        }
+
+        private BufferState decodebitmap(MediaSample sample, int orientation, ref int width, ref int height)
+        {
+            PointerState pointerstate = DecodeSamplePointer(sample, orientation, ref width, ref height);
             if (pointerstate.infopointer == IntPtr.Zero)
             {
                 return null;

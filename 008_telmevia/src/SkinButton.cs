@@ -291,6 +291,37 @@ namespace telmevia
             Refresh ();
         }
 
+        public void SetStatusColors (Color[] colors)
+        {
+            SetStateColors (colors);
+        }
+
+        /// <summary>
+        /// Kept for the designers; the painting does not depend on them.
+        /// </summary>
+        public int PixelAlign { get; set; }
+        public bool CustomDesign { get; set; }
+
+        // The designers set CheckBoxStyle (0 plain, 1 sticky, 2 group), CheckStatus (0 or 1) and
+        // PixelAlign through these names.
+        public enum CheckBoxStyleEnum { None }
+        public enum CheckStyles { None = 0, Normal = 0, Toggle = 1, Radio = 2 }
+        public enum CheckBoxStyles { NoCheckBox = 0, Standard = 0, NONE = 0, CheckBox = 1, STICKY = 1, GROUP = 2 }
+        public enum CheckStyle { Disabled = 0, Triple = 1 }
+        public enum SkinCheckBoxStyle { None, CheckBox = 0, stNoCheckBox = 0 }
+        public enum BoxStyles { None }
+        public enum Styles { PushButton }
+        public enum enumCheckBoxStyle { Button = 0, NoCheckBox = 0, CheckBox = 1, RadioButton = 2 }
+        public enum CheckStates { Unchecked = 0, Checked = 1 }
+        public enum CheckStatuses { None = 0, Unchecked = 0, NORMAL = 0, CHECKED = 1 }
+        public enum SkinCheckStatus { None, Unchecked = 0, stUnchecked = 0 }
+        public enum Status { Normal }
+        public enum Alignment { Left, Center, Middle, Right, ByCenter }
+        public enum PIXELALIGNSCALE { NONE, NOTSET }
+        public enum PixelAlignments { None }
+        public enum SkinPixelAlign { None, NonAligned }
+        public enum PixelAligns { Icon }
+
 
         /// <summary>
         /// Style 0 raises Click directly. Other styles run the same state change as a real left
@@ -522,13 +553,22 @@ namespace telmevia
                 }
             }
             // Style 2 is one-way: once checked, further clicks return false, so no Click or
-            // RightClick is raised until Checked or CheckStatus is cleared in code.
+            // RightClick is raised until Checked or CheckStatus is cleared in code, or until
+            // another style 2 button of the same parent (its group) is checked.
             if (checkboxstyleproperty == 2) {
                 if (checkedproperty) {
                     return false;
                 } else {
                     checkedproperty = !checkedproperty;
                     checkstatusproperty = button;
+                    if (Parent != null) {
+                        foreach (Control control in Parent.Controls) {
+                            SkinButton other = control as SkinButton;
+                            if (other != null && other != this && other.checkboxstyleproperty == 2) {
+                                other.Checked = false;
+                            }
+                        }
+                    }
                 }
             }
             return true;

@@ -55,6 +55,30 @@ public class SkinComboBox : ComboBoxEdit
     }
 
 
+    // The members of the older WinForms-based combo that its screens still set: a drop-down list
+    // hides the text editor, any other style shows it. The items are always drawn by DrawItem.
+    public DevExpress.XtraEditors.Controls.ComboBoxItemCollection Items
+    {
+        get
+        {
+            return Properties.Items;
+        }
+    }
+
+    public System.Windows.Forms.DrawMode DrawMode { get; set; }
+
+    public System.Windows.Forms.ComboBoxStyle DropDownStyle
+    {
+        get
+        {
+            return Properties.TextEditStyle == DevExpress.XtraEditors.Controls.TextEditStyles.Standard ? System.Windows.Forms.ComboBoxStyle.DropDown : System.Windows.Forms.ComboBoxStyle.DropDownList;
+        }
+        set
+        {
+            Properties.TextEditStyle = value == System.Windows.Forms.ComboBoxStyle.DropDownList ? DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor : DevExpress.XtraEditors.Controls.TextEditStyles.Standard;
+        }
+    }
+
     public int FindString(string item)
     {
         int lo = Properties.Items.Count - 1;

@@ -26,6 +26,25 @@ namespace telmevia
             bordertransitioncolor = Skin.KNOWNCOLORS.SKINTEXTBACKCOLOR;
         }
         public bool BlockPaste { get; set; } = false;
+        /// <summary>
+        /// Escape empties the box and raises TextReset.
+        /// </summary>
+        public bool AllowReset { get; set; }
+        /// <summary>
+        /// An editor placed inside another control draws no border of its own.
+        /// </summary>
+        public bool InPlaceEditor { get; set; }
+        public delegate void TextEnteredEventHandler();
+        /// <summary>
+        /// Raised when Enter is pressed in the box.
+        /// </summary>
+        public event TextEnteredEventHandler TextEntered;
+        public delegate void TextResetEventHandler();
+        public event TextResetEventHandler TextReset;
+        // Names the designers give Status 0.
+        public enum Statuses { None }
+        public enum TextBoxStatus { stNormal }
+        public enum SkinTextBoxStatus { Enabled }
         public int Status
         {
             get
@@ -121,7 +140,7 @@ namespace telmevia
         {
             base.OnPaint(e);
             // drawing border
-            if (BorderStyle != BorderStyles.NoBorder)
+            if (BorderStyle != BorderStyles.NoBorder && !InPlaceEditor)
             {
                 var Pen = new Pen(bordertransitioncolor);
                 Rectangle Frame = ClientRectangle;
@@ -131,6 +150,19 @@ namespace telmevia
                 Frame.Height -= 1;
                 e.Graphics.DrawRectangle(Pen, Frame);
                 Pen.Dispose();
+            }
+        }
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            base.OnKeyDown(e);
+            if (e.KeyCode == Keys.Enter)
+            {
+                TextEntered?.Invoke();
+            }
+            else if (e.KeyCode == Keys.Escape && AllowReset)
+            {
+                Text = "";
+                TextReset?.Invoke();
             }
         }
         protected override void OnKeyPress(KeyPressEventArgs e)
