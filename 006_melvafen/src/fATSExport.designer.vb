@@ -40,7 +40,7 @@ Partial Class fATSExport
         Me.SFrameLabel5 = New telmevia.SkinGDILabel
         Me.SButton4 = New telmevia.SkinButton
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.UcMsgTextBox2 = New lanradex.ucMsgTextBox
+        Me.UcMsgTextBox2 = New lanradex.MessageTextBox
         Me.IcImageBox1 = New atsobservercommon.icImageBox
         Me.SButton10 = New telmevia.SkinButton
         Me.SButton5 = New telmevia.SkinButton
@@ -343,7 +343,7 @@ Partial Class fATSExport
         Me.UcMsgTextBox2.Location = New System.Drawing.Point(12, 240)
         Me.UcMsgTextBox2.Name = "UcMsgTextBox2"
         Me.UcMsgTextBox2.Size = New System.Drawing.Size(388, 48)
-        Me.UcMsgTextBox2.Style = lanradex.ucMsgTextBox.enumStyle.Information
+        Me.UcMsgTextBox2.Style = lanradex.MessageTextBox.enumStyle.Information
         Me.UcMsgTextBox2.TabIndex = 18
         '
         'IcImageBox1
@@ -466,5 +466,5 @@ Partial Class fATSExport
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents SButton5 As telmevia.SkinButton
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents UcMsgTextBox2 As lanradex.ucMsgTextBox
+    Friend WithEvents UcMsgTextBox2 As lanradex.MessageTextBox
 End Class
