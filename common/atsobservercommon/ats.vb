@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Security.Cryptography.X509Certificates
-Imports DevExpress.XtraEditors
-Imports DevExpress.XtraGrid
-
 ''' <summary>
 ''' The state every screen shares (set by Main and the screens), the texts of the screens and the
 ''' names of servers, devices, sources and users read from the administrator contexts. galvefen
@@ -52,7 +47,7 @@ Partial Public Module ats
     ''' <summary>
     ''' The folder a viewer dumps the samples of an undecodable video stream into.
     ''' </summary>
-    Public diagpath As String = Path.Combine(datafolder, "diag") & Path.DirectorySeparatorChar
+    Public diagpath As String = IO.Path.Combine(datafolder, "diag") & IO.Path.DirectorySeparatorChar
     Public closeflag As Boolean
     Public windowcloseflag As Boolean
     Public counterid As Integer
@@ -77,7 +72,7 @@ Partial Public Module ats
 
     Private ReadOnly Property datafolder As String
         Get
-            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "ats")
+            Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "ats")
         End Get
     End Property
 
@@ -87,8 +82,8 @@ Partial Public Module ats
     Public ReadOnly Property observerdata As atsasqlnet.SQLiteData
         Get
             If observerdatabase Is Nothing Then
-                Directory.CreateDirectory(datafolder)
-                observerdatabase = New atsasqlnet.SQLiteData(Path.Combine(datafolder, "observer.db"))
+                IO.Directory.CreateDirectory(datafolder)
+                observerdatabase = New atsasqlnet.SQLiteData(IO.Path.Combine(datafolder, "observer.db"))
                 observerdatabase.RunOnce("CREATE TABLE IF NOT EXISTS CUSTOMCOLOR (id INTEGER PRIMARY KEY, value TEXT)")
             End If
             Return observerdatabase
@@ -159,7 +154,7 @@ Partial Public Module ats
 
     Private Sub loadcontroltexts(ByVal table As String, ByVal control As Control, ByRef tips As ToolTip)
         Dim description As String = control.AccessibleDescription
-        If String.IsNullOrEmpty(description) AndAlso TypeOf control Is TextEdit Then description = DirectCast(control, TextEdit).Properties.AccessibleDescription
+        If String.IsNullOrEmpty(description) AndAlso TypeOf control Is DevExpress.XtraEditors.TextEdit Then description = DirectCast(control, DevExpress.XtraEditors.TextEdit).Properties.AccessibleDescription
         Dim fields() As String = If(description, "").Split("|"c)
         Dim text As String = If(fields.Length = 2, GetText(table, Converter.ToInteger(fields(1))), "")
         If text <> "" Then
@@ -170,11 +165,11 @@ Partial Public Module ats
                     If tips Is Nothing Then tips = New ToolTip
                     tips.SetToolTip(control, text)
                 Case "combo"
-                    Dim items = DirectCast(control, ComboBoxEdit).Properties.Items
+                    Dim items = DirectCast(control, DevExpress.XtraEditors.ComboBoxEdit).Properties.Items
                     items.Clear()
                     items.AddRange(text.Split("|"c))
                 Case "listview"
-                    Dim columns As Columns.GridColumnCollection = DirectCast(DirectCast(control, GridControl).MainView, Views.Grid.GridView).Columns
+                    Dim columns = DirectCast(DirectCast(control, DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView).Columns
                     Dim captions() As String = text.Split("|"c)
                     For n As Integer = 0 To Math.Min(captions.Length, columns.Count) - 1
                         columns(n).Caption = captions(n)
