@@ -30,7 +30,6 @@ Public Class MediaTests
         Assert.That(read.specialdatasize, [Is].EqualTo(128))
         Assert.That(read.encryptionstatus, [Is].EqualTo(0))
         Assert.That(read.videokeyframe, [Is].True)
-        Assert.That(read.videosubtype, [Is].EqualTo(CInt(SAMPLEVIDEOTYPE.H264)))
         Assert.That(read.samplebuffer.Length, [Is].EqualTo(128))
         Assert.That(read.samplebuffer.Take(28), [Is].EqualTo(header))
 

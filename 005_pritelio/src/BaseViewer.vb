@@ -30,6 +30,18 @@ Public Class BaseViewer
         VIDEOASPECTRATIO = 1
         VIDEODIGITALZOOM = 2
         VIDEOINITIALREFRESH = 3
+        NONATIVERES = 4
+        COMBINED = 5
+    End Enum
+
+    ''' <summary>DrawRelativeRange as the designer sets it: TOGGLE keeps absolute coordinates.</summary>
+    Public Enum EDITMODE As Integer
+        TOGGLE = 0
+    End Enum
+
+    ''' <summary>The stream type of OpenMedia: 0 is the primary stream.</summary>
+    Public Enum MEDIACONTENT As Integer
+        VIDEOANDAUDIO = 0
     End Enum
 
 #End Region

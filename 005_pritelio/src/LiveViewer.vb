@@ -23,6 +23,11 @@ Public Class LiveViewer
  ''' </summary>
  Private Const METABLENDGAPTIME As Long = 400000
 
+ ''' <summary>The maxdigitalzoom of Open: LOCAL takes the local setting.</summary>
+ Public Enum CONNECTFLAGS As Integer
+  LOCAL = 0
+ End Enum
+
 #Region " Construction "
 
  Public Sub New()
@@ -237,8 +242,8 @@ Public Class LiveViewer
  Private playaudioflag As Boolean
  Private mediacacheused As Integer
  Private mediainterval As Integer
- Private livecache As LiveMediaCache
- Private replaycache As ReplayMediaCache
+ Private livecache As cLiveMediaCache
+ Private replaycache As cReplayMediaCache
 
  Public Sub OpenMedia _
    (ByVal servercontext As Short,
@@ -590,12 +595,12 @@ Public Class LiveViewer
   Select Case Me.mediacacheused
 
    Case 1
-    Me.livecache = New LiveMediaCache(ats.globaltimer, Me.mediainterval)
+    Me.livecache = New cLiveMediaCache(ats.globaltimer, Me.mediainterval)
     AddHandler Me.livecache.RenderVideoSample, AddressOf Me.mediacachevideosamplehandler
     AddHandler Me.livecache.RenderObjectData, AddressOf Me.mediacacheobjectdatahandler
 
    Case 2
-    Me.replaycache = New ReplayMediaCache(ats.globaltimer, Me.mediainterval)
+    Me.replaycache = New cReplayMediaCache(ats.globaltimer, Me.mediainterval)
     AddHandler Me.replaycache.RenderVideoSample, AddressOf Me.mediacachevideosamplehandler
     AddHandler Me.replaycache.RenderObjectData, AddressOf Me.mediacacheobjectdatahandler
 

@@ -1557,7 +1557,7 @@ Public Class ZoneSurface
         If newrect.Height > myheight - minh Then newrect.Height = myheight - minh
 
         ' Only the size is kept; the position is recomputed as centred on every paint.
-        Dim newsize As SizeF = makesizerelative(newrect.Size)
+        Dim newsize As Size = makesizerelative(newrect.Size).ToSize
         If size = 1 Then zone.zoneminsize = newsize Else zone.zonemaxsize = newsize
 
     End Sub

@@ -38,6 +38,10 @@ Public Class Converter
         Return 0
     End Function
 
+    Public Shared Overloads Function ToString(value As Double) As String
+        Return value.ToString(CultureInfo.InvariantCulture)
+    End Function
+
     Public Shared Overloads Function ToString(value As Long) As String
         Return value.ToString(CultureInfo.InvariantCulture)
     End Function

@@ -32,7 +32,7 @@ End Enum
 
 ''' <summary>
 ''' Video subtypes, header byte 2: MJPEG is 1, the MPEG codecs have a group of ten each (10
-''' MPEG-4, 20 H.264, 30 H.265, 40 AV1) whose key frame (11, 21, 30, 41) carries the media type.
+''' MPEG-4, 20 H.264, 30 H.265, 40 AV1) whose key frame (11, 21, 30, 40) carries the media type.
 ''' </summary>
 Public Enum SAMPLEVIDEOSUBTYPE
     MPEJPEG = 1
@@ -60,7 +60,7 @@ Public Enum SAMPLEMEDIASUBTYPE
     VideoH264 = 11
     VideoMPEG1 = 21
     VideoMPEG4 = 30
-    VideoMXPEG = 41
+    VideoMXPEG = 40
 End Enum
 
 ''' <summary>
@@ -203,7 +203,7 @@ Public Class MediaSample
 
     Public ReadOnly Property videosubtype As Integer
         Get
-            Return GetVideoType(mediasubtype)
+            Return mediasubtype
         End Get
     End Property
 

@@ -4,10 +4,10 @@
 ''' </summary>
 Partial Public NotInheritable Class cCommon
 
-    ''' <summary>MJPEG frames and the first subtype of each MPEG group (11, 21, 30, 41).</summary>
+    ''' <summary>MJPEG frames and the first subtype of each MPEG group (11, 21, 30, 40).</summary>
     Public Shared Function IsKeyFrame(subtype As Integer) As Boolean
         Select Case subtype
-            Case 1, 11, 21, 30, 41 : Return True
+            Case 1, 11, 21, 30, 40 : Return True
         End Select
         Return False
     End Function
