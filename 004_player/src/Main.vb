@@ -170,7 +170,7 @@ Module Main
          ats.monitorhresolution = CInt(Screen.PrimaryScreen.Bounds.Width / ats.atslocal.monitors)
       End If
       ats.monitorvresolution = Screen.PrimaryScreen.Bounds.Height
-      telmevia.Skin.InferMonitorRectangles(szallscreens, ats.atslocal.monitors, ats.monitorhtresolution)
+      telmevia.Skin.InferMonitorRectangles(szallscreens, ats.atslocal.monitors, ats.monitorhresolution)
       ats.atslocal.maxdigitalzoom = 10
 
 

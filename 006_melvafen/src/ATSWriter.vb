@@ -268,7 +268,7 @@ Public Class ATSWriter
 
     End Sub
 
-    Public Function Sign(targetfilename As String, certificate As X509Certificate2, includeoption As X509IncludeOption) As Integer
+    Public Function Sign(targetfilename As String, certificate As X509Certificate2, includeoption As X509IncludeOption, Optional callback As Action(Of Double) = Nothing) As Integer
 
         Dim size As Long
         Dim hit As Boolean
@@ -345,7 +345,7 @@ Public Class ATSWriter
 
         actstream = Nothing
         sha1crypt = New Security.Cryptography.SHA1CryptoServiceProvider
-        sha1 = HashHelper.HashStream(targetstream, actstream, sha1crypt, 16, size - 16, Nothing)
+        sha1 = HashHelper.HashStream(targetstream, actstream, sha1crypt, 16, size - 16, callback)
         sha1crypt.Clear()
         If sha1 Is Nothing Then
             safestreamclose(actstream)

@@ -1,11 +1,18 @@
 Imports System.IO
 Imports System.Security.Cryptography
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 Imports System.Timers
 Imports System.Windows.Forms
 Imports atscomm
 Imports atscommon
 Imports atsobservercommon
+Imports atstiming
+
+Public Enum PAUSEREASON
+    reachedstart = -1
+    reachedend = 1
+End Enum
 
 Public Class FileReplayEngine
 
@@ -118,6 +125,7 @@ Public Class FileReplayEngine
     Private mediacontext As Integer                                     ' media timer context
     Private clocktimer As System.Timers.Timer                           ' clock timer callback interface
     Private replayhost As Form                                          ' parent form for replay's callback thread marshalling
+    Private replaytimer As MainTimer                                    ' reference clock
 
     ' header file
     Private mainatsheader As New cATSHeader
@@ -135,16 +143,15 @@ Public Class FileReplayEngine
 
 #Region "Constructor/Destructor"
 
-    Public Sub New(host As Form)
-        replayhost = host
+    Public Sub New(timer As MainTimer, replay As Boolean)
+        replaytimer = timer
 
-        If replayhost IsNot Nothing Then
+        If replay Then
             ' create the callback interfaces
             mediatimer = New cMediaTimer()
             mediatimer.SetMediaResolution(MEDIATIMERESOLUTION)
 
             clocktimer = New Timers.Timer With {
-            .SynchronizingObject = replayhost,
             .Interval = CLOCKSYNCINTERVAL,
             .Enabled = False
         }
@@ -165,6 +172,17 @@ Public Class FileReplayEngine
         RemoveHandler clocktimer.Elapsed, AddressOf clocktimerelapsedhandler
         clocktimer.Enabled = False
         clocktimer.Dispose()
+    End Sub
+
+    Public Sub AttachToHost(host As Form)
+        replayhost = host
+        clocktimer.SynchronizingObject = host
+    End Sub
+
+    Public Sub DetachFromHost()
+        Reset()
+        replayhost = Nothing
+        clocktimer.SynchronizingObject = Nothing
     End Sub
 
 #End Region
@@ -489,6 +507,7 @@ Public Class FileReplayEngine
             Return -1
         End If
 
+        atsheader.filesize = medialength
         atsheader.isencrypted = (filecode = 12)
         atsheader.isdewarping = ((fileflags >> 1) And 1) = 1
 
@@ -597,9 +616,21 @@ Public Class FileReplayEngine
             End Try
         End If
 
+        atsheader.mediaoffset = ATSHEADERSIZE + atsheader.layoutsize + If(atsheader.isdewarping, 6 + atsheader.dewarpinfodata.Length, 0)
+
         safefileclose(mediastream) ' close the media file stream
 
         Return 0
+    End Function
+
+    Public Function LoadHeader(filename As String, ByRef lasterror As Integer) As cATSHeader
+        Dim atsheader As cATSHeader = Nothing
+        lasterror = LoadATSHeader(filename, atsheader)
+        Return If(lasterror = 0, atsheader, Nothing)
+    End Function
+
+    Public Function SignFile(filename As String, certificate As X509Certificate2, includeoption As X509IncludeOption, callback As Action(Of Double)) As Integer
+        Return New ATSWriter({}, Nothing, Nothing, {}, 0).Sign(filename, certificate, includeoption, callback)
     End Function
 
     Public Function GetHeaderDeviceList() As List(Of Short)
@@ -1012,7 +1043,7 @@ Public Class FileReplayEngine
 
     Public Sub Reset()
         ' stop the timer if it exists if this isn't a single file load
-        If replayhost IsNot Nothing Then
+        If clocktimer IsNot Nothing Then
             Pause()
             clocktimer.Stop()
         End If
@@ -1227,7 +1258,7 @@ Public Class FileReplayEngine
         Return mainatsheader.signatureoffset
     End Function
 
-    Public Function SelectDevice(index As Integer) As Integer
+    Public Function SelectDeviceContent(index As Integer) As Integer
         replayhandle.WaitOne()
 
         Dim internalindex = getinternalindex(index)
@@ -1270,7 +1301,7 @@ Public Class FileReplayEngine
         Return devicemap(detailindex)
     End Function
 
-    Public Sub SetDetailDevice(index As Integer)
+    Public Sub SetDetailDeviceContent(index As Integer)
         replayhandle.WaitOne()
 
         detailindex = getinternalindex(index)
@@ -1278,7 +1309,7 @@ Public Class FileReplayEngine
         replayhandle.Set()
     End Sub
 
-    Public Sub ResetDetailDevice(sync As Boolean)
+    Public Sub ResetDetailDeviceContent(sync As Boolean)
         replayhandle.WaitOne()
         Dim savedetailindex = detailindex
         detailindex = -1
@@ -1500,12 +1531,12 @@ Public Class FileReplayEngine
     Private Sub resetreferencetimes()
         ' set the absolute/relative reference times
         referenceabsolutetimestamp = replaytimestamp
-        referencerelativetimestamp = CLng(ats.globaltimer.GetTimeGetTime()) * 10000
+        referencerelativetimestamp = CLng(replaytimer.GetTimeGetTime()) * 10000
         replaytimeoverflow = 0
     End Sub
 
     Private Function getrelativetimestamp() As Long
-        Dim result = replaytimeoverflow * MAXDWORDSTAMP + CLng(ats.globaltimer.GetTimeGetTime()) * 10000
+        Dim result = replaytimeoverflow * MAXDWORDSTAMP + CLng(replaytimer.GetTimeGetTime()) * 10000
 
         If result < referencerelativetimestamp Then
             replaytimeoverflow += 1

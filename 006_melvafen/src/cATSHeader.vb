@@ -16,4 +16,7 @@ Public Class cATSHeader
     Public signaturesize As Integer
     Public signaturedata As Byte()
 
+    Public filesize As Long
+    Public mediaoffset As Integer
+
 End Class

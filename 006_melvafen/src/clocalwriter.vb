@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 Option Infer Off
 
-Imports galvefenCommon
+Imports atscommon
 
 Public Class cLocalWriter
 
@@ -21,7 +21,7 @@ Public Class cLocalWriter
     Public Sub New(ByVal decryptkey As Byte())
 
         ' An empty key leaves no decryptor, so encrypted samples then return 1.
-        If UBound(decryptkey) > -1 Then decryptor = New cCrypt(decryptkey)
+        If UBound(decryptkey) > -1 Then decryptor = New cCrypt(decryptkey, Nothing, Nothing, False)
 
     End Sub
 

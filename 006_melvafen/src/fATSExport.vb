@@ -63,7 +63,7 @@ Public Class fATSExport
     Private certificate As X509Certificate2
     Private certificatedata() As Byte
 
-    Private WithEvents atswriter As cATSWriter
+    Private WithEvents atswriter As ATSWriter
     Private signresult As Integer
 
     Private encryptpassword As String = ""
@@ -218,8 +218,8 @@ Public Class fATSExport
         End If
 
         ' A new writer is made for each file. The key is an empty array when no password is set.
-        Me.atswriter = New cATSWriter(New Byte(-1) {}, Me.encryptkey)
-        result = Me.atswriter.Export(Me.exportfilenames(0), Me.exportfirstindex, Me.exportlastindex, Me.targetfilename, Me.CheckBox1.Checked)
+        Me.atswriter = New ATSWriter(New Byte(-1) {}, Nothing, Nothing, Me.encryptkey, 4)
+        result = Me.atswriter.Export(Me.exportfilenames(0), Me.exportfirstindex, Me.exportlastindex, Me.targetfilename, Me.CheckBox1.Checked, Nothing)
 
         If result < 0 Then
             ats.MsgBox2(Me, ats.GetText(Me.Name, 17), MsgBoxStyle.Critical, "ATEAS Security")
@@ -366,8 +366,8 @@ Public Class fATSExport
         Me.SProgressBar1.Value = 0
 
         Me.targetfilename = Me.targetfolder + Me.exportnames(Me.exportindex)
-        Me.atswriter = New cATSWriter(New Byte(-1) {}, Me.encryptkey)
-        Dim result As Integer = Me.atswriter.Export(Me.exportfilenames(Me.exportindex), Me.exportfirstindex, Me.exportlastindex, Me.targetfilename, Me.CheckBox1.Checked)
+        Me.atswriter = New ATSWriter(New Byte(-1) {}, Nothing, Nothing, Me.encryptkey, 4)
+        Dim result As Integer = Me.atswriter.Export(Me.exportfilenames(Me.exportindex), Me.exportfirstindex, Me.exportlastindex, Me.targetfilename, Me.CheckBox1.Checked, Nothing)
 
         ' On a start failure the remaining files are skipped and exportflag stays False.
         If result < 0 Then

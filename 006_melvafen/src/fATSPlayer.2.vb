@@ -49,7 +49,7 @@ Partial Public Class fATSPlayer
         ' this call comes from the WM_COPYDATA and cannot race: 
         ' we are either not opened, or already opened
         If formshownstatus >= 2 Then
-            SkinTextCenter = "[ " + mediafolder.TrimEnd("\"c) + " ]"
+            SkinTextCenter = "[ " + mediafolder.TrimEnd(Path.DirectorySeparatorChar) + " ]"
             ' cleanup player instance
             detachwatchthread()
             detachindexthread()
@@ -94,7 +94,7 @@ Partial Public Class fATSPlayer
         launchreason = 2
         If formshownstatus >= 2 Then
             'set the new scene
-            SkinTextCenter = "[ " + mediafolder.TrimEnd("\"c) + " ]"
+            SkinTextCenter = "[ " + mediafolder.TrimEnd(Path.DirectorySeparatorChar) + " ]"
             ' cleanup player instance
             detachwatchthread()
             detachindexthread()
@@ -372,17 +372,17 @@ Partial Public Class fATSPlayer
         End If
         Select Case e.KeyCode
             Case Keys.Space, Keys.MediaPlayPause
-                mainreplaycontroller.ForceAction(ReplayAction.CuePlay)
+                mainreplaycontroller.ForceAction(ReplayAction.TOGGLE)
             Case Keys.Pause, Keys.MediaStop
                 mainreplaycontroller.ForceAction(ReplayAction.Pause)
             Case Keys.Left, Keys.Back
-                mainreplaycontroller.ForceAction(ReplayAction.HistorySearchFirst)
+                mainreplaycontroller.ForceAction(ReplayAction.SKIPBACK)
             Case Keys.Right
-                mainreplaycontroller.ForceAction(ReplayAction.AfterSearchFirst)
+                mainreplaycontroller.ForceAction(ReplayAction.SKIPFORWARD)
             Case Keys.Add
-                mainreplaycontroller.ForceAction(ReplayAction.AfterSearchNext)
+                mainreplaycontroller.ForceAction(ReplayAction.SPEEDINCREASE)
             Case Keys.Subtract
-                mainreplaycontroller.ForceAction(ReplayAction.HistorySearchNext)
+                mainreplaycontroller.ForceAction(ReplayAction.SPEEDDECREASE)
             Case Keys.Escape
                 'avoid crash in combination with libvlc if fullscreen set directly
                 If fullscreenactive Then
@@ -401,7 +401,7 @@ Partial Public Class fATSPlayer
             Return ""
         End If
         Dim i As Integer
-        i = filename.LastIndexOf("\"c)
+        i = filename.LastIndexOf(Path.DirectorySeparatorChar)
         If i = -1 Then
             Return ""
         End If
@@ -479,11 +479,11 @@ Partial Public Class fATSPlayer
         For i As Integer = 0 To folderlist.Length - 1
             ' Folder paths are normalised to end with a backslash so that they match the form of
             ' the other folder paths used here.
-            If Not folderlist(i).EndsWith("\") Then
-                folderlist(i) += "\"
+            If Not folderlist(i).EndsWith(Path.DirectorySeparatorChar) Then
+                folderlist(i) += Path.DirectorySeparatorChar
             End If
-            Dim upperpath As String = folderlist(i).TrimEnd("\"c)
-            Dim j As Integer = upperpath.LastIndexOf("\"c)
+            Dim upperpath As String = folderlist(i).TrimEnd(Path.DirectorySeparatorChar)
+            Dim j As Integer = upperpath.LastIndexOf(Path.DirectorySeparatorChar)
             If j = -1 Then
                 namelist.Add(upperpath)
             Else
@@ -501,7 +501,7 @@ Partial Public Class fATSPlayer
             sublevel.level = level.level + 1
             sublevel.fullpath = folder
             sublevel.folderpath = folder
-            sublevel.shortname = getshortname(folder.TrimEnd("\"c))
+            sublevel.shortname = getshortname(folder.TrimEnd(Path.DirectorySeparatorChar))
             sublevel.completename = ""
             sublevel.isfile = False
             sublevel.extension = level.extension

@@ -35,13 +35,13 @@ Partial Public Class fATSPlayer
 #Region " class variables "
 
 	'decoder status information
-	Private WithEvents replayengine As New atscommon.FileReplayEngine(atsobservercommon.ats.globaltimer, True)
+	Private WithEvents replayengine As New FileReplayEngine(atsobservercommon.ats.globaltimer, True)
 	Private audiompegplayer As pritelio.ManagedAudioMPEGPlayer
 	Private mediastatus As Integer
 	Private mediafolder As String
 	Private mediafile As String
 	Private medianame As String
-	Private mediafileheader As ATSFileHeader
+	Private mediafileheader As cATSHeader
 	Private mediareplaymode As Integer
 	Private mediareplaydirection As Integer
 	Private mediapassword As String

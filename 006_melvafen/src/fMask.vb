@@ -142,7 +142,7 @@ Public Class fMask
     End Sub
 
     Private Sub SProgressBar1_Progress(value As Integer, initial As Boolean) Handles SProgressBar1.Progress
-        If initial Then mainreplaycontroller.ForceAction(ReplayAction._pause)
+        If initial Then mainreplaycontroller.ForceAction(ReplayAction.PAUSE)
 
         Dim progress As Double = (value - SProgressBar1.Minimum) / (SProgressBar1.Maximum - SProgressBar1.Minimum)
         replayengine.SeekProgress(progress)

@@ -255,13 +255,13 @@ Partial Public Class fReplay2
                 If cloudaccess Then nat = CShort(previewservercontext + 1)
         End Select
         mediasearchreceiver = galvefen.netmanager.CreateTCPReceiver(IPAddress.Parse(serveraddress), port, nat)
-        mediasearchreceiver.RegisterEventHandlers(AddressOf searchconnectionhandler, AddressOf searchsamplehandler)
+        mediasearchreceiver.RegisterEventHandlers(AddressOf searchconnectionhandler, AddressOf searchsamplehandler, Nothing, Nothing)
         mediasearchreceiver.Connect(5)
         previewmediaflag = True
     End Sub
     Private Sub closesearchreceiver()
         If mediasearchreceiver Is Nothing = False Then
-            mediasearchreceiver.UnregisterEventHandlers(AddressOf searchconnectionhandler, AddressOf searchsamplehandler)
+            mediasearchreceiver.UnregisterEventHandlers(AddressOf searchconnectionhandler, AddressOf searchsamplehandler, Nothing)
             mediasearchreceiver.Close()
             previewmediaflag = False
         End If
@@ -329,12 +329,12 @@ Partial Public Class fReplay2
                 If cloudaccess Then nat = CShort(previewservercontext + 1)
         End Select
         mediapreviewreceiver = galvefen.netmanager.CreateTCPReceiver(IPAddress.Parse(serveraddress), port, nat)
-        mediapreviewreceiver.RegisterEventHandlers(AddressOf mediapreviewconnectionhandler, AddressOf mediapreviewsamplehandler)
+        mediapreviewreceiver.RegisterEventHandlers(AddressOf mediapreviewconnectionhandler, AddressOf mediapreviewsamplehandler, Nothing, Nothing)
         mediapreviewreceiver.Connect(6)
     End Sub
     Private Sub closemediapreviewreceiver()
         If mediapreviewreceiver Is Nothing = False Then
-            mediapreviewreceiver.UnregisterEventHandlers(AddressOf mediapreviewconnectionhandler, AddressOf mediapreviewsamplehandler)
+            mediapreviewreceiver.UnregisterEventHandlers(AddressOf mediapreviewconnectionhandler, AddressOf mediapreviewsamplehandler, Nothing)
             mediapreviewreceiver.Close()
             ' A connection id of 0 marks that no preview connection is open.
             mediapreviewconnectionid = 0L
@@ -490,7 +490,7 @@ Partial Public Class fReplay2
         If previewservercontext = -1 OrElse previewdeviceid = 0 OrElse previewisbackup Then Exit Sub
         Dim selectedevent As GridData.EVENTLISTRow = eventlistgridhelper.GetSingleSelectedRow
         If selectedevent Is Nothing Then Exit Sub
-        RaiseEvent ReplayDeviceEvent(galvefen.maincontext, previewservercontext, previewdeviceid, selectedevent.timestamp, selectedevent.streamid)
+        RaiseEvent ReplayDevice(galvefen.maincontext, previewservercontext, previewdeviceid, selectedevent.timestamp, selectedevent.streamid)
     End Sub
 
 #End Region
@@ -509,7 +509,7 @@ Partial Public Class fReplay2
         Dim selectedbookmark As GridData.BOOKMARKRow = bookmarkgridhelper.GetSingleSelectedRow
         If selectedbookmark Is Nothing Then Exit Sub
         ' Bookmarks carry no stream id, so 0 is passed.
-        RaiseEvent ReplayDeviceEvent(galvefen.maincontext, previewservercontext, previewdeviceid, selectedbookmark.timestamp, 0)
+        RaiseEvent ReplayDevice(galvefen.maincontext, previewservercontext, previewdeviceid, selectedbookmark.timestamp, 0)
     End Sub
 
 #End Region

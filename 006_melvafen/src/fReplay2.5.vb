@@ -53,8 +53,8 @@ Partial Public Class fReplay2
 		If newoption Then
 			If searchvideopage(index) IsNot Nothing Then metaviewers(index).Close()
 			metaviewers(index).Show()
-			metaviewers(index).SetVideoOption(BaseViewer.VIDEOOPTIONS.ASPECTRATIO, galvefen.atslocal.aspectratio = 1)
-			metaviewers(index).SetVideoOption(BaseViewer.VIDEOOPTIONS.UPSAMPLING, galvefen.atslocal.upsampling > 0)
+			metaviewers(index).SetVideoOption(BaseViewer.VIDEOOPTIONS.VIDEOASPECTRATIO, galvefen.atslocal.aspectratio = 1)
+			metaviewers(index).SetVideoOption(BaseViewer.VIDEOOPTIONS.VIDEOUPSAMPLE, galvefen.atslocal.upsampling > 0)
 			metaviewers(index).SetVideoOption(BaseViewer.VIDEOOPTIONS.NONATIVERES, True)
 			' Without a server context there is nothing to open, so the tile only shows the hit
 			' time and shown stays 0.
@@ -120,7 +120,7 @@ Partial Public Class fReplay2
 
 	Private Sub resetselection()
 		metaselectedindex = -1
-		metaselector.Visible = True
+		metaselector.Visible = False
 		' The centre position is the hit time itself under the slider mapping.
 		metaslider.Value = metaslider.Maximum \ 2
 		metaslider.Enabled = False
@@ -129,7 +129,7 @@ Partial Public Class fReplay2
 	Private Sub selectrecordviewer(index As Integer, focus As Boolean)
 		If index <> recordselectedindex Then
 			If recordselectedindex > -1 Then
-				recordselector.Visible = True
+				recordselector.Visible = False
 				recordviewers(recordselectedindex).SetCaptionColor(Color.Empty)
 				' The previous viewer loses its highlight and the preview slider returns to its
 				' start. An index of -1 only clears the selection.

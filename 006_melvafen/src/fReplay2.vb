@@ -48,7 +48,7 @@ Partial Public Class fReplay2
 
     Private Const EXPORTPAGECOUNT As Integer = 1000
 
-    Private Const MAXALARMDAYRANGE504 As Integer = 400
+    Private Const MAXALARMDAYRANGE As Integer = 400
 
     Private Const PREVIEWRANGE As Long = 600000000L
 

@@ -1,4 +1,4 @@
-Imports galvefenObserverCOmmon.galvefen
+Imports atsobservercommon.galvefen
 Imports System
 Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
@@ -131,7 +131,7 @@ Public Class fSign
         ' Waits for the handle before signing and sets it again afterwards; a Nothing handle skips
         ' both steps.
         signrunhandle?.WaitOne()
-        Dim result As Integer = New galvefenCommon.FileReplayEngine(globaltimer, True).SignFile(signfilename, signcert, signoption,
+        Dim result As Integer = New FileReplayEngine(globaltimer, True).SignFile(signfilename, signcert, signoption,
             Sub(progress As Double)
                 Dim progressperc As Integer = CInt(progress * 100)
                 ' Only updates the label when the percentage rises, e.g. progress 0.456 gives CInt

@@ -35,7 +35,7 @@ Public Class FileIndexer
     ''' </summary>
     Public Function CreateIndex(ByVal basefolder As String, ByVal path As String, ByRef updated As Boolean) As GALVEFENFileIndex
         Dim indexresult As GALVEFENFileIndex
-        Dim filehead As GALVEFENFileHeader
+        Dim filehead As cATSHeader
         Dim lasterror As Integer
         Dim creationfiletime As Long
 
@@ -226,7 +226,7 @@ Public Class FileIndexer
         Dim infoparts As String(), infodate As String, infotime As String
         Dim startdate As DateTime
 
-        infoparts = path.Split("\"c)
+        infoparts = path.Split(IO.Path.DirectorySeparatorChar)
         If infoparts.Length < 2 Then Return 0
 
         infodate = infoparts(infoparts.Length - 2)
@@ -273,7 +273,7 @@ Public Class FileIndexer
     Private Function createindexgetfile(ByVal path As String) As String
         Dim pathindex As Integer
 
-        pathindex = path.LastIndexOf("\"c)
+        pathindex = path.LastIndexOf(IO.Path.DirectorySeparatorChar)
         If pathindex = -1 Then Return ""
 
         Return path.Substring(pathindex + 1)
@@ -284,7 +284,7 @@ Public Class FileIndexer
         Dim infoname As String
         Dim pathindex As Integer, nameindex1 As Integer, nameindex2 As Integer
 
-        pathindex = path.LastIndexOf("\"c)
+        pathindex = path.LastIndexOf(IO.Path.DirectorySeparatorChar)
         If pathindex = -1 Then Return ""
 
         infoname = path.Substring(pathindex + 1)
@@ -305,7 +305,7 @@ Public Class FileIndexer
         Dim nameindex1 As Integer, nameindex2 As Integer
         Dim idvalue As String
 
-        infoparts = path.Split("\"c)
+        infoparts = path.Split(IO.Path.DirectorySeparatorChar)
         If infoparts.Length < 4 Then Return ""
 
         ' The server folder is four levels up: server\camera\date\file.
@@ -328,7 +328,7 @@ Public Class FileIndexer
         Dim nameindex1 As Integer, nameindex2 As Integer
         Dim idvalue As String
 
-        infoparts = path.Split("\"c)
+        infoparts = path.Split(IO.Path.DirectorySeparatorChar)
         If infoparts.Length < 4 Then Return ""
 
         ' The camera view folder is three levels up, just above the date folder.

@@ -115,15 +115,6 @@ Partial Public Module ats
         End Get
     End Property
 
-    ''' <summary>
-    ''' The width of one monitor (monitorhresolution).
-    ''' </summary>
-    Public ReadOnly Property monitorhtresolution As Integer
-        Get
-            Return monitorhresolution
-        End Get
-    End Property
-
 #Region " Texts "
 
     ''' <summary>
@@ -462,7 +453,18 @@ Public Class localsettings
     Public gpusize As Size
     Public gpujpeg As Integer
     Public usegpu As Integer
-    Public playerfolder As String = ""
+    ''' <summary>The folder the player showed last, kept on this computer for the next start.</summary>
+    Public Property playerfolder As String
+        Get
+            Dim file As String = IO.Path.Combine(localfolder, "playerfolder")
+            Return If(IO.File.Exists(file), IO.File.ReadAllText(file), "")
+        End Get
+        Set(value As String)
+            IO.Directory.CreateDirectory(localfolder)
+            IO.File.WriteAllText(IO.Path.Combine(localfolder, "playerfolder"), value)
+        End Set
+    End Property
+    Private ReadOnly localfolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "ats")
     Public videonomessage As Integer = 1
     Public aspectratio As Integer = 1
     Public upsampling As Integer

@@ -122,6 +122,35 @@ Public Class MaskPoint
     End Function
 End Class
 
-''' <summary>The dewarp settings of a device's lens (kept per device by the player).</summary>
+''' <summary>
+''' The dewarp settings of a device's lens, as a recording's dewarp block holds them per device:
+''' Int16 device id, Int32 tilt orientation, output width and aspect ratio, Int32 count and that
+''' many Single lens profile values, repeated.
+''' </summary>
 Public Class VideoDewarpInfo
+    Public deviceid As Short
+    Public tiltorientation As Integer
+    Public outputwidth As Integer
+    Public aspectratio As Integer
+    Public lensprofiledata As Single()
+
+    ''' <summary>The settings of each device in data; a cut record ends the list.</summary>
+    Public Shared Function FromData(data As Byte()) As List(Of VideoDewarpInfo)
+        Dim result As New List(Of VideoDewarpInfo)
+        Dim offset As Integer
+        Do While data IsNot Nothing AndAlso offset + 18 <= data.Length
+            Dim count As Integer = BitConverter.ToInt32(data, offset + 14)
+            If count < 0 OrElse offset + 18 + 4L * count > data.Length Then Exit Do
+            Dim info As New VideoDewarpInfo With {
+                .deviceid = BitConverter.ToInt16(data, offset),
+                .tiltorientation = BitConverter.ToInt32(data, offset + 2),
+                .outputwidth = BitConverter.ToInt32(data, offset + 6),
+                .aspectratio = BitConverter.ToInt32(data, offset + 10)}
+            ReDim info.lensprofiledata(count - 1)
+            Buffer.BlockCopy(data, offset + 18, info.lensprofiledata, 0, 4 * count)
+            result.Add(info)
+            offset += 18 + 4 * count
+        Loop
+        Return result
+    End Function
 End Class

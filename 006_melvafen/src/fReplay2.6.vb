@@ -1,0 +1,189 @@
+Imports atscommon
+Imports atscomm
+Imports atsobservercommon
+Imports pritelio
+Imports DevExpress.XtraGrid.Columns
+
+Partial Public Class fReplay2
+    Inherits telmevia.fSkin
+
+    Private Sub fReplay2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        recordviewers = New BaseViewer() {recordviewer1, recordviewer2, recordviewer3, recordviewer4, recordviewer5, recordviewer6, recordviewer7, recordviewer8, recordviewer9, recordviewer10, recordviewer11, recordviewer12}
+        metaviewers = New LiveViewer() {searchviewer1, searchviewer2, searchviewer3, searchviewer4, searchviewer5, searchviewer6, searchviewer7, searchviewer8, searchviewer9, searchviewer10, searchviewer11, searchviewer12, searchviewer13, searchviewer14, searchviewer15, searchviewer16}
+        For i As Integer = 0 To RECORDVIEWERCOUNT - 1
+            recordviewers(i).Tag = i
+            AddHandler recordviewers(i).Click, AddressOf recordclickhandler
+            AddHandler recordviewers(i).VideoDoubleClick, AddressOf recordvideodoubleclickhandler
+            AddHandler recordviewers(i).CaptionDoubleClick, AddressOf recordcaptiondoubleclickhandler
+        Next
+        For i As Integer = 0 To METAVIEWERCOUNT - 1
+            metaviewers(i).Tag = i
+            AddHandler metaviewers(i).Click, AddressOf metaviewerclickhandler
+            AddHandler metaviewers(i).VideoDoubleClick, AddressOf metaviewerdoubleclickhandler
+            AddHandler metaviewers(i).CaptionDoubleClick, AddressOf metaviewercaptiondoubleclickhandler
+            AddHandler metaviewers(i).Connected, AddressOf metaviewerconnectedhandler
+            AddHandler metaviewers(i).Seeked, AddressOf metaviewerseekedhandler
+            AddHandler metaviewers(i).Reconnect, AddressOf metaviewerreconnecthandler
+        Next
+        alarmgridcontrol.DataSource = alarmexgridtable
+        metagridcontrol.DataSource = metalisttable
+        eventgridcontrol.DataSource = eventlisttable
+        bookmarkgridcontrol.DataSource = bookmarktable
+        devicegridcontrol.DataSource = metadevicetable
+        alarmexgridhelper = New SkinGridHelper(Of GridData.ALARMEXRow)(alarmgrid, False, SkinGridStyle.Normal)
+        metalistgridhelper = New SkinGridHelper(Of GridData.METALISTRow)(metagrid, False, SkinGridStyle.Normal)
+        eventlistgridhelper = New SkinGridHelper(Of GridData.EVENTLISTRow)(eventgrid, False, SkinGridStyle.Normal)
+        bookmarkgridhelper = New SkinGridHelper(Of GridData.BOOKMARKRow)(bookmarkgrid, False, SkinGridStyle.Normal)
+        metadevicegridhelper = New SkinGridHelper(Of GridData.METADEVICERow)(devicegrid, True, SkinGridStyle.Light)
+        medialockcontrols = New Control() {mediasearchcombo, refreshbutton, daybutton, hourbutton}
+        alarmlockcontrols = New Control() {todaybutton, timebackbutton, timenextbutton, calendarbutton, filterbutton, previousbutton, nextbutton}
+        galvefen.LoadTexts(Me)
+        accepttext = galvefen.GetText(Name, 102)
+        placemetaviewers()
+    End Sub
+
+    ''' <summary>
+    ''' Asks the administrator server for one page of the alarms of the day range that pass the
+    ''' filter boxes.
+    ''' </summary>
+    Private Sub loadalarms(ByVal page As Integer)
+        resetalarms()
+        datelabel.Text = Format(alarmfirstday, "d.M.yyyy") & If(alarmdaycount > 1, " - " & Format(alarmlastday, "d.M.yyyy"), "")
+        galvefen.sessionid7 += 1L
+        If Not galvefen.maincontext.admincommander.SendCommand({"eventex", "load", Converter.ToString(galvefen.sessionid7), Converter.ToString(alarmfirstday.ToUniversalTime.ToFileTimeUtc), Converter.ToString(alarmlastday.AddDays(1).ToUniversalTime.ToFileTimeUtc), devicetextbox.Text.Trim, sourcetextbox.Text.Trim, datatextbox.Text.Trim, commenttextbox.Text.Trim, Converter.ToString(page)}) Then
+            galvefen.MessageBox(Me, galvefen.GetText("common", 1), MsgBoxStyle.Critical, galvefen.msgboxtitle)
+            Exit Sub
+        End If
+        pageindex = page
+        galvefen.LockControls(True, alarmlockcontrols)
+        alarmloadingimage.Visible = True
+        alarmsflag = True
+    End Sub
+
+    ''' <summary>
+    ''' rowday holds the year in the high 16 bits, the month in bits 8 to 15 and the day in bits 0
+    ''' to 7.
+    ''' </summary>
+    Private Function getdaydate(ByVal dayindex As Integer) As Date
+        Return New Date(dayindex >> 16, (dayindex >> 8) And &HFF, dayindex And &HFF)
+    End Function
+
+    ''' <summary>
+    ''' Recorded minutes of one hour of a row: 30 two-minute flags, or in extended rows 120
+    ''' half-minute slots of two bits each (two slots per hex digit).
+    ''' </summary>
+    Private Function getrecordminutes(ByVal row As galvefen.RecordRow, ByVal hour As Integer) As Integer
+        Dim count As Integer
+        If row.rowextended Then
+            For Each digit As Char In row.hoursex(hour)
+                Dim value As Integer = Convert.ToInt32(digit.ToString, 16)
+                If (value And 3) > 0 Then count += 1
+                If (value >> 2) > 0 Then count += 1
+            Next
+            Return count \ 2
+        End If
+        For bit As Integer = 0 To 29
+            If (row.hours(hour) And CUInt(1 << bit)) > 0 Then count += 2
+        Next
+        Return count
+    End Function
+
+    ''' <summary>
+    ''' Columns id and device, then one per given day (field "d" + day).
+    ''' </summary>
+    Private Function createmediatable(ByVal grid As telmevia.SkinGridView, ByVal captions As List(Of String)) As DataTable
+        Dim table As New DataTable
+        table.Columns.Add("id", GetType(Short))
+        table.Columns.Add("device", GetType(String))
+        For n As Integer = 0 To captions.Count - 1
+            table.Columns.Add("d" & Converter.ToString(n), GetType(Integer))
+        Next
+        grid.Columns.Clear()
+        For n As Integer = 0 To table.Columns.Count - 1
+            grid.Columns.Add(New GridColumn With {.FieldName = table.Columns(n).ColumnName, .Caption = If(n < 2, "", captions(n - 2)), .VisibleIndex = n})
+        Next
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' One row per device, one column per recorded day, the recorded minutes in each cell.
+    ''' </summary>
+    Private Sub createdayview()
+        daycolumns = savedrecordrows.Select(Function(r) r.rowday).Distinct().OrderBy(Function(d) d).ToArray()
+        If Array.IndexOf(daycolumns, dayselected) = -1 Then dayselected = daycolumns(UBound(daycolumns))
+        daytable = createmediatable(mediagrid1, daycolumns.Select(Function(d) Format(getdaydate(d), "d.M")).ToList())
+        For Each device In savedrecordrows.GroupBy(Function(r) r.rowdeviceid).OrderBy(Function(g) g.Key)
+            Dim row As DataRow = daytable.NewRow
+            row(0) = device.Key
+            row(1) = galvefen.GetDeviceTextSimple(galvefen.maincontext, previewservercontext, device.Key)
+            For n As Integer = 0 To daycolumns.Length - 1
+                row(n + 2) = 0
+            Next
+            For Each record As galvefen.RecordRow In device
+                For hour As Integer = 0 To 23
+                    row(Array.IndexOf(daycolumns, record.rowday) + 2) += getrecordminutes(record, hour)
+                Next
+            Next
+            daytable.Rows.Add(row)
+        Next
+        mediagridcontrol1.DataSource = daytable
+        mediagridcontrol2.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' One row per device recorded on the day, one column per hour, the recorded minutes in each
+    ''' cell.
+    ''' </summary>
+    Private Sub createhourview(ByVal day As Integer)
+        hourtable = createmediatable(mediagrid2, Enumerable.Range(0, 24).Select(Function(h) Converter.ToString(h)).ToList())
+        For Each record As galvefen.RecordRow In savedrecordrows.Where(Function(r) r.rowday = day).OrderBy(Function(r) r.rowdeviceid)
+            Dim row As DataRow = hourtable.NewRow
+            row(0) = record.rowdeviceid
+            row(1) = galvefen.GetDeviceTextSimple(galvefen.maincontext, previewservercontext, record.rowdeviceid)
+            For hour As Integer = 0 To 23
+                row(hour + 2) = getrecordminutes(record, hour)
+            Next
+            hourtable.Rows.Add(row)
+        Next
+        mediagridcontrol2.DataSource = hourtable
+        mediagridcontrol1.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The end of the preview download: the receiver is closed and the record viewers may be
+    ''' used.
+    ''' </summary>
+    Private Sub completepreviewdownload()
+        closesearchreceiver()
+        loadingimage.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The events of the previewed range; the reply comes to MediaLoadEventsCallback.
+    ''' </summary>
+    Private Sub loadevents()
+        eventlisttable.Clear()
+        eventsflag = galvefen.maincontext.servercommanders(previewservercontext).SendCommand({"media", "loadevents", Converter.ToString(previewdeviceid), Converter.ToString(previewfirststamp), Converter.ToString(previewlaststamp)})
+    End Sub
+
+    ''' <summary>
+    ''' The bookmarks of the previewed range; the reply comes to MediaLoadBookmarksCallback.
+    ''' </summary>
+    Private Sub loadbookmarks()
+        bookmarktable.Clear()
+        bookmarksflag = galvefen.maincontext.servercommanders(previewservercontext).SendCommand({"media", "loadbookmarks", Converter.ToString(previewdeviceid), Converter.ToString(previewfirststamp), Converter.ToString(previewlaststamp)})
+    End Sub
+
+    ''' <summary>
+    ''' Selects the record viewer whose slot holds the timestamp.
+    ''' </summary>
+    Private Sub synchronizepreview(ByVal timestamp As Long)
+        For i As Integer = 0 To previewcounter - 1
+            If timestamp >= recordviewers(i).userlong1 AndAlso timestamp < recordviewers(i).userlong1 + previewnanoresolution Then
+                selectrecordviewer(i, False)
+                Exit For
+            End If
+        Next
+    End Sub
+
+End Class
