@@ -75,7 +75,10 @@ Partial Public Class fATSPlayer
             Return
         End If
         Dim password As String = ""
-        If header.isencrypted Then
+        If header.isencrypted AndAlso reason = 2 Then
+            ' reopened after a change of its own: the password is known
+            password = currentpassword
+        ElseIf header.isencrypted Then
             modalflag = True
             password = ats.InputBox(Me, ats.GetText(Name, 33), medianame, ats.GetText(Name, 32), "", 50, My.Resources.lock_active, True, "●"c, False, Nothing)
             modalflag = False

@@ -301,4 +301,105 @@ Partial Public Class fATSPlayer
         dewarppanel.Hide()
     End Sub
 
+
+    ' dialogs of the open recording
+    Private Sub shotbutton_Click(sender As Object, e As EventArgs) Handles shotbutton.Click
+        ' the viewer answers with SnapshotProvided, which opens fShot
+        If mediastatus > 0 AndAlso replayindex > -1 Then
+            videoviewers(replayindex).VideoSnapshot()
+        End If
+    End Sub
+    Private Sub notebutton_Click(sender As Object, e As EventArgs) Handles notebutton.Click
+        modalflag = True
+        Dim form As New fNote
+        form.Setup(getnote())
+        form.ShowDialog(Me)
+        form.Dispose()
+        modalflag = False
+    End Sub
+    Private Sub signbutton_Click(sender As Object, e As EventArgs) Handles signbutton.Click
+        If mediastatus = 0 Then
+            Return
+        End If
+        ' the engine holds the recording open, and signing writes it
+        Dim file As String = mediafile
+        closereplay()
+        modalflag = True
+        Dim form As New fSign
+        form.Setup(file, indexrunhandle)
+        form.ShowDialog(Me)
+        form.Dispose()
+        modalflag = False
+        mediafile = file
+        openreplay(2)
+    End Sub
+    Private Sub signbutton_RightClick(sender As Object, e As EventArgs) Handles signbutton.RightClick
+        showlegenddialog()
+    End Sub
+    Private Sub propertiesbutton_Click(sender As Object, e As EventArgs) Handles propertiesbutton.Click
+        If mediastatus = 0 Then
+            Return
+        End If
+        modalflag = True
+        Dim form As New fProperties
+        form.Setup(mediaencryptionstatus, mediasigners, mediacerts)
+        AddHandler form.PasswordChanged, AddressOf passwordchangedhandler
+        Dim result As DialogResult = form.ShowDialog(Me)
+        RemoveHandler form.PasswordChanged, AddressOf passwordchangedhandler
+        form.Dispose()
+        modalflag = False
+        ' the recording was written again: open it with the new password
+        If result = DialogResult.Retry Then
+            openreplay(2)
+        End If
+    End Sub
+    Private Sub passwordchangedhandler(password As String, callback As Action(Of Double), ByRef result As Integer)
+        ' the recording is written again under the key of the new password (none: not encrypted),
+        ' with the strength it had, and then takes the place of the old file
+        Dim status As Integer = If(password = "", 0, If(mediaencryptionstatus > 0, mediaencryptionstatus, 4))
+        Dim newkey As Byte() = If(status = 0, New Byte(-1) {}, cHash.DoubleHashString("<ENCRYPTION_SALT>" + password).Take({16, 16, 16, 24, 32}(status)).ToArray())
+        Dim header As cATSHeader = mediafileheader
+        Dim file As String = mediafile
+        Dim temporary As String = file + ".tmp"
+        Dim writer As New ATSWriter(decryptkey128, decryptkey192, decryptkey256, newkey, status)
+        Dim layout As Byte() = Nothing
+        If header.multiplemode > 0 Then
+            ReDim layout(If(header.multiplemode = 1, 18, 32) - 1)
+            Buffer.BlockCopy(header.layoutdata, 0, layout, 0, layout.Length)
+        End If
+        closereplay()
+        indexrunhandle.WaitOne()
+        result = writer.CreateFile("", temporary, header.multiplemode, layout, If(header.isdewarping, header.dewarpinfodata, Nothing))
+        If result = 0 Then
+            Using source As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read)
+                Dim limit As Long = If(header.signatureoffset > 0, header.signatureoffset, source.Length)
+                Dim sampleheader(27) As Byte
+                source.Seek(header.mediaoffset, SeekOrigin.Begin)
+                For n As Integer = 1 To header.samplecount
+                    If source.Position + 28 > limit OrElse source.Read(sampleheader, 0, 28) < 28 Then
+                        Exit For
+                    End If
+                    Dim sample As MediaSample = MediaSample.FromHeader(sampleheader, SAMPLEMEDIATYPE.Data, 1)
+                    If sample Is Nothing OrElse source.Read(sample.samplebuffer, 28, sample.encryptsize - 28) < sample.encryptsize - 28 OrElse
+                        writer.WriteSample(sample.samplebuffer, sample.encryptsize) <> 0 Then
+                        result = -1
+                        Exit For
+                    End If
+                    callback?.Invoke(n / header.samplecount)
+                Next
+            End Using
+            writer.CloseFile()
+        End If
+        If result = 0 Then
+            IO.File.Delete(file)
+            IO.File.Move(temporary, file)
+            mediafile = file
+            currentpassword = password
+        Else
+            IO.File.Delete(temporary)
+            result = -1
+        End If
+        indexrunhandle.Set()
+    End Sub
+
 End Class
