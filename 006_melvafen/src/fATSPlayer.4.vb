@@ -111,7 +111,7 @@ Partial Public Class fATSPlayer
                 dewarpinfostore(info.deviceid) = info
             Next
             For i As Integer = 0 To mediareplaymode - 1
-                Dim deviceid As Short = If(header.multiplemode > 0, header.layoutdata(i), replayengine.GetSelectedDevice())
+                Dim deviceid As Short = If(replayengine.SelectDeviceContent(i) > -1, replayengine.GetSelectedDevice(), 0S)
                 If dewarpinfostore.ContainsKey(deviceid) Then
                     dewarpindexlist(i) = 0
                     videoviewers(i).SetupDewarpEffect(dewarpinfostore(deviceid).lensprofiledata, dewarpinfostore(deviceid).tiltorientation,

@@ -9,6 +9,11 @@ Partial Public Class fATSPlayer
 
     ' start: replays the launch asked for before the window was shown, else the last folder
     Private Sub fATSPlayer_Shown(sender As fSkin) Handles MyBase.Shown
+        ' the items of the menus Load fills: video options and opening a folder
+        For Each item As ToolStripItem In videomenu.Items
+            AddHandler item.Click, AddressOf videomenuitem_Click
+        Next
+        AddHandler openmenu.Items(0).Click, AddressOf openmenuitem_Click
         resizemainlayout(rightbackpanel.Width, False)
         Select Case launchreason
             Case 1
@@ -48,7 +53,7 @@ Partial Public Class fATSPlayer
     Private Sub activepanel_Click(sender As Object, e As EventArgs) Handles activepanel.Click
         openmenu.Show(Cursor.Position)
     End Sub
-    Private Sub openmenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles openmenu.ItemClicked
+    Private Sub openmenuitem_Click(sender As Object, e As EventArgs)
         openmenu.Close()
         FolderBrowserDialog1.SelectedPath = If(mediafolder, "")
         modalflag = True
@@ -227,10 +232,10 @@ Partial Public Class fATSPlayer
     End Sub
 
     ' video options of the viewers' menu: upsampling, keeping the ratio, fullscreen
-    Private Sub videomenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles videomenu.ItemClicked
-        Dim item As SkinMenuItem = DirectCast(e.ClickedItem, SkinMenuItem)
+    Private Sub videomenuitem_Click(sender As Object, e As EventArgs)
+        Dim item As SkinMenuItem = DirectCast(sender, SkinMenuItem)
         item.Checked = Not item.Checked
-        Select Case videomenu.Items.IndexOf(item)
+        Select Case item.Index
             Case 0
                 videoallowupsampling = item.Checked
             Case 1

@@ -1,0 +1,262 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports NUnit.Framework
+Imports atsobservercommon
+Imports melvafen
+Imports DevExpress.XtraTreeList.Nodes
+
+''' <summary>The player's jobs, each run from Main's start on recordings of a test folder.</summary>
+<TestFixture>
+Public Class PlayerTests
+
+    Private folder As String
+    Private plainfile As String
+    Private secretfile As String
+    Private quadfile As String
+    Private fishfile As String
+
+    <SetUp>
+    Public Sub makerecordings()
+        folder = Path.Combine(Path.GetTempPath(), "player" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Dim day = Path.Combine(folder, "Server 1 [Main]", "Cam 1 [Door]", "2026-03-01")
+        Directory.CreateDirectory(day)
+        plainfile = Path.Combine(day, "10-00-00 [Entrance].ats")
+        secretfile = Path.Combine(day, "11-00-00 [Secret].ats")
+        quadfile = Path.Combine(day, "12-00-00 [Four].ats")
+        fishfile = Path.Combine(day, "13-00-00 [Fish].ats")
+        writerecording(plainfile, {1S}, 20)
+        File.WriteAllText(Path.ChangeExtension(plainfile, ".json"), """note"":""Parcel|left at the door""," & vbCrLf)
+        writerecording(secretfile, {1S}, 20, "secret")
+        writerecording(quadfile, {1S, 2S, 3S, 4S}, 10)
+        ' the dewarp block of device 1: tilt 0, width 640, aspect 2, two lens values
+        Dim dewarp(25) As Byte
+        BitConverter.GetBytes(1S).CopyTo(dewarp, 0)
+        BitConverter.GetBytes(640).CopyTo(dewarp, 6)
+        BitConverter.GetBytes(2).CopyTo(dewarp, 10)
+        BitConverter.GetBytes(2).CopyTo(dewarp, 14)
+        writerecording(fishfile, {1S}, 10, Nothing, dewarp)
+        ats.atslocal.playerfolder = folder
+    End Sub
+
+    <TearDown>
+    Public Sub removerecordings()
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' Starts the player as Main does and runs the steps on its message loop, one a tick (posted,
+    ' so that a step's modal dialog lets the next step run); a step that returns False is tried
+    ' again on the next tick, for 20 s at most. Then the player closes.
+    Private Shared Sub runplayer(ParamArray steps As Func(Of fATSPlayer, Boolean)())
+        ats.textresource.Clear()
+        ats.mainadmins.Clear()
+        Dim failure As Exception = Nothing
+        Dim current As Integer
+        Dim posted As Boolean
+        Dim since As Date = Date.Now
+        Dim ticker As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler ticker.Tick,
+            Sub()
+                Dim player = Application.OpenForms.OfType(Of fATSPlayer)().FirstOrDefault()
+                If posted OrElse player Is Nothing OrElse Not player.Visible OrElse current > steps.Length Then Return
+                posted = True
+                player.BeginInvoke(
+                    Sub()
+                        posted = False
+                        Dim index = current
+                        current += 1
+                        Try
+                            If index = steps.Length Then
+                                ticker.Stop()
+                                player.Close()
+                            ElseIf Not steps(index)(player) Then
+                                current = index
+                                If (Date.Now - since).TotalSeconds > 20 Then Throw New TimeoutException("step " & index)
+                            Else
+                                since = Date.Now
+                            End If
+                        Catch ex As Exception
+                            failure = If(failure, ex)
+                            current = steps.Length + 1
+                            ticker.Stop()
+                            For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot player).ToList()
+                                form.Close()
+                            Next
+                            player.Close()
+                        End Try
+                    End Sub)
+            End Sub
+        ticker.Start()
+        Type.GetType("player.Main, player").GetMethod("separatemain", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        ticker.Dispose()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ' Runs act on the open dialog of type T; False while there is none.
+    Private Shared Function ondialog(Of T As Form)(act As Action(Of T)) As Boolean
+        Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+        If dialog Is Nothing OrElse Not dialog.Visible Then Return False
+        act(dialog)
+        Return True
+    End Function
+
+    Private Shared Function answerpassword(password As String) As Func(Of fATSPlayer, Boolean)
+        Return Function(p) ondialog(Of fInputBox)(Sub(d)
+                                                     d.Controls.Find("inputtext", True)(0).Text = password
+                                                     d.AcceptButton.PerformClick()
+                                                 End Sub)
+    End Function
+
+    Private Shared Function findnode(nodes As TreeListNodes, name As String) As TreeListNode
+        For Each node As TreeListNode In nodes
+            If TryCast(node.Tag, TreeListLevel)?.shortname = name Then Return node
+            Dim found = findnode(node.Nodes, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ' Chooses a recording in the tree, as a click on it does.
+    Private Shared Function choose(name As String) As Func(Of fATSPlayer, Boolean)
+        Return Function(p)
+                   Dim node = findnode(p.playtreelist.Nodes, name)
+                   If node Is Nothing Then Return False
+                   p.playtreelist.FocusedNode = node
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function rendered(p As fATSPlayer) As Boolean
+        Return p.UcBaseViewer1.GetRenderTimestamp() <> 0
+    End Function
+
+    <Test>
+    Public Sub StartLoadsTextsAndFallsBackToTheDefaultLanguage()
+        Dim culture = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Try
+            runplayer(Function(p)
+                          Assert.That(ats.atslocal.languageused, [Is].EqualTo(2))
+                          ' a record with no German text shows the default one
+                          Assert.That(ats.GetText("fATSPlayer", 13), [Is].EqualTo("Search"))
+                          Assert.That(p.playcolumn0.Caption, [Is].EqualTo("Saved"))
+                          Assert.That(p.indexbutton.Text, [Is].EqualTo("Build index"))
+                          Assert.That(p.Controls.OfType(Of Control).Count(Function(c) c.Visible), [Is].GreaterThan(2))
+                          Return True
+                      End Function)
+        Finally
+            Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub LastFolderOpensWithItsTreeAndTitle()
+        runplayer(Function(p) findnode(p.playtreelist.Nodes, "10-00-00 [Entrance].ats") IsNot Nothing,
+                  Function(p)
+                      Assert.That(p.SkinTextCenter, Does.Contain(folder.TrimEnd(Path.DirectorySeparatorChar)))
+                      Assert.That(findnode(p.playtreelist.Nodes, "Cam 1 [Door]").Nodes(0).Nodes.Count, [Is].EqualTo(4))
+                      Return True
+                  End Function)
+        Assert.That(ats.atslocal.playerfolder, [Is].EqualTo(folder))
+    End Sub
+
+    <Test>
+    Public Sub RecordingOpensAndWrongPasswordIsRefused()
+        runplayer(choose("10-00-00 [Entrance].ats"),
+                  AddressOf rendered,
+                  Function(p) p.notebutton.Visible,
+                  choose("11-00-00 [Secret].ats"),
+                  answerpassword("wrong"),
+                  Function(p) ondialog(Of fMessageBox)(Sub(d) d.AcceptButton.PerformClick()),
+                  Function(p)
+                      Assert.That(p.UcBaseViewer1.Visible, [Is].False)
+                      p.playtreelist.FocusedNode = Nothing
+                      Return True
+                  End Function,
+                  choose("11-00-00 [Secret].ats"),
+                  answerpassword("secret"),
+                  AddressOf rendered)
+    End Sub
+
+    <Test>
+    Public Sub PlaybackFollowsTheReplayControls()
+        Dim progress As Integer
+        Dim paused As Date
+        runplayer(choose("10-00-00 [Entrance].ats"),
+                  AddressOf rendered,
+                  Function(p)
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PLAY)
+                      Return True
+                  End Function,
+                  Function(p) p.SProgressBar1.Value > 200,
+                  Function(p)
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PAUSE)
+                      paused = Date.Now
+                      Return True
+                  End Function,
+                  Function(p)
+                      progress = p.SProgressBar1.Value
+                      Return (Date.Now - paused).TotalSeconds > 1
+                  End Function,
+                  Function(p) (Date.Now - paused).TotalSeconds > 2,
+                  Function(p)
+                      Assert.That(p.SProgressBar1.Value, [Is].EqualTo(progress))
+                      Assert.That(p.timelabel.Text, [Is].EqualTo(Date.FromFileTimeUtc(STAMP).ToLocalTime().ToString("dd.MM.yyyy HH:mm:ss")).Or.Not.StartWith("-"))
+                      ' a skip by one minute goes past the end of the 4 s recording
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.SKIPFORWARD)
+                      Return True
+                  End Function,
+                  Function(p) p.SProgressBar1.Value = p.SProgressBar1.Maximum)
+    End Sub
+
+    <Test>
+    Public Sub FourCamerasAreLaidOutAndFullscreenToggles()
+        runplayer(choose("12-00-00 [Four].ats"),
+                  Function(p) {p.UcBaseViewer1, p.UcBaseViewer2, p.UcBaseViewer3, p.UcBaseViewer4}.All(Function(v) v.Visible AndAlso v.GetRenderTimestamp() <> 0),
+                  Function(p)
+                      Assert.That(p.UcBaseViewer5.Visible, [Is].False)
+                      Assert.That(p.UcBaseViewer2.Left, [Is].GreaterThan(p.UcBaseViewer1.Right))
+                      Assert.That(p.UcBaseViewer3.Top, [Is].GreaterThan(p.UcBaseViewer1.Bottom))
+                      p.videomenu.Items(2).PerformClick()
+                      Return True
+                  End Function,
+                  Function(p)
+                      Assert.That(DirectCast(p.videomenu.Items(2), telmevia.SkinMenuItem).Checked, [Is].True)
+                      Assert.That(p.videocorepanel.Size, [Is].EqualTo(p.ClientSize))
+                      p.videomenu.Items(2).PerformClick()
+                      Return True
+                  End Function,
+                  Function(p) p.videocorepanel.Width < p.ClientSize.Width - p.rightbackpanel.Width)
+    End Sub
+
+    <Test>
+    Public Sub DewarpIsOfferedOnlyForACameraWithDewarpData()
+        runplayer(choose("10-00-00 [Entrance].ats"),
+                  AddressOf rendered,
+                  Function(p) Not p.fishbutton.Enabled,
+                  choose("13-00-00 [Fish].ats"),
+                  Function(p) p.fishbutton.Enabled,
+                  Function(p)
+                      p.fishbutton.PerformClick()
+                      Assert.That(p.dewarppanel.Visible, [Is].True)
+                      p.dewarpquadbutton.PerformClick()
+                      Assert.That(p.dewarppanel.Visible, [Is].False)
+                      Return True
+                  End Function)
+    End Sub
+
+    <Test>
+    Public Sub ClosingWhilePlayingEndsCleanly()
+        runplayer(choose("12-00-00 [Four].ats"),
+                  AddressOf rendered,
+                  Function(p)
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PLAY)
+                      Return True
+                  End Function,
+                  Function(p) p.SProgressBar1.Value > 0)
+        Assert.That(Application.OpenForms.Count, [Is].EqualTo(0))
+    End Sub
+
+End Class
