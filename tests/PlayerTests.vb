@@ -259,4 +259,55 @@ Public Class PlayerTests
         Assert.That(Application.OpenForms.Count, [Is].EqualTo(0))
     End Sub
 
+    <Test>
+    Public Sub IndexListsTheFolderAndFollowsItsChanges()
+        Dim copy = Path.Combine(Path.GetDirectoryName(plainfile), "14-00-00 [Copy].ats")
+        Dim rows = Function(p As fATSPlayer) DirectCast(p.playgridcontrol.DataSource, DataTable).Rows.Count
+        runplayer(Function(p) findnode(p.playtreelist.Nodes, "10-00-00 [Entrance].ats") IsNot Nothing,
+                  Function(p)
+                      p.listbutton.PerformClick()
+                      Assert.That(p.playgridcontrol.Visible, [Is].True)
+                      Assert.That(p.indexpanel.Visible, [Is].True)
+                      p.indexbutton.PerformClick()
+                      Assert.That(File.Exists(folder + "ats-index.db"), [Is].True)
+                      Return True
+                  End Function,
+                  Function(p) rows(p) = 4,
+                  Function(p)
+                      ' a recording copied into the folder appears by itself
+                      File.Copy(plainfile, copy)
+                      Return True
+                  End Function,
+                  Function(p) rows(p) = 5 AndAlso findnode(p.playtreelist.Nodes, "14-00-00 [Copy].ats") IsNot Nothing,
+                  Function(p)
+                      p.playgrid.SelectRow(p.playgrid.LocateByValue("name", "Copy"))
+                      Return True
+                  End Function,
+                  Function(p)
+                      p.deletebutton.PerformClick()
+                      Return True
+                  End Function,
+                  Function(p) ondialog(Of fMessageBox)(Sub(d) d.Controls.OfType(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)().Concat({c})) _
+                                                           .OfType(Of IButtonControl)().First(Function(b) b.DialogResult = DialogResult.Yes).PerformClick()),
+                  Function(p) Not File.Exists(copy) AndAlso rows(p) = 4 AndAlso findnode(p.playtreelist.Nodes, "14-00-00 [Copy].ats") Is Nothing)
+    End Sub
+
+    <Test>
+    Public Sub SidePanelAndVolumePopupShowAndHide()
+        runplayer(Function(p)
+                      Dim width = p.videocorepanel.Width
+                      p.hidesidebutton.PerformClick()
+                      Assert.That(p.rightbackpanel.Visible, [Is].False)
+                      Assert.That(p.videocorepanel.Width, [Is].GreaterThan(width))
+                      p.showsidebutton.PerformClick()
+                      Assert.That(p.rightbackpanel.Visible, [Is].True)
+                      Assert.That(p.videocorepanel.Width, [Is].EqualTo(width))
+                      p.volumebutton.PerformClick()
+                      Assert.That(p.volumepanel.Visible, [Is].True)
+                      Cursor.Position = Point.Empty
+                      Return True
+                  End Function,
+                  Function(p) Not p.volumepanel.Visible)
+    End Sub
+
 End Class

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Threading.Tasks
+Imports System.Threading
 Imports melnevel
 Imports atscommon
 Imports atsobservercommon
@@ -23,6 +23,7 @@ Public Class fAVIExport
     Private exportflag As Boolean
     Private cancelflag As Boolean
     Private exportfolder As String
+    Private segmentthread As Thread
     Private WithEvents aviexporter As cAviDATExporter
 
     Public Sub New()
@@ -82,7 +83,7 @@ Public Class fAVIExport
         End Using
     End Sub
 
-    Private Async Sub exportbutton_Click(sender As Object, e As EventArgs) Handles exportbutton.Click
+    Private Sub exportbutton_Click(sender As Object, e As EventArgs) Handles exportbutton.Click
         If Skin.mastercloseflag Then Return
 
         Dim firsttimestamp, lasttimestamp As Long
@@ -104,12 +105,16 @@ Public Class fAVIExport
         exportfolder = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Dim segment = Path.Combine(exportfolder, "segment")
         Dim includeaudio = audiocombo.SelectedIndex
-        Dim firstaudioindex As Integer = -1
-        Dim count = Await Task.Run(Function() writesegment(segment, firstposition, lasttimestamp, includeaudio > 0, firstaudioindex))
-        If cancelflag Then
-            exportresulthandler(-1)
-            Return
-        End If
+        segmentthread = New Thread(Sub()
+                                       Dim firstaudioindex As Integer = -1
+                                       Dim count = writesegment(segment, firstposition, lasttimestamp, includeaudio > 0, firstaudioindex)
+                                       BeginInvoke(Sub() startexport(segment, count, firstaudioindex, includeaudio))
+                                   End Sub)
+        segmentthread.Start()
+    End Sub
+
+    Private Sub startexport(segment As String, count As Integer, firstaudioindex As Integer, includeaudio As Integer)
+        If cancelflag Then Return
 
         aviexporter = New cAviDATExporter
         If count > 0 AndAlso aviexporter.PreloadExport(segment, 0, firstaudioindex, count - 1) = 0 Then
@@ -220,7 +225,8 @@ Public Class fAVIExport
 
         ' a segment being written stops at cancelflag; the export may have ended while the question was open
         cancelflag = True
-        If aviexporter IsNot Nothing Then exportresulthandler(-1)
+        segmentthread.Join()
+        If exportflag Then exportresulthandler(-1)
     End Sub
 
 End Class

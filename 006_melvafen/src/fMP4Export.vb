@@ -68,7 +68,7 @@ Public Class fMP4Export
         Dim timestamp As Long
         Dim videoposition = getkeyposition(replayengine, deviceindex, frombar.Value / frombar.Maximum, timestamp)
         If videoposition < 0 Then
-            MessageBox(Me, GetText(Name, 12), MsgBoxStyle.Critical, msgboxtitle)
+            MessageBox(Me, GetText(Name, 11), MsgBoxStyle.Critical, msgboxtitle)
             Return
         End If
         If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Return

@@ -135,22 +135,22 @@ Partial Public Class fReplay2
             End If
         Next
         Dim exportalarms() As GridData.ALARMEXRow = exportalarmtable.Select
-        Dim exportrecords As New List(Of AlarmLogAlarm)
+        Dim exportrecords As New List(Of cAlarmLogCAlarm)
         ' An empty selection gives UBound -1, so the loop does not run and an empty alarm list is
         ' written.
         For count As Integer = 0 To UBound(exportalarms)
-            Dim exportalarm As New AlarmLogAlarm
+            Dim exportalarm As New cAlarmLogCAlarm
             exportalarm.time = exportalarms(count).timevalue
             exportalarm.device = exportalarms(count).device
             exportalarm.source = exportalarms(count).source
             exportalarm.data = exportalarms(count).data
             If exportalarms(count).solutionlong <> "" Then
-                Dim alarmcomment As New List(Of AlarmLogAlarmComment)
+                Dim alarmcomment As New List(Of cAlarmLogCAlarmCComment)
                 ' Comments are stored in solutionlong separated by the "<ateascomment>" token.
                 ' Each one is "filetime|userid|userinternalid|text", and empty pieces are dropped.
                 Dim commentsequences() As String = exportalarms(count).solutionlong.Split(New String() {"<ateascomment>"}, StringSplitOptions.RemoveEmptyEntries)
                 For comments As Integer = 0 To commentsequences.Length - 1
-                    Dim exportcomment As New AlarmLogAlarmComment
+                    Dim exportcomment As New cAlarmLogCAlarmCComment
                     ' The split stops at 4 parts so any "|" inside the comment text stays in the
                     ' text.
                     Dim commentparts() As String = commentsequences(comments).Split(New Char() {"|"c}, 4)
@@ -167,12 +167,12 @@ Partial Public Class fReplay2
                     exportcomment.text = commenttext
                     alarmcomment.Add(exportcomment)
                 Next
-                exportalarm.comment = alarmcomment.ToArray
+                exportalarm.cComment = alarmcomment.ToArray
             End If
             exportrecords.Add(exportalarm)
         Next
-        Dim exportempty As New AlarmLog
-        exportempty.Alarm = exportrecords.ToArray
+        Dim exportempty As New cAlarmLog
+        exportempty.cAlarm = exportrecords.ToArray
 
         'serialize
         Dim filewriter As StreamWriter
@@ -183,7 +183,7 @@ Partial Public Class fReplay2
             filewriter = Nothing
             errorflag = True
         End Try
-        Dim serializer As New Xml.Serialization.XmlSerializer(GetType(AlarmLog))
+        Dim serializer As New Xml.Serialization.XmlSerializer(GetType(cAlarmLog))
         If errorflag = False Then
             Try
                 serializer.Serialize(filewriter, exportempty)

@@ -13,7 +13,7 @@ namespace telmevia
     public class fSkin : Form
     {
         public enum FormStyle { NONE, SingleThin, Sizable, Full, ActiveInvisible, Capture, Fullscreen }
-        public enum FormStates { None, Loading, Loaded, Closed }
+        public enum FormStates { Closed, Loading, Loaded }
 
         public delegate void ShownEventHandler(fSkin sender);
         /// <summary>

@@ -4,7 +4,8 @@
  *  - Kernel32 folder change notification (FindFirstChangeNotificationA, FindNextChangeNotification,
  *    FindCloseChangeNotification, WaitForSingleObject) over inotify;
  *  - the VfW AVIFile calls and winmm's mmioStringToFOURCC, writing a RIFF AVI file with
- *    uncompressed frames (no VfW compressor is to be had here) and a PCM audio stream.
+ *    uncompressed frames (no VfW compressor is to be had here) and a PCM audio stream;
+ *  - uxtheme's SetWindowTheme, which has no theme to change under X11.
  */
 #include <stdint.h>
 #include <stdio.h>
@@ -76,6 +77,12 @@ uint32_t WaitForSingleObject(void *handle, uint32_t milliseconds)
     struct pollfd p = { w->fd, POLLIN, 0 };
     int r = poll(&p, 1, milliseconds == 0xFFFFFFFFu ? -1 : (int)milliseconds);
     return r > 0 ? 0 : 0x102;
+}
+
+int SetWindowTheme(void *window, const uint16_t *subappname, const uint16_t *subidlist)
+{
+    (void)window; (void)subappname; (void)subidlist;
+    return 0;
 }
 
 /* ---- AVI file writer ---- */
