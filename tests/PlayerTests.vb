@@ -310,4 +310,64 @@ Public Class PlayerTests
                   Function(p) Not p.volumepanel.Visible)
     End Sub
 
+    Private Shared Function okmessage(Optional contains As String = "") As Func(Of fATSPlayer, Boolean)
+        Return Function(p) ondialog(Of fMessageBox)(Sub(d)
+                                                       Assert.That(d.Controls.Find("messagelabel", True)(0).Text, Does.Contain(contains))
+                                                       d.AcceptButton.PerformClick()
+                                                   End Sub)
+    End Function
+
+    <Test>
+    Public Sub SnapshotShowsTheSelectedCamerasFrame()
+        runplayer(choose("10-00-00 [Entrance].ats"),
+                  AddressOf rendered,
+                  Function(p)
+                      p.shotbutton.PerformClick()
+                      Return True
+                  End Function,
+                  Function(p) ondialog(Of fShot)(Sub(d)
+                                                    Assert.That(d.PictureBox1.Image.Size, [Is].EqualTo(New Size(64, 48)))
+                                                    d.Close()
+                                                End Sub))
+    End Sub
+
+    <Test>
+    Public Sub NewPasswordReopensTheRecordingAndTheOldOneNoLongerOpensIt()
+        runplayer(choose("11-00-00 [Secret].ats"),
+                  answerpassword("secret"),
+                  AddressOf rendered,
+                  Function(p)
+                      p.propertiesbutton.PerformClick()
+                      Return True
+                  End Function,
+                  Function(p) ondialog(Of fProperties)(Sub(d) d.passwordbutton.PerformClick()),
+                  answerpassword("changed"),
+                  AddressOf rendered,
+                  choose("10-00-00 [Entrance].ats"),
+                  choose("11-00-00 [Secret].ats"),
+                  answerpassword("secret"),
+                  okmessage("wrong"),
+                  Function(p)
+                      p.playtreelist.FocusedNode = Nothing
+                      Return True
+                  End Function,
+                  choose("11-00-00 [Secret].ats"),
+                  answerpassword("changed"),
+                  AddressOf rendered)
+    End Sub
+
+    <Test>
+    Public Sub NoteOfTheRecordingIsShown()
+        runplayer(choose("10-00-00 [Entrance].ats"),
+                  Function(p) p.notebutton.Visible,
+                  Function(p)
+                      p.notebutton.PerformClick()
+                      Return True
+                  End Function,
+                  Function(p) ondialog(Of fNote)(Sub(d)
+                                                    Assert.That(d.notebox.Text, [Is].EqualTo("Parcel" & vbCrLf & "left at the door"))
+                                                    d.Close()
+                                                End Sub))
+    End Sub
+
 End Class

@@ -487,8 +487,8 @@ namespace melnevel
 				return -1;
 			preloadflag = false;
 
-			// Special corection
-			if (fcchandler == 1145656920u && firstformat == PixelFormat.Format24bppRgb)
+			// Special corection; the masks' pixelate and blur need 32 bpp as well
+			if ((fcchandler == 1145656920u || maskstore != null) && firstformat == PixelFormat.Format24bppRgb)
 			{
 				firstformat = PixelFormat.Format32bppRgb;
 				firstbitsperpixel = 32;

@@ -259,6 +259,9 @@ Partial Public Class fATSPlayer
         Next
     End Sub
     Private Sub fATSPlayer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' an export dialog asks before its export is cancelled (Mono closes owned forms only after)
+        If exportavirunning AndAlso Not e.Cancel Then exportavidialog.Close()
+        If exportmp4running AndAlso Not e.Cancel Then exportmp4dialog.Close()
 
         ' Closing is refused only while an export runs and its dialog cancelled the close; an
         ' application-wide close overrides this.

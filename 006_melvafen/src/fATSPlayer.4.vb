@@ -141,6 +141,9 @@ Partial Public Class fATSPlayer
         replayengine.SeekProgress(0)
     End Sub
     Private Sub closereplay()
+        ' an export dialog belongs to the recording it was opened on
+        exportavidialog?.Close()
+        exportmp4dialog?.Close()
         replayengine.Pause()
         replayengine.Reset()
         For i As Integer = 0 To MAXVIDEOVIEWERS - 1
@@ -414,7 +417,7 @@ Partial Public Class fATSPlayer
             If File.Exists(current + INDEXFILE) Then
                 Return current
             End If
-            Dim parent As DirectoryInfo = Directory.GetParent(current.TrimEnd(Path.DirectorySeparatorChar))
+            Dim parent As DirectoryInfo = If(current.TrimEnd(Path.DirectorySeparatorChar) = "", Nothing, Directory.GetParent(current.TrimEnd(Path.DirectorySeparatorChar)))
             If parent Is Nothing Then
                 Exit For
             End If

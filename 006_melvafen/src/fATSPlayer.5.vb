@@ -407,4 +407,43 @@ Partial Public Class fATSPlayer
         indexrunhandle.Set()
     End Sub
 
+
+    ' export of the open recording, to AVI or MP4, one dialog of each at a time
+    Private Sub exportbutton_Click(sender As Object, e As EventArgs) Handles exportbutton.Click
+        If mediastatus = 0 Then
+            Return
+        End If
+        Dim menu As New ContextMenuStrip With {.Renderer = New SkinMenuRenderer()}
+        menu.Items.Add(New SkinMenuItem(ats.GetText("fExport", 1), 0, False))
+        menu.Items.Add(New SkinMenuItem(ats.GetText("fMP4Export", 1), 1, False))
+        AddHandler menu.Items(0).Click, Sub() openexportdialog(False)
+        AddHandler menu.Items(1).Click, Sub() openexportdialog(True)
+        menu.Show(exportbutton, Point.Empty, ToolStripDropDownDirection.AboveRight)
+    End Sub
+    Private Sub openexportdialog(mp4 As Boolean)
+        If mp4 AndAlso exportmp4running Then
+            exportmp4dialog.Activate()
+        ElseIf mp4 Then
+            exportmp4dialog = New fMP4Export
+            exportmp4dialog.Setup(replayengine, mediafile, currentkeys)
+            exportmp4running = True
+            exportmp4dialog.Show(Me)
+        ElseIf exportavirunning Then
+            exportavidialog.Activate()
+        Else
+            exportavidialog = New fAVIExport
+            exportavidialog.Setup(replayengine, mediafile, currentkeys)
+            exportavirunning = True
+            exportavidialog.Show(Me)
+        End If
+    End Sub
+    Private Sub exportavidialog_FormClosed(sender As Object, e As FormClosedEventArgs) Handles exportavidialog.FormClosed
+        exportavirunning = False
+        exportavidialog = Nothing
+    End Sub
+    Private Sub exportmp4dialog_FormClosed(sender As Object, e As FormClosedEventArgs) Handles exportmp4dialog.FormClosed
+        exportmp4running = False
+        exportmp4dialog = Nothing
+    End Sub
+
 End Class

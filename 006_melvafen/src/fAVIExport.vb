@@ -161,7 +161,7 @@ Public Class fAVIExport
                     count += 1
                 Loop
             End Using
-        Catch ex As IOException
+        Catch ex As Exception
             count = 0
         End Try
         writer.CloseFile()
@@ -193,7 +193,7 @@ Public Class fAVIExport
         aviexporter = Nothing
         Try
             If Directory.Exists(exportfolder) Then Directory.Delete(exportfolder, True)
-        Catch ex As IOException
+        Catch ex As Exception
         End Try
 
         optionpanel.Enabled = True

@@ -111,7 +111,7 @@ Public Structure IntColor
 End Structure
 
 ''' <summary>A privacy mask rectangle from timestamp on; the points of a list sort by time.</summary>
-Public Class MaskPoint
+Public Structure MaskPoint
     Implements IComparable(Of MaskPoint)
 
     Public mask As Rectangle
@@ -120,7 +120,7 @@ Public Class MaskPoint
     Public Function CompareTo(other As MaskPoint) As Integer Implements IComparable(Of MaskPoint).CompareTo
         Return timestamp.CompareTo(other.timestamp)
     End Function
-End Class
+End Structure
 
 ''' <summary>
 ''' The dewarp settings of a device's lens, as a recording's dewarp block holds them per device:
