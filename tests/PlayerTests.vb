@@ -81,10 +81,8 @@ Public Class PlayerTests
                             failure = If(failure, ex)
                             current = steps.Length + 1
                             ticker.Stop()
-                            For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot player).ToList()
-                                form.Close()
-                            Next
-                            player.Close()
+                            ' the message loop of Main ends whatever the dialogs do
+                            Application.ExitThread()
                         End Try
                     End Sub)
             End Sub
