@@ -135,6 +135,7 @@ Module Main
       parseresfile("LiveViewer", My.Resources.res_LiveViewer)
       parseresfile("fTransaction", My.Resources.res_fTransaction)
       parseresfile("fPrint", My.Resources.res_fPrint)
+      parseresfile("fMask", My.Resources.res_fMask)
 
       '' compute monitor dpi factors from a generic form
       Dim ctmpform As New fTest ' tempform

@@ -75,6 +75,12 @@ Namespace My.Resources
             End Get
         End Property
         
+        Friend ReadOnly Property res_fMask() As String
+            Get
+                Return ResourceManager.GetString("res_fMask", resourceCulture)
+            End Get
+        End Property
+        
         Friend ReadOnly Property res_fATSPlayer() As String
             Get
                 Return ResourceManager.GetString("res_fATSPlayer", resourceCulture)
