@@ -1,6 +1,7 @@
-Imports System.Globalization
+﻿Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 Imports System.Windows.Forms
 Imports NUnit.Framework
@@ -81,6 +82,10 @@ Public Class PlayerTests
                             failure = If(failure, ex)
                             current = steps.Length + 1
                             ticker.Stop()
+                            ' a dialog left open would keep its modal loop running
+                            For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                form.Close()
+                            Next
                             ' the message loop of Main ends whatever the dialogs do
                             Application.ExitThread()
                         End Try
@@ -352,6 +357,72 @@ Public Class PlayerTests
                   choose("11-00-00 [Secret].ats"),
                   answerpassword("changed"),
                   AddressOf rendered)
+    End Sub
+
+    ' A self-signed certificate with its private key, put into the current user's store as
+    ' certmgr puts a PKCS#12 file there; removed again by the caller.
+    Private Function makesigner() As X509Certificate2
+        Dim pfx = Path.Combine(folder, "signer.pfx")
+        For Each command As String In {"openssl req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=Test\ Signer -keyout signer.key -out signer.crt",
+                             "openssl pkcs12 -export -in signer.crt -inkey signer.key -out signer.pfx -passout pass:test -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1",
+                             "certmgr -add -c -p test My signer.pfx"}
+            Using run = Process.Start(New ProcessStartInfo("bash", "-c """ & command & " >/dev/null 2>&1""") With {.WorkingDirectory = folder, .UseShellExecute = False})
+                run.WaitForExit()
+                Assert.That(run.ExitCode, [Is].EqualTo(0), command)
+            End Using
+        Next
+        Return New X509Certificate2(pfx, "test")
+    End Function
+
+    Private Shared Function signcolor(p As fATSPlayer) As Color
+        Return DirectCast(p.signbutton.Image, Bitmap).GetPixel(8, 8)
+    End Function
+
+    <Test>
+    Public Sub SignedRecordingIsValidAndShowsTheErrorOnceChanged()
+        Dim signer = makesigner()
+        Dim unsigned As Color
+        Try
+            runplayer(choose("10-00-00 [Entrance].ats"),
+                      AddressOf rendered,
+                      Function(p)
+                          unsigned = signcolor(p)
+                          p.signbutton.PerformClick()
+                          Return True
+                      End Function,
+                      Function(p) ondialog(Of fSign)(Sub(d)
+                                                        ' the combo lists the store's certificates in the store's order
+                                                        Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
+                                                        store.Open(OpenFlags.ReadOnly)
+                                                        d.SComboBox1.SelectedIndex = store.Certificates.Cast(Of X509Certificate2).ToList().FindIndex(Function(c) c.Thumbprint = signer.Thumbprint)
+                                                        store.Close()
+                                                        d.SButton2.PerformClick()
+                                                    End Sub),
+                      okmessage("signed"),
+                      AddressOf rendered,
+                      Function(p)
+                          ' valid, by a certificate this computer does not trust
+                          Assert.That(signcolor(p).ToArgb(), [Is].Not.EqualTo(unsigned.ToArgb()).And.Not.EqualTo(Color.FromArgb(224, 60, 60).ToArgb()))
+                          Return True
+                      End Function,
+                      choose("11-00-00 [Secret].ats"),
+                      Function(p) ondialog(Of fInputBox)(Sub(d)
+                                                            ' the signed recording is closed now: one byte of it changes
+                                                            Using stream As New FileStream(plainfile, FileMode.Open)
+                                                                stream.Position = stream.Length \ 2
+                                                                stream.WriteByte(CByte(stream.ReadByte() Xor 1))
+                                                            End Using
+                                                            d.CancelButton.PerformClick()
+                                                        End Sub),
+                      choose("10-00-00 [Entrance].ats"),
+                      okmessage("signature"),
+                      Function(p) signcolor(p).ToArgb() = Color.FromArgb(224, 60, 60).ToArgb())
+        Finally
+            Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
+            store.Open(OpenFlags.ReadWrite)
+            store.Remove(signer)
+            store.Close()
+        End Try
     End Sub
 
     <Test>

@@ -102,7 +102,8 @@ Public Class fATSExport
         End Try
         ' The combo items are added in this collection's order, so a combo index selects the
         ' matching certificate. If the store failed to open, the combo stays empty.
-        Me.certificates = Me.store.Certificates
+        ' a copy, as Mono clears the store's own collection when the store is closed
+        Me.certificates = New X509Certificate2Collection(Me.store.Certificates)
 
 
         For i As Integer = 0 To Me.certificates.Count - 1

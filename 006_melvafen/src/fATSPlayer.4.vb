@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Threading
 Imports System.Security.Cryptography.Pkcs
 Imports atscommon
@@ -202,7 +202,12 @@ Partial Public Class fATSPlayer
             Dim cms As New SignedCms()
             cms.Decode(mediafileheader.signaturedata)
             cms.CheckSignature(True)
-            If Not cms.ContentInfo.Content.SequenceEqual(replayengine.GetFileHash(mediafile, Nothing)) Then
+            ' hashed as ATSWriter.Sign hashes it; the engine's GetFileHash would close its replay stream
+            Dim hash As Byte()
+            Using source As New FileStream(mediafile, FileMode.Open, FileAccess.Read, FileShare.Read)
+                hash = HashHelper.HashStream(source, Nothing, New Security.Cryptography.SHA1CryptoServiceProvider, 16, mediafileheader.signatureoffset - 16, Nothing)
+            End Using
+            If hash Is Nothing OrElse Not cms.ContentInfo.Content.SequenceEqual(hash) Then
                 Throw New Security.Cryptography.CryptographicException()
             End If
             mediasigners = cms.SignerInfos

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports atscommon
 Imports atscommon.GridData
 Imports pritelio
@@ -248,6 +248,7 @@ Partial Public Class fATSPlayer
         For i As Integer = 0 To MAXVIDEOVIEWERS - 1
             videoviewers(i).SetVideoOption(BaseViewer.VIDEOOPTIONS.VIDEOUPSAMPLE, videoallowupsampling)
             videoviewers(i).SetVideoOption(BaseViewer.VIDEOOPTIONS.VIDEOASPECTRATIO, videomaintainratio)
+            videoviewers(i).ApplyVideoOptions()
         Next
     End Sub
 

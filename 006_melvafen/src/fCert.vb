@@ -52,10 +52,10 @@ Public Class fCert
         ' shown.
         If SListBox2.SelectedIndex > -1 Then
             If CStr(SListBox2.SelectedItem) <> "No certificate." Then
-                Security.Cryptography.X509Certificates.X509Certificate2UI.DisplayCertificate(mediasigners(SListBox2.SelectedIndex).Certificate, Me.Handle)
+                X509Certificate2UI.DisplayCertificate(mediasigners(SListBox2.SelectedIndex).Certificate, Me.Handle)
             End If
         Else
-            Security.Cryptography.X509Certificates.X509Certificate2UI.DisplayCertificate(mediacerts(SListBox1.SelectedIndex), Me.Handle)
+            X509Certificate2UI.DisplayCertificate(mediacerts(SListBox1.SelectedIndex), Me.Handle)
         End If
 
     End Sub

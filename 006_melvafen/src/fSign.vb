@@ -56,7 +56,8 @@ Public Class fSign
             Return
         End Try
 
-        certificates = xstore.Certificates
+        ' a copy, as Mono clears the store's own collection when the store is closed
+        certificates = New X509Certificate2Collection(xstore.Certificates)
 
         ' Combo item i matches certificates(i), so lookups by SelectedIndex depend on keeping this
         ' order.
