@@ -222,6 +222,11 @@ Public Class PlayerTests
                       Assert.That(p.UcBaseViewer5.Visible, [Is].False)
                       Assert.That(p.UcBaseViewer2.Left, [Is].GreaterThan(p.UcBaseViewer1.Right))
                       Assert.That(p.UcBaseViewer3.Top, [Is].GreaterThan(p.UcBaseViewer1.Bottom))
+                      ' the 64x48 frames fill their viewers once upsampling is allowed
+                      Dim surface = p.UcBaseViewer1.Controls.OfType(Of pritelio.VideoDIBSurface)().First()
+                      Assert.That(surface.Width, [Is].EqualTo(64))
+                      p.videomenu.Items(0).PerformClick()
+                      Assert.That(surface.Width, [Is].GreaterThan(64))
                       p.videomenu.Items(2).PerformClick()
                       Return True
                   End Function,

@@ -277,7 +277,9 @@ Partial Public Class fATSPlayer
         control.Show()
         contextcontrol = control
         contextcounter = 0
-        contexttimer.Enabled = True
+        ' a full interval for this popup, also when the timer still runs for the last one
+        contexttimer.Stop()
+        contexttimer.Start()
     End Sub
     Private Sub contexttimer_Tick(sender As Object, e As EventArgs) Handles contexttimer.Tick
         If contextcontrol Is Nothing OrElse contextcontrol.ClientRectangle.Contains(contextcontrol.PointToClient(Cursor.Position)) Then

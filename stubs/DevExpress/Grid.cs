@@ -232,7 +232,8 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         public GridColumnCollection Columns { get; }
         public int ColumnPanelRowHeight { get; set; } = -1;
-        public int RowHeight { get; set; } = -1;
+        int rowheight = -1, defaultrowheight;
+        public int RowHeight { get { return rowheight; } set { rowheight = value; layout(); } }
         public DrawFocusRectStyle FocusRectStyle { get; set; } = DrawFocusRectStyle.CellFocus;
         public GridOptionsBehavior OptionsBehavior { get; } = new GridOptionsBehavior();
         public GridOptionsCustomization OptionsCustomization { get; } = new GridOptionsCustomization();
@@ -280,7 +281,8 @@ namespace DevExpress.XtraGrid.Views.Grid
             grid.DefaultCellStyle.ForeColor = s.Fore;
             grid.DefaultCellStyle.Font = Look.Font;
             if (ColumnPanelRowHeight > 0) grid.ColumnHeadersHeight = ColumnPanelRowHeight;
-            if (RowHeight > 0) grid.RowTemplate.Height = RowHeight;
+            if (defaultrowheight == 0) defaultrowheight = grid.RowTemplate.Height;
+            grid.RowTemplate.Height = RowHeight > 0 ? RowHeight : defaultrowheight;
             grid.RowCount = 0;
             grid.Columns.Clear();
             foreach (var c in Columns) c.shown = null;
