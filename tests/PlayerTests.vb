@@ -240,6 +240,18 @@ Public Class PlayerTests
     End Sub
 
     <Test>
+    Public Sub AutoButtonPlaysTheNextRecordingAtTheEnd()
+        runplayer(choose("12-00-00 [Four].ats"),
+                  AddressOf rendered,
+                  Function(p)
+                      p.autobutton.PerformClick()
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PLAY)
+                      Return True
+                  End Function,
+                  Function(p) p.fishbutton.Enabled AndAlso Not p.UcBaseViewer2.Visible)
+    End Sub
+
+    <Test>
     Public Sub DewarpIsOfferedOnlyForACameraWithDewarpData()
         runplayer(choose("10-00-00 [Entrance].ats"),
                   AddressOf rendered,
