@@ -1,4 +1,4 @@
-﻿Imports System.Globalization
+Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
 Imports System.Security.Cryptography.X509Certificates
@@ -427,7 +427,9 @@ Public Class PlayerTests
                                                             ' the signed recording is closed now: one byte of it changes
                                                             Using stream As New FileStream(plainfile, FileMode.Open)
                                                                 stream.Position = stream.Length \ 2
-                                                                stream.WriteByte(CByte(stream.ReadByte() Xor 1))
+                                                                Dim value = stream.ReadByte()
+                                                                stream.Position -= 1
+                                                                stream.WriteByte(CByte(value Xor 1))
                                                             End Using
                                                             d.CancelButton.PerformClick()
                                                         End Sub),

@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports atscommon
 Imports atscommon.GridData
 Imports pritelio
