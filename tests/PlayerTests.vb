@@ -458,4 +458,49 @@ Public Class PlayerTests
                                                 End Sub))
     End Sub
 
+    ' Lets the path go over the control, as Windows Forms raises it: DragEnter, then DragDrop
+    ' where the drop is taken. Returns the effect DragEnter chose.
+    Private Shared Function drop(target As Control, data As DataObject) As DragDropEffects
+        Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        GetType(Control).GetMethod("OnDragEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
+        If args.Effect <> DragDropEffects.None Then
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
+        End If
+        Return args.Effect
+    End Function
+
+    <Test>
+    Public Sub DroppedRecordingOrFolderOpens()
+        Dim other = Path.Combine(Path.GetTempPath(), "drop" & Guid.NewGuid().ToString("N"))
+        Dim day = Path.Combine(other, "Server 2 [Site B]", "Cam 1 [Yard]", "2026-03-02")
+        Directory.CreateDirectory(day)
+        Dim dropped = Path.Combine(day, "09-00-00 [Yard].ats")
+        writerecording(dropped, {1S}, 10, "secret")
+        Dim text = Path.Combine(other, "list.txt")
+        File.WriteAllText(text, "text")
+        Try
+            runplayer(Function(p) findnode(p.playtreelist.Nodes, "10-00-00 [Entrance].ats") IsNot Nothing,
+                      Function(p) drop(p.playtreelist, New DataObject(DataFormats.FileDrop, {dropped})) = DragDropEffects.Copy,
+                      answerpassword("secret"),
+                      AddressOf rendered,
+                      Function(p)
+                          Assert.That(p.SkinTextCenter, Does.Contain(other))
+                          Assert.That(findnode(p.playtreelist.Nodes, "09-00-00 [Yard].ats"), [Is].Not.Null)
+                          Assert.That(drop(p.activepanel, New DataObject(DataFormats.Text, dropped)), [Is].EqualTo(DragDropEffects.None))
+                          drop(p.activepanel, New DataObject(DataFormats.FileDrop, {text}))
+                          Return True
+                      End Function,
+                      Function(p)
+                          Assert.That(p.SkinTextCenter, Does.Contain(other))
+                          Assert.That(p.UcBaseViewer1.Visible, [Is].True)
+                          drop(p.playgridcontrol, New DataObject(DataFormats.FileDrop, {folder.TrimEnd(Path.DirectorySeparatorChar)}))
+                          Return True
+                      End Function,
+                      Function(p) findnode(p.playtreelist.Nodes, "10-00-00 [Entrance].ats") IsNot Nothing AndAlso
+                                  p.SkinTextCenter.Contains(folder.TrimEnd(Path.DirectorySeparatorChar)))
+        Finally
+            Directory.Delete(other, True)
+        End Try
+    End Sub
+
 End Class

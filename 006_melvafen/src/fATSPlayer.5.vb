@@ -449,4 +449,20 @@ Partial Public Class fATSPlayer
         exportmp4dialog = Nothing
     End Sub
 
+    ' a recording or a folder dropped on the tree, the open panel or the list opens
+    Private Sub playtreelist_DragEnter(sender As Object, e As DragEventArgs) Handles playtreelist.DragEnter, activepanel.DragEnter, playgridcontrol.DragEnter
+        e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.Copy, DragDropEffects.None)
+    End Sub
+    Private Sub playtreelist_DragDrop(sender As Object, e As DragEventArgs) Handles playtreelist.DragDrop, activepanel.DragDrop, playgridcontrol.DragDrop
+        Dim paths() As String = TryCast(e.Data.GetData(DataFormats.FileDrop), String())
+        If paths Is Nothing OrElse paths.Length = 0 Then
+            Return
+        End If
+        If Directory.Exists(paths(0)) Then
+            openfolder(paths(0))
+        ElseIf Path.GetExtension(paths(0)).ToLower = ".ats" Then
+            AutoPlay(paths(0))
+        End If
+    End Sub
+
 End Class

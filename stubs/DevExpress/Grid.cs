@@ -31,7 +31,12 @@ namespace DevExpress.XtraGrid
         {
             grid.Dock = DockStyle.Fill;
             Controls.Add(grid);
+            // the rows cover the control: a drop on them is the control's
+            grid.DragEnter += (s, e) => OnDragEnter(e);
+            grid.DragDrop += (s, e) => OnDragDrop(e);
         }
+
+        public override bool AllowDrop { get { return base.AllowDrop; } set { base.AllowDrop = grid.AllowDrop = value; } }
 
         public List<BaseView> ViewCollection { get; } = new List<BaseView>();
         public BaseView MainView { get { return mainview; } set { mainview = value; if (value != null) value.GridControl = this; } }
