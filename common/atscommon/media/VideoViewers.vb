@@ -5,14 +5,16 @@ Imports System.Runtime.InteropServices
 ''' What the video viewers share (they stand where the native nortevio video decoders were): the
 ''' last decoded frame, drawn into the host window from the video source to the destination
 ''' rectangle, and handed out as a DIB (BITMAPINFOHEADER and 32-bit pixels in unmanaged memory,
-''' valid until the next decode or Close). No dewarp renderer is at hand: the dewarp position is
-''' kept and frames are shown as decoded.
+''' valid until the next decode or Close). No dewarp renderer is at hand: while a composition is
+''' set up, the output image has the mode's size and holds the decoded frame in each of its views
+''' (quad: four, a ceiling panorama: two above each other, else one); the position is kept.
 ''' </summary>
 Public MustInherit Class BaseVideoViewer
     Implements IDisposable
 
     Protected host As Control
     Private frame As Bitmap
+    Private output As Bitmap
     Private frametime As Long
     Private source As Rectangle
     Private destination As Rectangle
@@ -21,6 +23,7 @@ Public MustInherit Class BaseVideoViewer
     Private pan As Single
     Private tilt As Single
     Private zoom As Single
+    Private dewarptilt, dewarpwidth, dewarpaspect, dewarpcomposition As Integer
 
     ''' <summary>A JPEG image decoded with System.Drawing, or Nothing when it does not decode.</summary>
     Protected Shared Function decodejpeg(data As Byte(), offset As Integer, size As Integer) As Bitmap
@@ -40,6 +43,8 @@ Public MustInherit Class BaseVideoViewer
             frame?.Dispose()
             frame = decoded
             frametime = time
+            output?.Dispose()
+            output = If(dewarpcomposition > 0, dewarped(decoded), Nothing)
         End SyncLock
         width = decoded.Width
         height = decoded.Height
@@ -59,7 +64,8 @@ Public MustInherit Class BaseVideoViewer
         SyncLock Me
             If frame Is Nothing OrElse host Is Nothing Then Return -1
             Using graphics = host.CreateGraphics()
-                graphics.DrawImage(frame, If(destination.IsEmpty, host.ClientRectangle, destination), If(source.IsEmpty, New Rectangle(Point.Empty, frame.Size), source), GraphicsUnit.Pixel)
+                Dim shown = If(output, frame)
+                graphics.DrawImage(shown, If(destination.IsEmpty, host.ClientRectangle, destination), If(source.IsEmpty, New Rectangle(Point.Empty, shown.Size), source), GraphicsUnit.Pixel)
             End Using
         End SyncLock
         Return 0
@@ -90,10 +96,33 @@ Public MustInherit Class BaseVideoViewer
     End Sub
 
     Public Sub SetupDewarpEffect2(lensprofiledata As Single(), tiltorientation As Integer, outputwidth As Integer, aspectratio As Integer)
+        dewarptilt = tiltorientation
+        dewarpwidth = outputwidth
+        dewarpaspect = aspectratio
     End Sub
 
     Public Sub SetupDewarpComposition(composition As Integer)
+        dewarpcomposition = composition
     End Sub
+
+    ''' <summary>The output of a composition at the size the surfaces compute from the decoded one.</summary>
+    Private Function dewarped(decoded As Bitmap) As Bitmap
+        Dim height = CInt(dewarpwidth * decoded.Height / decoded.Width)
+        If dewarpcomposition = 1 OrElse (dewarpcomposition = 2 AndAlso dewarptilt <> 1) Then
+            height = If(dewarpaspect = 1, CInt(dewarpwidth * 3 / 4), If(dewarpaspect = 2, CInt(dewarpwidth * 9 / 16), If(dewarpaspect = 3, CInt(dewarpwidth * 10 / 16), height)))
+        End If
+        If dewarptilt = 1 AndAlso dewarpcomposition = 2 Then height \= 2
+        Dim factor = If(dewarpcomposition = 2 OrElse dewarpcomposition = 4, 2, 1)
+        Dim result As New Bitmap(dewarpwidth * factor, height * factor)
+        Dim columns = If(dewarpcomposition = 4, 2, 1)
+        Dim rows = If(dewarpcomposition = 4 OrElse (dewarpcomposition = 2 AndAlso dewarptilt = 1), 2, 1)
+        Using graphics = System.Drawing.Graphics.FromImage(result)
+            For view = 0 To columns * rows - 1
+                graphics.DrawImage(decoded, New Rectangle((view Mod columns) * result.Width \ columns, (view \ columns) * result.Height \ rows, result.Width \ columns, result.Height \ rows))
+            Next
+        End Using
+        Return result
+    End Function
 
     Public Sub SetInitialDewarpPosition(panstep As Single, tiltstep As Single, zoomstep As Single)
         SetDewarpPosition(panstep, tiltstep, zoomstep)
@@ -116,6 +145,9 @@ Public MustInherit Class BaseVideoViewer
             host = Nothing
             frame?.Dispose()
             frame = Nothing
+            output?.Dispose()
+            output = Nothing
+            dewarpcomposition = 0
             decodeddib.Free()
         End SyncLock
     End Sub
@@ -198,6 +230,7 @@ Public Class VideoMJPEGViewer
     End Sub
 
     Public Sub DetachDewarpRenderer()
+        SetupDewarpComposition(0)
     End Sub
 
 End Class
