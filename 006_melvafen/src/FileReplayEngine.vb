@@ -780,6 +780,12 @@ Public Class FileReplayEngine
             Dim sample As MediaSample = MediaSample.FromHeader(mediaheader, SAMPLEMEDIATYPE.Undefined, 1)
             If sample Is Nothing Then Exit Do
 
+            ' an encrypted recording without a key is refused as with a wrong one
+            If UBound(key128) = -1 AndAlso sample.encryptionstatus <> 0 Then
+                safefileclose(mediastream)
+                Return -2
+            End If
+
             If Not decrypted AndAlso UBound(key128) > -1 Then
                 sample = MediaSample.FromHeader(mediaheader, SAMPLEMEDIATYPE.Data, 1)    ' class 99
 

@@ -33,6 +33,10 @@ Partial Public Class fATSPlayer
         End If
     End Sub
     Private Sub enginesyncclockhandler(timestamp As Long, replaytime As Date, presentationtime As Date, progress As Integer)
+        ' a tick posted before the recording closed leaves the labels of none
+        If mediastatus = 0 Then
+            Return
+        End If
         SProgressBar1.Value = progress \ 10
         timelabel.Text = replaytime.ToString("dd.MM.yyyy HH:mm:ss")
     End Sub
@@ -61,9 +65,16 @@ Partial Public Class fATSPlayer
         medianame = nextlevel.shortname
         closereplay()
         openreplay(3)
+        selectopenrecording()
         If mediastatus > 0 Then
             mainreplaycontroller.ForceAction(ReplayAction.PLAY)
         End If
+    End Sub
+    Private Sub selectopenrecording()
+        ' the tree shows the recording that is open, none after a refusal, so that a click on one opens it
+        playtreelist.Tag = "tagged"
+        playtreelist.FocusedNode = videoplaylist.Find(Function(level As TreeListLevel) mediastatus > 0 AndAlso level.fullpath = mediafile)?.node
+        playtreelist.Tag = Nothing
     End Sub
 
     ' replay open and close
@@ -132,6 +143,12 @@ Partial Public Class fATSPlayer
         selectvideoviewer(0)
         mediastatus = 1
         mediatokenid += 1
+        Dim subtype As Short
+        Dim first, last As Long
+        replayengine.GetVideoIndex(0, 0, False, subtype, first)
+        replayengine.GetVideoIndex(0, 1, False, subtype, last)
+        mediaduration = last - first
+        durationlabel.Text = TimeSpan.FromTicks(mediaduration).ToString("hh\:mm\:ss")
         mainreplaycontroller.Reset()
         replayengine.ChangeSpeed(1, 1)
         verifysignature()
@@ -163,7 +180,8 @@ Partial Public Class fATSPlayer
         signbutton.Image = My.Resources.mon_signbase
         notebutton.Visible = False
         SProgressBar1.Value = SProgressBar1.Minimum
-        timelabel.Text = ""
+        timelabel.Text = ats.GetText(Name, 100)
+        durationlabel.Text = ""
         activepanel.Refresh()
     End Sub
     Private Sub setpasswordkeys(password As String)
@@ -201,6 +219,9 @@ Partial Public Class fATSPlayer
         Try
             Dim cms As New SignedCms()
             cms.Decode(mediafileheader.signaturedata)
+            ' the properties list the signers a signature holds, also one that no longer matches
+            mediasigners = cms.SignerInfos
+            mediacerts = cms.Certificates
             cms.CheckSignature(True)
             ' hashed as ATSWriter.Sign hashes it; the engine's GetFileHash would close its replay stream
             Dim hash As Byte()
@@ -210,8 +231,6 @@ Partial Public Class fATSPlayer
             If hash Is Nothing OrElse Not cms.ContentInfo.Content.SequenceEqual(hash) Then
                 Throw New Security.Cryptography.CryptographicException()
             End If
-            mediasigners = cms.SignerInfos
-            mediacerts = cms.Certificates
             ' green for a certificate this computer trusts, orange for a valid signature only
             Try
                 cms.CheckSignature(False)

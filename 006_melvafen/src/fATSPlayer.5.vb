@@ -95,6 +95,7 @@ Partial Public Class fATSPlayer
         mediafile = filename
         medianame = getshortname(filename)
         openreplay(0)
+        selectopenrecording()
     End Sub
     Private Sub playgrid_CustomDrawCell(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Handles playgrid.CustomDrawCell
         ' the image list shows the preview of each indexed recording in its first column
