@@ -221,6 +221,18 @@ Partial Public Class fATSPlayer
             replayengine.SeekRelative(replayskipspan.Ticks * direction)
         End If
     End Sub
+    Private Sub mainreplaycontroller_SkipSetup() Handles mainreplaycontroller.SkipSetup
+        ' the span of the skip buttons, chosen in fSpanSetup and shown on the span label
+        modalflag = True
+        Dim form As New fSpanSetup
+        form.Setup(replayskipspan)
+        If form.ShowDialog(Me) = DialogResult.OK Then
+            replayskipspan = form.GetSpan()
+            mainreplaycontroller.SetText(form.spancombo.Text)
+        End If
+        form.Dispose()
+        modalflag = False
+    End Sub
     Private Sub mainreplaycontroller_SpeedChanged(numerator As Integer, denominator As Integer) Handles mainreplaycontroller.SpeedChanged
         replayengine.ChangeSpeed(numerator, denominator)
     End Sub
