@@ -82,6 +82,7 @@ namespace melnevel
 		private List<MaskPoint>[] maskstore;
 		private int maskeffect;
 		private int masklevel;
+		private bool maskinvert;
 
 		public event Native.NumericEventHandler Exported;
 		public event Native.NumericEventHandler Progress;
@@ -469,11 +470,15 @@ namespace melnevel
 			preloadflag = true;
 			return 0;
 		}
-		public void SetMasks(List<MaskPoint>[] store, int effect, int level)
+		/// <summary>
+		/// Inverted, the effect covers the frame outside the masks' rectangles while one is set.
+		/// </summary>
+		public void SetMasks(List<MaskPoint>[] store, int effect, int level, bool invert = false)
 		{
 			maskstore = store;
 			maskeffect = effect;
 			masklevel = level;
+			maskinvert = invert;
 		}
 		/// <summary>
 		/// Needs a successful PreloadExport first. It consumes that preload, starts the export
@@ -1573,7 +1578,7 @@ namespace melnevel
 			int foundindex;
 			Rectangle maskrectangle;
 			Rectangle imagerectangle;
-			Graphics maskimage = null;
+			List<Rectangle> kept = new List<Rectangle>();
 
 			for(int k=0;k<maskstore.Length;k++)
 			{
@@ -1601,26 +1606,50 @@ namespace melnevel
 				if (!maskrectangle.IsEmpty)
 				{
 					imagerectangle = getabsoluterectangle(maskrectangle, image.Width, image.Height);
-					switch (maskeffect)
+					if (maskinvert)
 					{
-						case 0:
-							maskimage = Graphics.FromImage(image);
-							maskimage.SmoothingMode = SmoothingMode.HighSpeed;
-							maskimage.FillRectangle(Brushes.Black, imagerectangle);
-							break;
-						case 1:
-							applypixellization(image, imagerectangle, masklevel, true);
-							break;
-						case 2:
-							applyblur(image, imagerectangle, masklevel);
-							break;
+						kept.Add(imagerectangle);
+					}
+					else
+					{
+						applymaskeffect(image, imagerectangle);
 					}
 				}
 			}
 
-			if (maskimage != null)
+			// inverted: the effect on the whole frame, then the masks' areas drawn back from a copy
+			if (kept.Count > 0)
 			{
-				maskimage.Dispose();
+				using (Bitmap original = (Bitmap)image.Clone())
+				using (Graphics maskimage = Graphics.FromImage(image))
+				{
+					applymaskeffect(image, new Rectangle(Point.Empty, image.Size));
+					maskimage.CompositingMode = CompositingMode.SourceCopy;
+					foreach (Rectangle area in kept)
+					{
+						maskimage.DrawImage(original, area, area, GraphicsUnit.Pixel);
+					}
+				}
+			}
+		}
+
+		private void applymaskeffect(Bitmap image, Rectangle imagerectangle)
+		{
+			switch (maskeffect)
+			{
+				case 0:
+					using (Graphics maskimage = Graphics.FromImage(image))
+					{
+						maskimage.SmoothingMode = SmoothingMode.HighSpeed;
+						maskimage.FillRectangle(Brushes.Black, imagerectangle);
+					}
+					break;
+				case 1:
+					applypixellization(image, imagerectangle, masklevel, true);
+					break;
+				case 2:
+					applyblur(image, imagerectangle, masklevel);
+					break;
 			}
 		}
 
@@ -1647,14 +1676,16 @@ namespace melnevel
 			int stride;
 			byte[] imagedata;
 
-			bitmapdata = image.LockBits(area, ImageLockMode.ReadWrite, image.PixelFormat);
+			// Mono writes a locked part back at the origin too: the whole image is locked, the area read at its offset
+			bitmapdata = image.LockBits(new Rectangle(Point.Empty, image.Size), ImageLockMode.ReadWrite, image.PixelFormat);
+			IntPtr origin = bitmapdata.Scan0 + area.Y * bitmapdata.Stride + area.X * 4;
 
 			stride = (area.Width * 4);
 			imagedata = new byte[stride * area.Height];
 			for (int k = 0; k < area.Height; k++)
 			{
 				offset = k * stride;
-				Marshal.Copy(bitmapdata.Scan0 + k * bitmapdata.Stride, imagedata, offset, stride);
+				Marshal.Copy(origin + k * bitmapdata.Stride, imagedata, offset, stride);
 			}
 
 			imagestep = 0;
@@ -1774,7 +1805,7 @@ namespace melnevel
 			for (int k = 0; k < area.Height; k++)
 			{
 				offset = k * stride;
-				Marshal.Copy(imagedata, offset, bitmapdata.Scan0 + k * bitmapdata.Stride, stride);
+				Marshal.Copy(imagedata, offset, origin + k * bitmapdata.Stride, stride);
 			}
 
 			image.UnlockBits(bitmapdata);
@@ -1815,7 +1846,9 @@ namespace melnevel
 			int blurdivider;
 			int minside;
 
-			bitmapdata = image.LockBits(area, ImageLockMode.ReadWrite, image.PixelFormat);
+			// Mono writes a locked part back at the origin too: the whole image is locked, the area read at its offset
+			bitmapdata = image.LockBits(new Rectangle(Point.Empty, image.Size), ImageLockMode.ReadWrite, image.PixelFormat);
+			IntPtr origin = bitmapdata.Scan0 + area.Y * bitmapdata.Stride + area.X * 4;
 
 			// From here, area means coordinates inside the locked copy. The window is clipped
 			// against it, and the divider shrinks at the edges.
@@ -1827,7 +1860,7 @@ namespace melnevel
 			for (int k = 0; k < area.Height; k++)
 			{
 				offset = k * stride;
-				Marshal.Copy(bitmapdata.Scan0 + k * bitmapdata.Stride, imagedata, offset, stride);
+				Marshal.Copy(origin + k * bitmapdata.Stride, imagedata, offset, stride);
 			}
 
 			imageblurradius = 0;
@@ -1962,7 +1995,7 @@ namespace melnevel
 			for (int k = 0; k < area.Height; k++)
 			{
 				offset = k * stride;
-				Marshal.Copy(resultdata, offset, bitmapdata.Scan0 + k * bitmapdata.Stride, stride);
+				Marshal.Copy(resultdata, offset, origin + k * bitmapdata.Stride, stride);
 			}
 
 			image.UnlockBits(bitmapdata);

@@ -118,7 +118,7 @@ Public Class fAVIExport
 
         aviexporter = New cAviDATExporter
         If count > 0 AndAlso aviexporter.PreloadExport(segment, 0, firstaudioindex, count - 1) = 0 Then
-            If maskstore.Any(Function(points) points IsNot Nothing AndAlso points.Count > 0) Then aviexporter.SetMasks(maskstore, maskeffect, masklevel)
+            If maskstore.Any(Function(points) points IsNot Nothing AndAlso points.Count > 0) Then aviexporter.SetMasks(maskstore, maskeffect, masklevel, maskinvert)
             If aviexporter.Export(Native.mmioStringToFOURCC(codecs(codeccombo.SelectedIndex), 0), 5000 + 2500 * qualitycombo.SelectedIndex, CInt(ratecombo.SelectedItem), SaveFileDialog1.FileName,
                                   includeaudio, datecombo.SelectedIndex - 1, colorpanel.BackColor, CInt(sizecombo.SelectedItem)) = 0 Then
                 infolabel.Text = GetText(Name, 19)

@@ -18,6 +18,7 @@ Public Class fMask
     Private replaylevel As Integer
     Private replayinvert As Boolean
     Private replayend As Boolean
+    Private replaydetail As Integer = -1
 
     Public Sub New()
         InitializeComponent()
@@ -71,6 +72,7 @@ Public Class fMask
         RemoveHandler replayengine.VideoSample, AddressOf enginevideosamplehandler
         RemoveHandler replayengine.SyncClock, AddressOf enginesyncclockhandler
         RemoveHandler replayengine.Paused, AddressOf enginepausedhandler
+        If replaydetail < 0 Then replayengine.ResetDetailDeviceContent(True) Else replayengine.SetDetailDeviceContent(replaydetail)
 
         UcBaseViewer1.Close()
     End Sub
@@ -86,6 +88,9 @@ Public Class fMask
         UcBaseViewer1.SetRenderingOptions(1, galvefen.atslocal.usegpu, True, False)
         UcBaseViewer1.SetVideoOption(BaseViewer.VIDEOOPTIONS.combined, False)
 
+        ' the engine delivers its selected camera alone, the one exported, as to the player's single view
+        replaydetail = replayengine.GetDetailDevice()
+        replayengine.SetDetailDeviceContent(Math.Max(0, replayengine.GetDeviceReplayIndex(replayengine.GetSelectedDevice())))
         replayengine.SeekProgress(0)
     End Sub
 
