@@ -142,7 +142,7 @@ Public Class ExportTests
     End Sub
 
     <Test>
-    Public Sub AviMasksPixelateTheirAreaFromTheirTime()
+    Public Sub AviMasksPixelateTheirAreaFromTheirTimeOrAllElseInverted()
         Dim segment = Path.Combine(folder, "segment")
         Dim writer As New DATWriter({}, {}, {})
         writer.CreateFile(segment)
@@ -161,32 +161,69 @@ Public Class ExportTests
         Next
         writer.CloseFile()
 
-        ' the left half from the second frame on
+        ' the right half from the second frame on; inverted, all but the right half
         Dim masks(7) As List(Of MaskPoint)
-        masks(0) = New List(Of MaskPoint) From {New MaskPoint With {.timestamp = STAMP + FRAMESTEP, .mask = New Rectangle(0, 0, 50000, 100000)}}
-        Dim exporter As New melnevel.cAviDATExporter
-        Dim result As Integer = 1
-        Dim done As New ManualResetEvent(False)
-        AddHandler exporter.Exported, Sub(sender, e)
-                                          result = e.number
-                                          done.Set()
-                                      End Sub
-        Assert.That(exporter.PreloadExport(segment, 0, -1, 3), [Is].EqualTo(0))
-        exporter.SetMasks(masks, 1, 0)
-        Dim target = Path.Combine(folder, "masked.avi")
-        Assert.That(exporter.Export(Native.mmioStringToFOURCC("MJPG", 0), 5000, 5, target, 0, -1, Color.White, 10), [Is].EqualTo(0))
-        Assert.That(done.WaitOne(30000), [Is].True)
-        exporter.Close()
-        Assert.That(result, [Is].EqualTo(0))
+        masks(0) = New List(Of MaskPoint) From {New MaskPoint With {.timestamp = STAMP + FRAMESTEP, .mask = New Rectangle(50000, 0, 50000, 100000)}}
+        For Each invert In {False, True}
+            Dim exporter As New melnevel.cAviDATExporter
+            Dim result As Integer = 1
+            Dim done As New ManualResetEvent(False)
+            AddHandler exporter.Exported, Sub(sender, e)
+                                              result = e.number
+                                              done.Set()
+                                          End Sub
+            Assert.That(exporter.PreloadExport(segment, 0, -1, 3), [Is].EqualTo(0))
+            exporter.SetMasks(masks, 1, 0, invert)
+            Dim target = Path.Combine(folder, "masked" & invert & ".avi")
+            Assert.That(exporter.Export(Native.mmioStringToFOURCC("MJPG", 0), 5000, 5, target, 0, -1, Color.White, 10), [Is].EqualTo(0))
+            Assert.That(done.WaitOne(30000), [Is].True)
+            exporter.Close()
+            Assert.That(result, [Is].EqualTo(0))
 
-        Dim width, height As Integer
-        Dim frames = readavi(target, width, height)
-        Assert.That(frames.Count, [Is].EqualTo(4))
-        Dim stripes = Function(frame As Byte(), first As Integer) Enumerable.Range(first, 70).Select(Function(x) CInt(pixel(frame, width, height, x, 60).R)).Max() -
-                                                                  Enumerable.Range(first, 70).Select(Function(x) CInt(pixel(frame, width, height, x, 60).R)).Min()
-        Assert.That(stripes(frames(0), 0), [Is].GreaterThan(150))
-        Assert.That(stripes(frames(1), 0), [Is].LessThan(60))
-        Assert.That(stripes(frames(1), 85), [Is].GreaterThan(150))
+            Dim width, height As Integer
+            Dim frames = readavi(target, width, height)
+            Assert.That(frames.Count, [Is].EqualTo(4))
+            Dim stripes = Function(frame As Byte(), first As Integer) Enumerable.Range(first, 70).Select(Function(x) CInt(pixel(frame, width, height, x, 60).R)).Max() -
+                                                                      Enumerable.Range(first, 70).Select(Function(x) CInt(pixel(frame, width, height, x, 60).R)).Min()
+            Assert.That(stripes(frames(0), 0), [Is].GreaterThan(150))
+            Assert.That(stripes(frames(0), 85), [Is].GreaterThan(150))
+            ' only the masked side is evened out: none of it lands at the frame's origin
+            Assert.That(stripes(frames(1), 85) < 60, [Is].EqualTo(Not invert))
+            Assert.That(stripes(frames(1), 0) < 60, [Is].EqualTo(invert))
+        Next
+    End Sub
+
+    <Test>
+    Public Sub MaskDialogReplaysTheExportedCameraAlone()
+        Dim recording = Path.Combine(folder, "four.ats")
+        Recordings.writerecording(recording, {1S, 2S, 3S, 4S}, 3)
+        atsobservercommon.ats.textresource("fMask") = New SortedList(Of Integer, String) From {{11, "Black|Pixelate|Blur"}}
+        atsobservercommon.ats.atslocal.maxdigitalzoom = 10
+        Dim engine = openrecording(recording, nokeys)
+        Dim delivered As New Concurrent.ConcurrentQueue(Of Integer)
+        AddHandler engine.VideoSample, Sub(index As Integer, sample As MediaSample, donehandle As ManualResetEvent)
+                                           delivered.Enqueue(index)
+                                           donehandle.Set()
+                                       End Sub
+        ' the player's camera 2 is chosen for the export
+        engine.SelectDeviceContent(1)
+        Dim wait = Sub()
+                       For i = 1 To 50
+                           Application.DoEvents()
+                           Thread.Sleep(10)
+                       Next
+                   End Sub
+        Using dialog As New fMask
+            dialog.Setup(engine, nokeys, New List(Of MaskPoint)(7) {}, 0, 0, False)
+            dialog.Show()
+            wait()
+            Assert.That(delivered.Distinct(), [Is].EqualTo({1}))
+            dialog.Close()
+        End Using
+        ' the player's cameras all get their frames again
+        wait()
+        Assert.That(delivered.Distinct(), [Is].EquivalentTo({0, 1, 2, 3}))
+        engine.Close()
     End Sub
 
     <Test>

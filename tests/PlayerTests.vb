@@ -166,18 +166,23 @@ Public Class PlayerTests
     End Sub
 
     <Test>
-    Public Sub RecordingOpensAndWrongPasswordIsRefused()
+    Public Sub RecordingOpensAndWrongOrEmptyPasswordIsRefused()
         runplayer(choose("10-00-00 [Entrance].ats"),
                   AddressOf rendered,
-                  Function(p) p.notebutton.Visible,
+                  Function(p) p.notebutton.Visible AndAlso p.durationlabel.Text = "00:00:03",
                   choose("11-00-00 [Secret].ats"),
-                  answerpassword("wrong"),
-                  Function(p) ondialog(Of fMessageBox)(Sub(d) d.AcceptButton.PerformClick()),
+                  answerpassword(""),
+                  okmessage("wrong"),
                   Function(p)
+                      ' nothing is open, nor selected: a click on the refused recording asks again
                       Assert.That(p.UcBaseViewer1.Visible, [Is].False)
-                      p.playtreelist.FocusedNode = Nothing
+                      Assert.That(p.timelabel.Text, [Is].EqualTo("--:--:--"))
+                      Assert.That(p.playtreelist.FocusedNode, [Is].Null)
                       Return True
                   End Function,
+                  choose("11-00-00 [Secret].ats"),
+                  answerpassword("wrong"),
+                  okmessage("wrong"),
                   choose("11-00-00 [Secret].ats"),
                   answerpassword("secret"),
                   AddressOf rendered)
@@ -211,8 +216,23 @@ Public Class PlayerTests
                       p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.SKIPFORWARD)
                       Return True
                   End Function,
-                  Function(p) p.SProgressBar1.Value = p.SProgressBar1.Maximum)
+                  Function(p) p.SProgressBar1.Value = p.SProgressBar1.Maximum,
+                  Function(p)
+                      ' a click on the span label offers the spans of the skips
+                      GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spanlabel(p), {EventArgs.Empty})
+                      Return True
+                  End Function,
+                  Function(p) ondialog(Of fSpanSetup)(Sub(d)
+                                                         Assert.That(d.spancombo.Text, [Is].EqualTo("1 min"))
+                                                         d.spancombo.SelectedIndex = 0
+                                                         d.AcceptButton.PerformClick()
+                                                     End Sub),
+                  Function(p) spanlabel(p).Text = "10 s")
     End Sub
+
+    Private Shared Function spanlabel(p As fATSPlayer) As Control
+        Return p.mainreplaycontroller.Controls.Find("spanlabel", True)(0)
+    End Function
 
     <Test>
     Public Sub FourCamerasAreLaidOutAndFullscreenToggles()
@@ -248,7 +268,8 @@ Public Class PlayerTests
                       p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PLAY)
                       Return True
                   End Function,
-                  Function(p) p.fishbutton.Enabled AndAlso Not p.UcBaseViewer2.Visible)
+                  Function(p) p.fishbutton.Enabled AndAlso Not p.UcBaseViewer2.Visible,
+                  Function(p) p.playtreelist.FocusedNode Is findnode(p.playtreelist.Nodes, "13-00-00 [Fish].ats"))
     End Sub
 
     <Test>
@@ -263,6 +284,19 @@ Public Class PlayerTests
                       Assert.That(p.dewarppanel.Visible, [Is].True)
                       p.dewarpquadbutton.PerformClick()
                       Assert.That(p.dewarppanel.Visible, [Is].False)
+                      p.mainreplaycontroller.ForceAction(pritelio.ReplayAction.PLAY)
+                      Return True
+                  End Function,
+                  Function(p) p.SProgressBar1.Value > 500,
+                  Function(p)
+                      ' the four views of the frame fill the surface, its corners too
+                      Dim surface = p.UcBaseViewer1.Controls.OfType(Of pritelio.VideoDIBSurface)().First()
+                      Using shot As New Bitmap(surface.Width, surface.Height), g = Graphics.FromImage(shot)
+                          g.CopyFromScreen(surface.PointToScreen(Point.Empty), Point.Empty, shot.Size)
+                          For Each corner In {New Point(2, 2), New Point(shot.Width - 3, 2), New Point(2, shot.Height - 3), New Point(shot.Width - 3, shot.Height - 3)}
+                              Assert.That(shot.GetPixel(corner.X, corner.Y).B, [Is].GreaterThan(150), corner.ToString())
+                          Next
+                      End Using
                       Return True
                   End Function)
     End Sub
@@ -367,10 +401,6 @@ Public Class PlayerTests
                   choose("11-00-00 [Secret].ats"),
                   answerpassword("secret"),
                   okmessage("wrong"),
-                  Function(p)
-                      p.playtreelist.FocusedNode = Nothing
-                      Return True
-                  End Function,
                   choose("11-00-00 [Secret].ats"),
                   answerpassword("changed"),
                   AddressOf rendered)
@@ -435,7 +465,16 @@ Public Class PlayerTests
                                                         End Sub),
                       choose("10-00-00 [Entrance].ats"),
                       okmessage("signature"),
-                      Function(p) signcolor(p).ToArgb() = Color.FromArgb(224, 60, 60).ToArgb())
+                      Function(p)
+                          Assert.That(signcolor(p).ToArgb(), [Is].EqualTo(Color.FromArgb(224, 60, 60).ToArgb()))
+                          p.propertiesbutton.PerformClick()
+                          Return True
+                      End Function,
+                      Function(p) ondialog(Of fProperties)(Sub(d)
+                                                              ' the signer of a signature that no longer matches is listed
+                                                              Assert.That(d.SkinTextBox2.Text, Does.Contain("Test Signer"))
+                                                              d.Close()
+                                                          End Sub))
         Finally
             Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
             store.Open(OpenFlags.ReadWrite)
