@@ -95,6 +95,7 @@ Partial Public Class fATSPlayer
         mediafile = filename
         medianame = getshortname(filename)
         openreplay(0)
+        selectopenrecording()
     End Sub
     Private Sub playgrid_CustomDrawCell(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Handles playgrid.CustomDrawCell
         ' the image list shows the preview of each indexed recording in its first column
@@ -219,6 +220,18 @@ Partial Public Class fATSPlayer
         If mediastatus > 0 Then
             replayengine.SeekRelative(replayskipspan.Ticks * direction)
         End If
+    End Sub
+    Private Sub mainreplaycontroller_SkipSetup() Handles mainreplaycontroller.SkipSetup
+        ' the span of the skip buttons, chosen in fSpanSetup and shown on the span label
+        modalflag = True
+        Dim form As New fSpanSetup
+        form.Setup(replayskipspan)
+        If form.ShowDialog(Me) = DialogResult.OK Then
+            replayskipspan = form.GetSpan()
+            mainreplaycontroller.SetText(form.spancombo.Text)
+        End If
+        form.Dispose()
+        modalflag = False
     End Sub
     Private Sub mainreplaycontroller_SpeedChanged(numerator As Integer, denominator As Integer) Handles mainreplaycontroller.SpeedChanged
         replayengine.ChangeSpeed(numerator, denominator)
