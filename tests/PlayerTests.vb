@@ -524,7 +524,7 @@ Public Class PlayerTests
                       AddressOf rendered,
                       Function(p)
                           Assert.That(p.SkinTextCenter, Does.Contain(other))
-                          Assert.That(findnode(p.playtreelist.Nodes, "09-00-00 [Yard].ats"), [Is].Not.Null)
+                          Assert.That(p.playtreelist.FocusedNode, [Is].SameAs(findnode(p.playtreelist.Nodes, "09-00-00 [Yard].ats")).And.Not.Null)
                           Assert.That(drop(p.activepanel, New DataObject(DataFormats.Text, dropped)), [Is].EqualTo(DragDropEffects.None))
                           drop(p.activepanel, New DataObject(DataFormats.FileDrop, {text}))
                           Return True

@@ -80,6 +80,7 @@ Partial Public Class fATSPlayer
             AppActivate(Diagnostics.Process.GetCurrentProcess.Id)
             Activate()
             openreplay(1)
+            selectopenrecording()
         End If
     End Sub
 
