@@ -38,4 +38,41 @@ Public Module Recordings
         writer.CloseFile()
     End Sub
 
+    ''' <summary>
+    ''' A data folder for the suite's stand-in on day: the recordings of device 1 (Entrance) from
+    ''' 8:00 to 10:00 and the day before from 14:00 to 14:20, of device 2 (Yard) from 9:00 to 9:30,
+    ''' a frame every 20 s showing its time; and suite.txt with 24 alarms from 8:00 (every 5
+    ''' minutes, one with a comment) and one the day before, events, bookmarks and plate readings.
+    ''' </summary>
+    Public Sub writesuitedata(folder As String, day As Date)
+        Directory.CreateDirectory(folder)
+        For Each part In {(1S, day.AddHours(8), 360), (2S, day.AddHours(9), 90), (1S, day.AddDays(-1).AddHours(14), 60)}
+            Dim writer As New melvafen.ATSWriter({}, Nothing, Nothing, {}, 4)
+            writer.CreateFile(folder, Path.Combine(folder, part.Item1 & part.Item2.ToString("-yyyyMMdd-HH") & ".ats"), 0, Nothing, Nothing)
+            For n = 0 To part.Item3 - 1
+                Dim time = part.Item2.AddSeconds(20 * n)
+                Using frame As New Bitmap(160, 120), g = Graphics.FromImage(frame), jpeg As New MemoryStream
+                    g.Clear(If(part.Item1 = 1, Color.SteelBlue, Color.OliveDrab))
+                    g.DrawString("Cam " & part.Item1 & vbLf & time.ToString("HH:mm:ss"), SystemFonts.DefaultFont, Brushes.White, 8, 8)
+                    frame.Save(jpeg, ImageFormat.Jpeg)
+                    Dim sample = MediaSample.FromParams(SAMPLEMEDIATYPE.VIDEO, CShort(SAMPLEVIDEOSUBTYPE.MPEJPEG), part.Item1, CInt(jpeg.Length), time.ToUniversalTime.ToFileTimeUtc, 0L)
+                    jpeg.ToArray().CopyTo(sample.samplebuffer, 28)
+                    writer.WriteSample(sample.samplebuffer, sample.datasize)
+                End Using
+            Next
+            writer.CloseFile()
+        Next
+        Dim at = Function(time As Date) time.ToString("yyyy-MM-dd HH:mm:ss")
+        Dim lines As New List(Of String) From {"device|1|Entrance", "device|2|Yard", "source|1|1|Motion", "source|1|2|Plate", "source|2|1|Motion",
+            "user|1|operator", "user|2|guard", "smtp|1|Mail server",
+            "alarm|100|1|" & at(day.AddDays(-1).AddHours(14.1)) & "|1|1|Motion at the door",
+            "event|1|1|" & at(day.AddHours(8.1)) & "|motion", "event|1|1|" & at(day.AddHours(8.5)) & "|motion", "event|2|1|" & at(day.AddHours(9.2)) & "|motion",
+            "bookmark|1|1|" & at(day.AddHours(8.2)) & "|Delivery|A van at the gate|1", "bookmark|1|2|" & at(day.AddHours(8.7)) & "|Visitor|Rang twice|2"}
+        For n = 0 To 23
+            lines.Add("alarm|" & n & "|" & Math.Min(n, 1) & "|" & at(day.AddHours(8).AddMinutes(5 * n)) & "|" & (n Mod 2 + 1) & "|1|Motion in zone " & n & If(n = 1, "|" & at(day.AddHours(8.2)) & "~1~1~Checked, a cat", ""))
+            lines.Add("meta|1|2|" & at(day.AddHours(8).AddMinutes(5 * n)) & "|plate: AB" & n & "12 speed: " & (40 + n))
+        Next
+        File.WriteAllLines(Path.Combine(folder, "suite.txt"), lines.Select(Function(l) l.Replace("|"c, ControlChars.Tab).Replace("~"c, "|"c)))
+    End Sub
+
 End Module

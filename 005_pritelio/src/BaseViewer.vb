@@ -39,9 +39,9 @@ Public Class BaseViewer
         TOGGLE = 0
     End Enum
 
-    ''' <summary>The stream type of OpenMedia: 0 is the primary stream.</summary>
+    ''' <summary>The stream type of OpenMedia for recorded video and audio (flags 1 and 2); types above 2 open no live stream, the viewer is connected as soon as its link is.</summary>
     Public Enum MEDIACONTENT As Integer
-        VIDEOANDAUDIO = 0
+        VIDEOANDAUDIO = 3
     End Enum
 
 #End Region

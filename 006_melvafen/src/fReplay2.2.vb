@@ -75,6 +75,14 @@ Partial Public Class fReplay2
         End If
 
         Call createdayview()
+        Call showmediaview()
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows the day grid or the hour grid of dayselected, as the day and hour buttons choose.
+    ''' </summary>
+    Private Sub showmediaview()
         If daybutton.Checked Then
             ' The day view label spans from the first to the last day column.
             Me.mediadatelabel.Text = Format(getdaydate(daycolumns(0)), "d . M . yyyy") + " - " + Format(getdaydate(daycolumns(UBound(daycolumns))), "d . M . yyyy")
@@ -84,7 +92,6 @@ Partial Public Class fReplay2
             Me.mediadatelabel.Text = Format(getdaydate(dayselected), "d . M . yyyy")
             mediagridcontrol2.Visible = True
         End If
-
     End Sub
 
     Public Sub MediaLoadEventsCallback(ByVal servercontext As Short, ByVal firststamp As Long, ByVal laststamp As Long, ByVal eventstore As SortedList(Of Short, List(Of atsobservercommon.galvefen.ReplayEvent)))
@@ -95,7 +102,8 @@ Partial Public Class fReplay2
 
         ' The callback is ignored unless events are enabled and it matches the current preview's
         ' server, device and stamp range. Only the first device in the store is checked and
-        ' listed. With an empty store, Keys(0) throws once the earlier checks pass.
+        ' listed; an empty store is a preview without events.
+        If eventstore.Count = 0 Then eventstore.Add(previewdeviceid, New List(Of atsobservercommon.galvefen.ReplayEvent))
         If Not eventsflag OrElse previewservercontext <> servercontext OrElse previewdeviceid <> eventstore.Keys(0) OrElse previewfirststamp <> firststamp OrElse previewlaststamp <> laststamp Then
             Exit Sub
         End If
@@ -135,6 +143,7 @@ Partial Public Class fReplay2
         Dim bookmarktime As DateTime
 
         ' Same preview match as for events, gated by bookmarksflag.
+        If bookmarkstore.Count = 0 Then bookmarkstore.Add(previewdeviceid, New List(Of atsobservercommon.galvefen.ReplayBookmark))
         If Not bookmarksflag OrElse previewservercontext <> servercontext OrElse previewdeviceid <> bookmarkstore.Keys(0) OrElse previewfirststamp <> firststamp OrElse previewlaststamp <> laststamp Then
             Exit Sub
         End If
@@ -159,6 +168,103 @@ Partial Public Class fReplay2
             rowid = rowid + 1
         Next
         bookmarkgrid.EndDataUpdate()
+
+    End Sub
+
+    ''' <summary>
+    ''' A page of the alarm list: records split by ChrW(30) after a leading empty one, fields by
+    ''' ChrW(31): alarmid, status, timestamp, systemid, eventsourceid, streamid, data and the
+    ''' comments (solutionlong). nextpage tells whether a page follows.
+    ''' </summary>
+    Public Sub AlarmLoadCallback(ByVal sessionid As Long, ByVal alarmdata As String, ByVal nextpage As Boolean)
+        If Not alarmsflag OrElse sessionid < galvefen.sessionid7 Then
+            Exit Sub
+        End If
+
+        Dim records() As String = StringHelper.SafeSplit(1, alarmdata)
+        alarmgrid.BeginDataUpdate()
+        For n = 1 To records.Length - 1
+            Dim fields() As String = StringHelper.SafeSplit(0, records(n))
+            Dim alarm As GridData.ALARMEXRow = alarmexgridtable.NewALARMEXRow
+            alarm.alarmid = fields(0)
+            alarm.status = atscomm.Converter.ToInteger(fields(1))
+            alarm.timestamp = atscomm.Converter.ToLong(fields(2))
+            alarm.timevalue = DateTime.FromFileTimeUtc(alarm.timestamp).ToLocalTime.RoundSecond
+            alarm.systemid = atscomm.Converter.ToInteger(fields(3))
+            alarm.eventsourceid = atscomm.Converter.ToInteger(fields(4))
+            alarm.streamid = atscomm.Converter.ToInteger(fields(5))
+            alarm.data = fields(6)
+            alarm.solutionlong = fields(7)
+            alarm.solutionshort = getalarmcommentshort(alarm.solutionlong)
+            Dim context As MasterAdminContext = If(galvefen.GetAdminContext(alarm.systemid), maincontext)
+            alarm.device = galvefen.GetEventDeviceText(context, alarm.eventsourceid, "", "")
+            alarm.deviceprint = alarm.device
+            alarm.source = galvefen.GetEventSourceText(context, alarm.eventsourceid, "")
+            alarmexgridtable.AddALARMEXRow(alarm)
+        Next
+        alarmgrid.EndDataUpdate()
+        alarmnextpage = nextpage
+        Call unlockalarms()
+
+    End Sub
+
+    ''' <summary>
+    ''' The comments of an alarm after one was added to it.
+    ''' </summary>
+    Public Sub AlarmCommentCallback(ByVal sessionid As Long, ByVal alarmid As String, ByVal solutionlong As String)
+        If Not alarmsflag OrElse sessionid < galvefen.sessionid7 Then
+            Exit Sub
+        End If
+
+        For Each alarm As GridData.ALARMEXRow In alarmexgridtable.Select()
+            If alarm.alarmid = alarmid Then
+                alarm.solutionlong = solutionlong
+                alarm.solutionshort = getalarmcommentshort(solutionlong)
+            End If
+        Next
+        Call alarmexgridhelper_SelectionChanged()
+        Call unlockalarms()
+
+    End Sub
+
+    ''' <summary>
+    ''' A page of the metadata export: the records, as fChart's MetaDataExportCallback takes them,
+    ''' are written to the export file, one a line, and the next page is asked for while pages
+    ''' come full.
+    ''' </summary>
+    Public Sub MetaDataExportCallback(ByVal servercontext As Short, ByVal searchid As Long, ByVal exportdata As String)
+        If Not exportrunning OrElse searchid <> exportmetasearchid Then
+            Exit Sub
+        End If
+
+        Dim records() As String = If(exportdata = "-1", {""}, StringHelper.SafeSplit(1, exportdata))
+        For n = 1 To records.Length - 1
+            Dim fields() As String = StringHelper.SafeSplit(0, records(n))
+            Dim context As Short = If(servercontext = -1, CShort(atscomm.Converter.ToShort(fields(0), True) - 1), servercontext)
+            Dim timestamp As Long = atscomm.Converter.ToLong(fields(4), True)
+            Dim devicetext As String = galvefen.GetDeviceTextSimple(maincontext, context, atscomm.Converter.ToShort(fields(2), True))
+            Dim sourcetext As String = galvefen.GetDeviceSourceText(maincontext, context, atscomm.Converter.ToShort(fields(2), True), atscomm.Converter.ToInteger(fields(1), True), "", False)
+            exportwriter.WriteLine(String.Join(vbTab, Format(DateTime.FromFileTimeUtc(timestamp).ToLocalTime, "yyyy-MM-dd HH:mm:ss"), devicetext, sourcetext, fields(3)))
+            ' The next page starts at the latest time written, after the records of that time.
+            exportmetadataoffset += 1
+            If timestamp > exportmetatimestamp Then
+                exportmetatimestamp = timestamp
+                exportmetadataoffset = 1
+            End If
+        Next
+
+        If records.Length - 1 < EXPORTPAGECOUNT Then
+            Call closemetadataexport()
+            Exit Sub
+        End If
+        Dim command = {"metadata", "export", atscomm.Converter.ToString(exportmetasearchid), exportmetadeviceorobjectdata, exportmetasourceorelementdata, exportmetasourceuserdata, atscomm.Converter.ToString(exportmetatimestamp), atscomm.Converter.ToString(exportmetalasttimestamp), atscomm.Converter.ToString(EXPORTPAGECOUNT), atscomm.Converter.ToString(exportmetadataoffset), "0"}
+        If Not If(exportmetaservercontext = -1, maincontext.admincommander, maincontext.servercommanders(exportmetaservercontext)).SendCommand(command) Then
+            Call closemetadataexport()
+            galvefen.MessageBox(Me, galvefen.GetText("common", If(exportmetaservercontext = -1, 1, 2)), MsgBoxStyle.Critical, galvefen.msgboxtitle)
+            Exit Sub
+        End If
+        exporttimer.Enabled = False
+        exporttimer.Enabled = True
 
     End Sub
 

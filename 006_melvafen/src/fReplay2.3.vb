@@ -461,8 +461,8 @@ Partial Public Class fReplay2
         If CInt(focusedrow(columnabsoluteindex)) = 0 Then Exit Sub
 
         'prepare preview
-        previewfirststamp = getdaydate(dayselected).AddHours(columnabsoluteindex - 2).Ticks
-        previewlaststamp = getdaydate(dayselected).AddHours(columnabsoluteindex - 1).Ticks
+        previewfirststamp = getdaydate(dayselected).AddHours(columnabsoluteindex - 2).ToUniversalTime.ToFileTimeUtc
+        previewlaststamp = getdaydate(dayselected).AddHours(columnabsoluteindex - 1).ToUniversalTime.ToFileTimeUtc
         previewdeviceid = cameraid
         previewrecordlimit = galvefen.maincontext.security.GetCameraRecordLimit(previewservercontext, previewdeviceid)
         previewpermissionset = 0

@@ -39,7 +39,238 @@ Partial Public Class fReplay2
         alarmlockcontrols = New Control() {todaybutton, timebackbutton, timenextbutton, calendarbutton, filterbutton, previousbutton, nextbutton}
         galvefen.LoadTexts(Me)
         accepttext = galvefen.GetText(Name, 102)
+        minutetext = galvefen.GetText(Name, 11)
+        loadingtext = galvefen.GetText(Name, 12)
         placemetaviewers()
+        recordselector.AddToContainer(mediapreviewpanel)
+        metaselector.AddToContainer(metapreviewpanel)
+        For Each count As Integer In PREVIEWCOUNTS
+            resolutioncombo.Properties.Items.Add(Converter.ToString(60 \ count) & " " & minutetext)
+        Next
+        ' Servers as "id - name"; backup servers hold recordings but take no metadata search.
+        For Each serverid As Integer In galvefen.maincontext.serverids
+            Dim server As MasterServerContext = galvefen.maincontext.servers(serverid - 1)
+            If server Is Nothing OrElse server.profile = "NO" Then Continue For
+            mediasearchcombo.Properties.Items.Add(Converter.ToString(serverid) & " - " & server.name)
+            If Not server.backup Then metasearchcombo.Properties.Items.Add(Converter.ToString(serverid) & " - " & server.name)
+        Next
+        If ismetadatacentralized() Then
+            metasearchcombo.Properties.Items.Add(galvefen.GetText(Name, 14))
+            metaadmincentralizeindex = metasearchcombo.Properties.Items.Count - 1
+        End If
+        If galvefen.maincontext.admindataset.OBJECTS.Count > 0 Then
+            metasearchcombo.Properties.Items.Add(galvefen.GetText(Name, 15))
+            metaadminobjectindex = metasearchcombo.Properties.Items.Count - 1
+        End If
+        mainmenubar.AddMenuItem("alarms", galvefen.GetText(Name, 2))
+        mainmenubar.AddMenuItem("media", galvefen.GetText(Name, 3))
+        mainmenubar.AddMenuItem("metadata", galvefen.GetText(Name, 6))
+        mainmenubar.AddMenuItem("scene", galvefen.GetText(Name, 9))
+        mainmenubar.Draw()
+    End Sub
+
+    ''' <summary>
+    ''' The record viewers of a preview hour for each entry of resolutioncombo.
+    ''' </summary>
+    Private Shared ReadOnly PREVIEWCOUNTS() As Integer = {12, 6, 4, 3, 2}
+
+    Private alarmnextpage As Boolean
+
+    Private Sub fReplay2_Shown(ByVal sender As telmevia.fSkin) Handles Me.Shown
+        metasearchpanel_SizeChanged(Me, EventArgs.Empty)
+        placemetaviewers()
+        mainmenubar.ForceItem("alarms")
+        resolutioncombo.SelectedIndex = 0
+        If mediasearchcombo.Properties.Items.Count > 0 Then mediasearchcombo.SelectedIndex = 0
+        If metasearchcombo.Properties.Items.Count > 0 Then metasearchcombo.SelectedIndex = 0
+        loadalarms(0)
+    End Sub
+
+    Private Sub fReplay2_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        filtertimer.Enabled = False
+        closesearchreceiver()
+        closemediapreviewreceiver()
+        closemetadataexport()
+        hidevideopositions()
+        For Each viewer As BaseViewer In recordviewers
+            viewer.Close()
+        Next
+        For Each viewer As LiveViewer In metaviewers
+            viewer.Close()
+        Next
+    End Sub
+
+    Private Sub mainmenubar_MenuClick(ByVal name As String) Handles mainmenubar.MenuClick
+        alarmpanel.Visible = (name = "alarms")
+        servermediapanel.Visible = (name = "media" AndAlso Not previewpanelactive)
+        serverpreviewpanel.Visible = (name = "media" AndAlso previewpanelactive)
+        metasearchpanel.Visible = (name = "metadata")
+        scenepanel.Visible = (name = "scene")
+    End Sub
+
+    ''' <summary>
+    ''' Unlocks the alarm buttons after an answer of the administrator server, the paging buttons
+    ''' as the page allows.
+    ''' </summary>
+    Private Sub unlockalarms()
+        galvefen.LockControls(False, alarmlockcontrols)
+        previousbutton.Enabled = (pageindex > 0)
+        nextbutton.Enabled = alarmnextpage
+        alarmloadingimage.Visible = False
+        commentloadingimage.Visible = False
+        alarmsflag = False
+    End Sub
+
+    Private Sub timebackbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles timebackbutton.Click, timenextbutton.Click
+        Dim days As Integer = If(sender Is timebackbutton, -alarmdaycount, alarmdaycount)
+        alarmfirstday = alarmfirstday.AddDays(days)
+        alarmlastday = alarmlastday.AddDays(days)
+        loadalarms(0)
+    End Sub
+
+    Private Sub todaybutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles todaybutton.Click
+        alarmfirstday = Now.Date
+        alarmlastday = alarmfirstday
+        alarmdaycount = 1
+        loadalarms(0)
+    End Sub
+
+    Private Sub filterbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles filterbutton.Click
+        togglefilterpanel()
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the server (or backup server) whose recordings the media overview shows and asks it
+    ''' for their statistics, answered by MediaLoadStatsCallback.
+    ''' </summary>
+    Private Sub mediasearchcombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles mediasearchcombo.SelectedIndexChanged, refreshbutton.Click
+        If mediasearchcombo.SelectedIndex = -1 Then Exit Sub
+        Dim servercontext As Short = CShort(galvefen.ParseIDI(CStr(mediasearchcombo.SelectedItem)) - 1)
+        If servercontext <> previewservercontext Then
+            closemediapreviewreceiver()
+            previewservercontext = servercontext
+            connectmediapreviewreceiver()
+        End If
+        previewisbackup = galvefen.maincontext.servers(servercontext).backup
+        ats.sessionid2 += 1
+        If Not galvefen.maincontext.servercommanders(previewservercontext).SendCommand({"media", "loadstats", Converter.ToString(galvefen.sessionid2)}) Then
+            galvefen.MessageBox(Me, galvefen.GetText("common", 2), MsgBoxStyle.Critical, galvefen.msgboxtitle)
+            Exit Sub
+        End If
+        galvefen.LockControls(True, medialockcontrols)
+        nodatamessage.Visible = False
+        mediadatelabel.Text = loadingtext
+        medialoadingimage.Visible = True
+    End Sub
+
+    Private Sub daybutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles daybutton.Click, hourbutton.Click
+        If savedrecordrows Is Nothing OrElse savedrecordrows.Length = 0 Then Exit Sub
+        If daybutton.Checked Then createdayview()
+        showmediaview()
+    End Sub
+
+    ''' <summary>
+    ''' Leaves the preview for the media grids.
+    ''' </summary>
+    Private Sub backmediabutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles backmediabutton.Click
+        previewpanelactive = False
+        closesearchreceiver()
+        selectrecordviewer(-1, False)
+        For Each viewer As BaseViewer In recordviewers
+            viewer.Visible = False
+        Next
+        serverpreviewpanel.Visible = False
+        servermediapanel.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Previews the hour in PREVIEWCOUNTS(index) parts; while the preview is shown it is loaded
+    ''' again in those parts.
+    ''' </summary>
+    Private Sub resolutioncombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles resolutioncombo.SelectedIndexChanged
+        If resolutioncombo.SelectedIndex = -1 Then Exit Sub
+        previewresolution = 3600 \ PREVIEWCOUNTS(resolutioncombo.SelectedIndex)
+        previewnanoresolution = previewresolution * 10000000L
+        placerecordviewers()
+        If Not previewpanelactive Then Exit Sub
+        closesearchreceiver()
+        selectrecordviewer(-1, False)
+        For Each viewer As BaseViewer In recordviewers
+            viewer.Visible = False
+        Next
+        previewcounter = 0
+        loadingimage.Visible = True
+        connectmediasearchreceiver()
+    End Sub
+
+    Private Sub previewslider_ValueScroll(ByVal sender As Object) Handles previewslider.ValueScroll
+        If recordselectedindex = -1 Then Exit Sub
+        Dim timestamp As Long = recordviewers(recordselectedindex).userlong1 + CLng(previewslider.Value / previewslider.Maximum * previewnanoresolution)
+        sendloadsample(previewservercontext, previewdeviceid, timestamp, mediapreviewconnectionid, 1)
+    End Sub
+
+    Private Sub deletebookmarkbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles deletebookmarkbutton.Click
+        Dim bookmark As GridData.BOOKMARKRow = bookmarkgridhelper.GetSingleSelectedRow
+        If bookmark Is Nothing Then Exit Sub
+        If Not galvefen.maincontext.servercommanders(previewservercontext).SendCommand({"media", "removebookmark", Converter.ToString(previewdeviceid), Converter.ToString(bookmark.bookmarkid)}) Then
+            galvefen.MessageBox(Me, galvefen.GetText("common", 2), MsgBoxStyle.Critical, galvefen.msgboxtitle)
+            Exit Sub
+        End If
+        bookmarktextbox.Text = ""
+        loadbookmarks()
+    End Sub
+
+    ''' <summary>
+    ''' Searches the metadata of a server's devices, of the chosen servers (centralized) or of the
+    ''' objects' elements.
+    ''' </summary>
+    Private Sub metasearchcombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles metasearchcombo.SelectedIndexChanged
+        Dim index As Integer = metasearchcombo.SelectedIndex
+        If index = -1 Then Exit Sub
+        If index = metaadminobjectindex Then
+            metasearchcontext = 2
+            metaservercontext = -1
+            loadmetaobjects()
+        ElseIf index = metaadmincentralizeindex Then
+            metasearchcontext = 1
+            metaservercontext = -1
+            loadmetaservers()
+        Else
+            metasearchcontext = 0
+            metaservercontext = CShort(galvefen.ParseIDI(CStr(metasearchcombo.SelectedItem)) - 1)
+            loadmetadevices(metaservercontext)
+        End If
+        searchcontrol.Visible = (metasearchcontext < 2)
+        metaelementlistbox.Visible = (metasearchcontext = 2)
+        searchcontrol.Reset()
+        resetselection()
+        hidevideopositions()
+        metalisttable.Clear()
+        searchtotallist.Clear()
+        noresultlabel.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The devices whose sources the search control lists: the chosen devices, or all devices of
+    ''' the chosen servers; none chosen lists the sources of every device.
+    ''' </summary>
+    Private Sub searchcontrol_MetaContext(ByRef useserver As Boolean, ByVal contextlist As List(Of Short), ByVal devicelist As List(Of Short)) Handles searchcontrol.MetaContext
+        For Each row As GridData.METADEVICERow In metadevicegridhelper.GetAllSelectedRows()
+            If metasearchcontext = 0 Then
+                contextlist.Add(metaservercontext)
+                devicelist.Add(CShort(row.id))
+            ElseIf metasearchcontext = 1 Then
+                For Each device As MainServerDataSet.DEVICESRow In galvefen.maincontext.servers(row.id - 1).serverdataset.DEVICES.Select()
+                    contextlist.Add(CShort(row.id - 1))
+                    devicelist.Add(device.id)
+                Next
+            End If
+        Next
+        useserver = (contextlist.Count > 0)
+    End Sub
+
+    Private Sub listsearchbutton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles listsearchbutton.Click
+        If metagrid.IsFindPanelVisible Then metagrid.HideFindPanel() Else metagrid.ShowFindPanel()
     End Sub
 
     ''' <summary>

@@ -36,10 +36,21 @@ Public Class MasterAdminContext
     Public eventsourcestore As New Dictionary(Of Integer, Integer)
     Public customobjectstore As New Dictionary(Of Integer, String)
     Public ReadOnly security As New MasterSecurity
-    Public ReadOnly admincommander As New MasterCommander
+    Public ReadOnly admincommander As New MasterCommander With {.servercontext = -1}
+    Private ReadOnly commanders As New Dictionary(Of Short, MasterCommander)
 
+    ''' <summary>
+    ''' The command channel to the media server of a server context, one per context.
+    ''' </summary>
     Public Function servercommanders(ByVal servercontext As Short) As MasterCommander
-        Return admincommander
+        SyncLock commanders
+            Dim commander As MasterCommander = Nothing
+            If Not commanders.TryGetValue(servercontext, commander) Then
+                commander = New MasterCommander With {.servercontext = servercontext}
+                commanders.Add(servercontext, commander)
+            End If
+            Return commander
+        End SyncLock
     End Function
 End Class
 
@@ -72,11 +83,16 @@ End Class
 
 ''' <summary>
 ''' Stand-in for the suite's command channel to its administrator and media servers, which this
-''' program does not contain: no command is sent, and each reports so.
+''' program does not contain: a command goes to the host's Handler with the commander's server
+''' context (-1 the administrator server); without a Handler none is sent, and each reports so.
 ''' </summary>
 Public Class MasterCommander
+    Public Shared Handler As Func(Of Short, String(), Boolean)
+    Public servercontext As Short
+
     Public Function SendCommand(ByVal command As String(), Optional ByVal priority As Integer = 0, Optional ByVal timeout As Integer = 0, Optional ByVal synchronous As Boolean = False, Optional ByVal userdata As Integer = 0, Optional ByVal callback As Object = Nothing) As Boolean
-        Return False
+        Dim send As Func(Of Short, String(), Boolean) = Handler
+        Return send IsNot Nothing AndAlso send(servercontext, command)
     End Function
 End Class
 
