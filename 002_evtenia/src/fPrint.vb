@@ -421,6 +421,9 @@ Public Class fPrint
         ' Print are caught and dropped here.
         If Not telmevia.Skin.mastercloseflag AndAlso PrintDialog1.ShowDialog(Me) = DialogResult.OK Then
             Try
+                ' The preview leaves its own controller on the document (under Mono), which prints
+                ' to no printer.
+                PrintDocument1.PrintController = New StandardPrintController
                 PrintDocument1.Print()
             Catch ex As Exception
             End Try

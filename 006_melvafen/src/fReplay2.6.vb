@@ -12,6 +12,7 @@ Partial Public Class fReplay2
         metaviewers = New LiveViewer() {searchviewer1, searchviewer2, searchviewer3, searchviewer4, searchviewer5, searchviewer6, searchviewer7, searchviewer8, searchviewer9, searchviewer10, searchviewer11, searchviewer12, searchviewer13, searchviewer14, searchviewer15, searchviewer16}
         For i As Integer = 0 To RECORDVIEWERCOUNT - 1
             recordviewers(i).Tag = i
+            recordviewers(i).Open(New Byte() {}, Nothing, Nothing, 0, 0)
             AddHandler recordviewers(i).Click, AddressOf recordclickhandler
             AddHandler recordviewers(i).VideoDoubleClick, AddressOf recordvideodoubleclickhandler
             AddHandler recordviewers(i).CaptionDoubleClick, AddressOf recordcaptiondoubleclickhandler
@@ -62,6 +63,8 @@ Partial Public Class fReplay2
             metasearchcombo.Properties.Items.Add(galvefen.GetText(Name, 15))
             metaadminobjectindex = metasearchcombo.Properties.Items.Count - 1
         End If
+        mediacontentlistbox.Items.Add(galvefen.GetText(Name, 16))
+        mediacontentlistbox.Items.Add(galvefen.GetText(Name, 17))
         mainmenubar.AddMenuItem("alarms", galvefen.GetText(Name, 2))
         mainmenubar.AddMenuItem("media", galvefen.GetText(Name, 3))
         mainmenubar.AddMenuItem("metadata", galvefen.GetText(Name, 6))
@@ -80,7 +83,11 @@ Partial Public Class fReplay2
         metasearchpanel_SizeChanged(Me, EventArgs.Empty)
         placemetaviewers()
         mainmenubar.ForceItem("alarms")
+        ' The metadata of today.
+        fromdateedit.DateTime = Now.Date
+        todateedit.DateTime = Now.Date.AddDays(1)
         resolutioncombo.SelectedIndex = 0
+        mediacontentlistbox.SelectedIndex = 0
         If mediasearchcombo.Properties.Items.Count > 0 Then mediasearchcombo.SelectedIndex = 0
         If metasearchcombo.Properties.Items.Count > 0 Then metasearchcombo.SelectedIndex = 0
         loadalarms(0)
@@ -241,6 +248,7 @@ Partial Public Class fReplay2
             loadmetadevices(metaservercontext)
         End If
         searchcontrol.Visible = (metasearchcontext < 2)
+        searchcontrol.Enabled = (metasearchcontext < 2)
         metaelementlistbox.Visible = (metasearchcontext = 2)
         searchcontrol.Reset()
         resetselection()

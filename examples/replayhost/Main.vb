@@ -22,6 +22,7 @@ Module Main
     Public Sub Main(ByVal args As String())
         loadtexts()
         ats.globaltimer = New atstiming.MainTimer(60)
+        ats.atslocal.maxdigitalzoom = 10
         ats.maincontext = New MasterAdminContext With {
             .id = 0, .name = "Example", .userid = 1, .userinternalid2 = 1, .username = "operator",
             .group = "ADMINISTRATOR", .systemversion = New PlatformVersion(25, 3, 1), .serverids = {1}}
@@ -32,7 +33,7 @@ Module Main
         server = New SuiteServer(args(0))
         server.Login(ats.maincontext)
         ats.atssystem.serverport = server.port
-        replay = New fReplay2
+        replay = New fReplay2 With {.StartPosition = FormStartPosition.Manual, .Bounds = Rectangle.Inflate(Screen.PrimaryScreen.WorkingArea, -Screen.PrimaryScreen.WorkingArea.Width \ 10, -Screen.PrimaryScreen.WorkingArea.Height \ 10)}
         server.replay = replay
         MasterCommander.Handler = AddressOf server.SendCommand
         Application.Run(replay)
