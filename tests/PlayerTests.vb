@@ -47,63 +47,12 @@ Public Class PlayerTests
         Directory.Delete(folder, True)
     End Sub
 
-    ' Starts the player as Main does and runs the steps on its message loop, one a tick (posted,
-    ' so that a step's modal dialog lets the next step run); a step that returns False is tried
-    ' again on the next tick, for 20 s at most. Then the player closes.
+    ' Starts the player as Main does and runs the steps on its message loop (Steps.runform).
     Private Shared Sub runplayer(ParamArray steps As Func(Of fATSPlayer, Boolean)())
         ats.textresource.Clear()
         ats.mainadmins.Clear()
-        Dim failure As Exception = Nothing
-        Dim current As Integer
-        Dim posted As Boolean
-        Dim since As Date = Date.Now
-        Dim ticker As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler ticker.Tick,
-            Sub()
-                Dim player = Application.OpenForms.OfType(Of fATSPlayer)().FirstOrDefault()
-                If posted OrElse player Is Nothing OrElse Not player.Visible OrElse current > steps.Length Then Return
-                posted = True
-                player.BeginInvoke(
-                    Sub()
-                        posted = False
-                        Dim index = current
-                        current += 1
-                        Try
-                            If index = steps.Length Then
-                                ticker.Stop()
-                                player.Close()
-                            ElseIf Not steps(index)(player) Then
-                                current = index
-                                If (Date.Now - since).TotalSeconds > 20 Then Throw New TimeoutException("step " & index)
-                            Else
-                                since = Date.Now
-                            End If
-                        Catch ex As Exception
-                            failure = If(failure, ex)
-                            current = steps.Length + 1
-                            ticker.Stop()
-                            ' a dialog left open would keep its modal loop running
-                            For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
-                                form.Close()
-                            Next
-                            ' the message loop of Main ends whatever the dialogs do
-                            Application.ExitThread()
-                        End Try
-                    End Sub)
-            End Sub
-        ticker.Start()
-        Type.GetType("player.Main, player").GetMethod("separatemain", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        ticker.Dispose()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        runform(Sub() Type.GetType("player.Main, player").GetMethod("separatemain", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing), steps)
     End Sub
-
-    ' Runs act on the open dialog of type T; False while there is none.
-    Private Shared Function ondialog(Of T As Form)(act As Action(Of T)) As Boolean
-        Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-        If dialog Is Nothing OrElse Not dialog.Visible Then Return False
-        act(dialog)
-        Return True
-    End Function
 
     Private Shared Function answerpassword(password As String) As Func(Of fATSPlayer, Boolean)
         Return Function(p) ondialog(Of fInputBox)(Sub(d)
@@ -331,10 +280,7 @@ Public Class PlayerTests
     End Sub
 
     Private Shared Function okmessage(Optional contains As String = "") As Func(Of fATSPlayer, Boolean)
-        Return Function(p) ondialog(Of fMessageBox)(Sub(d)
-                                                       Assert.That(d.Controls.Find("messagelabel", True)(0).Text, Does.Contain(contains))
-                                                       d.AcceptButton.PerformClick()
-                                                   End Sub)
+        Return Function(p) answermessage(contains)
     End Function
 
     <Test>
@@ -376,19 +322,8 @@ Public Class PlayerTests
                   AddressOf rendered)
     End Sub
 
-    ' A self-signed certificate with its private key, put into the current user's store as
-    ' certmgr puts a PKCS#12 file there; removed again by the caller.
     Private Function makesigner() As X509Certificate2
-        Dim pfx = Path.Combine(folder, "signer.pfx")
-        For Each command As String In {"openssl req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=Test\ Signer -keyout signer.key -out signer.crt",
-                             "openssl pkcs12 -export -in signer.crt -inkey signer.key -out signer.pfx -passout pass:test -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1",
-                             "certmgr -add -c -p test My signer.pfx"}
-            Using run = Process.Start(New ProcessStartInfo("bash", "-c """ & command & " >/dev/null 2>&1""") With {.WorkingDirectory = folder, .UseShellExecute = False})
-                run.WaitForExit()
-                Assert.That(run.ExitCode, [Is].EqualTo(0), command)
-            End Using
-        Next
-        Return New X509Certificate2(pfx, "test")
+        Return Recordings.makesigner(folder)
     End Function
 
     Private Shared Function signcolor(p As fATSPlayer) As Color
@@ -437,10 +372,7 @@ Public Class PlayerTests
                       okmessage("signature"),
                       Function(p) signcolor(p).ToArgb() = Color.FromArgb(224, 60, 60).ToArgb())
         Finally
-            Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
-            store.Open(OpenFlags.ReadWrite)
-            store.Remove(signer)
-            store.Close()
+            removesigner(signer)
         End Try
     End Sub
 

@@ -1,5 +1,7 @@
 Imports System.Drawing.Imaging
 Imports System.IO
+Imports System.Security.Cryptography.X509Certificates
+Imports NUnit.Framework
 Imports atscommon
 
 ''' <summary>Recordings for the tests, written by the program's own ATSWriter.</summary>
@@ -36,6 +38,28 @@ Public Module Recordings
             Next
         Next
         writer.CloseFile()
+    End Sub
+
+    ' A self-signed certificate with its private key, put into the current user's store as
+    ' certmgr puts a PKCS#12 file there; removed again by the caller.
+    Public Function makesigner(folder As String) As X509Certificate2
+        Dim pfx = Path.Combine(folder, "signer.pfx")
+        For Each command As String In {"openssl req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=Test\ Signer -keyout signer.key -out signer.crt",
+                             "openssl pkcs12 -export -in signer.crt -inkey signer.key -out signer.pfx -passout pass:test -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1",
+                             "certmgr -add -c -p test My signer.pfx"}
+            Using run = Process.Start(New ProcessStartInfo("bash", "-c """ & command & " >/dev/null 2>&1""") With {.WorkingDirectory = folder, .UseShellExecute = False})
+                run.WaitForExit()
+                Assert.That(run.ExitCode, [Is].EqualTo(0), command)
+            End Using
+        Next
+        Return New X509Certificate2(pfx, "test")
+    End Function
+
+    Public Sub removesigner(signer As X509Certificate2)
+        Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
+        store.Open(OpenFlags.ReadWrite)
+        store.Remove(signer)
+        store.Close()
     End Sub
 
     ''' <summary>

@@ -8,7 +8,7 @@ Imports NUnit.Framework
 <TestFixture>
 Public Class ReplayScreensTests
 
-    Private Shared Function find(Of T As Control)(host As Control, name As String) As T
+    Friend Shared Function find(Of T As Control)(host As Control, name As String) As T
         Return DirectCast(host.Controls.Find(name, True)(0), T)
     End Function
 

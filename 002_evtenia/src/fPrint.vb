@@ -673,6 +673,8 @@ Public Class fPrint
         columnwidth(3) = (20 * (e.MarginBounds.Width - columnwidth(4))) / columnsum
         '   calculate last pageline
         Dim maxy As Integer = (e.MarginBounds.Top + e.MarginBounds.Height - CInt(fontfooter.GetHeight(e.Graphics)))
+        ' Unclipped: libgdiplus drops a printed line its layout rectangle would clip.
+        Dim rowformat As New StringFormat(StringFormatFlags.NoClip)
         '   print data rows
         For row As Integer = statusoffset To alarmreportrecordlist.Count - 1
             '   background
@@ -683,28 +685,28 @@ Public Class fPrint
             '   alarmtime
             logosize.Width = columnwidth(0)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmtime, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmtime, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
             '   alarmdevice
             x += columnwidth(0)
             logosize.Width = columnwidth(1)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdevice, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdevice, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
             '   alarmsource
             x += columnwidth(1)
             logosize.Width = columnwidth(2)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmsource, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmsource, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
             '   alarmdata
             x += columnwidth(2)
             logosize.Width = columnwidth(3)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdata, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdata, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
             '   alarmcomment
             x += columnwidth(3)
             logosize.Width = columnwidth(4)
             logosize.Height = captionheight
             ' Prints only the last comment entry, shortened by getalarmcommentshort.
-            e.Graphics.DrawString(getalarmcommentshort(alarmreportrecordlist(row).alarmcomment), fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
+            e.Graphics.DrawString(getalarmcommentshort(alarmreportrecordlist(row).alarmcomment), fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
             '   finalize line
             y += captionheight
             ' Advanced once per drawn row, so the next page resumes at the first row not yet
