@@ -257,10 +257,12 @@ Public Class ReplayHostTests
         Assert.That(engine.GetDeviceCount(), [Is].EqualTo(1))
     End Sub
 
-    ' The metadata page with device 1 and its source Plate chosen, rows or tiles.
-    Private Shared Function choosemetadata(rows As Boolean) As Func(Of fReplay2, Boolean)
+    ' The metadata page with the source Plate of device 1 (entry 0: the server's devices) or of
+    ' server 1 (entry 1: all servers) chosen, rows or tiles.
+    Private Shared Function choosemetadata(rows As Boolean, Optional entry As Integer = 0) As Func(Of fReplay2, Boolean)
         Return Function(r)
-                   If Not r.mainmenubar.ForceItem("metadata") OrElse r.devicegrid.RowCount <> 2 Then Return False
+                   If Not r.mainmenubar.ForceItem("metadata") Then Return False
+                   r.metasearchcombo.SelectedIndex = entry
                    r.devicegrid.FocusedRowHandle = 0
                    ReplayScreensTests.find(Of telmevia.SkinComboBox)(r.searchcontrol, "metagroupcombo").SelectedIndex = 2
                    ReplayScreensTests.find(Of telmevia.SkinListBox)(r.searchcontrol, "metalistcombo").SelectedIndex = 1
@@ -295,9 +297,9 @@ Public Class ReplayHostTests
     End Sub
 
     <Test>
-    Public Sub MetadataIsExportedToAFileAndTheChartAndSceneOpen()
+    Public Sub MetadataOfAllServersIsExportedToAFileAndTheChartAndSceneOpen()
         Dim export = Path.Combine(folder, "plates.txt")
-        runhost(choosemetadata(True),
+        runhost(choosemetadata(True, 1),
                 Function(r) act(AddressOf r.exportmetabutton.PerformClick)(r),
                 Function(r) answerdialog(export),
                 Function(r) r.exportmetabutton.Enabled AndAlso File.Exists(export),

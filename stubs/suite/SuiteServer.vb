@@ -22,7 +22,7 @@ Imports atsobservercommon
 Partial Public Class SuiteServer
     Private Const TIMEFORMAT As String = "yyyy-MM-dd HH:mm:ss"
     Private Const ALARMPAGESIZE As Integer = 20
-    Private Const SERVERCONTEXT As Short = 0
+    Private Const MEDIASERVER As Short = 0
 
     ''' <summary>
     ''' The window whose callbacks take the answers.
@@ -44,7 +44,7 @@ Partial Public Class SuiteServer
     ''' sources of its server, the users and the SMTP accounts.
     ''' </summary>
     Public Sub Login(ByVal context As MasterAdminContext)
-        Dim dataset As MainServerDataSet = context.servers(SERVERCONTEXT).serverdataset
+        Dim dataset As MainServerDataSet = context.servers(MEDIASERVER).serverdataset
         For Each record As String() In kind("device")
             dataset.DEVICES.Rows.Add(CShort(record(1)), record(2))
             dataset.STREAMS.Rows.Add(CShort(record(1)))
@@ -99,7 +99,7 @@ Partial Public Class SuiteServer
     End Function
 
     Private Shared Function eventsource(ByVal deviceid As String, ByVal sourceid As String) As Integer
-        Return CommonShared.GetDeviceEventSource(SERVERCONTEXT + 1, CShort(deviceid), CInt(sourceid))
+        Return CommonShared.GetDeviceEventSource(MEDIASERVER + 1, CShort(deviceid), CInt(sourceid))
     End Function
 
     Private Function devicename(ByVal deviceid As String) As String
@@ -174,7 +174,7 @@ Partial Public Class SuiteServer
         ' objects have no metadata here
         If command(3).StartsWith("O") Then Return New List(Of String())
         Return kind("meta").Where(Function(m) stamp(m(3)) >= first AndAlso stamp(m(3)) < last AndAlso
-                                      (devices.Length = 0 OrElse devices.Contains(If(servercontext = -1, Converter.ToString(SERVERCONTEXT + 1), m(1)))) AndAlso
+                                      (devices.Length = 0 OrElse devices.Contains(If(servercontext = -1, Converter.ToString(MEDIASERVER + 1), m(1)))) AndAlso
                                       (sourcelist.Length = 0 OrElse sourcelist.Contains(If(bymap, Converter.ToString(eventsource(m(1), m(2))), m(2)))) AndAlso
                                       (command(5) = "" OrElse filter.Match(m(4)))).OrderBy(Function(m) stamp(m(3))).Skip(Converter.ToInteger(command(9))).Take(Converter.ToInteger(command(8))).ToList
     End Function
@@ -186,14 +186,14 @@ Partial Public Class SuiteServer
             Case "search"
                 post(Sub()
                          For Each meta As String() In found
-                             replay.MetaSearchResultCallback(SERVERCONTEXT, searchid, CInt(meta(2)), CInt(meta(1)), meta(4), stamp(meta(3)), 0)
+                             replay.MetaSearchResultCallback(MEDIASERVER, searchid, CInt(meta(2)), CInt(meta(1)), meta(4), stamp(meta(3)), 0)
                          Next
                          replay.MetaSearchStatusCallback(servercontext, searchid, 0)
                      End Sub)
             Case "export"
                 ' records: [context + 1 from the administrator server], source, device, data, time, spare
                 Dim data As String = If(found.Count = 0, "-1", String.Concat(found.Select(Function(m) ChrW(30) & String.Join(ChrW(31),
-                                        If(servercontext = -1, Converter.ToString(SERVERCONTEXT + 1), ""), m(2), m(1), m(4), stamp(m(3)), 0))))
+                                        If(servercontext = -1, Converter.ToString(MEDIASERVER + 1), ""), m(2), m(1), m(4), stamp(m(3)), 0))))
                 ' the chart asks with "1"
                 If command(10) = "1" Then
                     post(Sub() replay.chartdialog?.MetaDataExportCallback(servercontext, searchid, data))
