@@ -301,6 +301,7 @@ Partial Class fChart
         '
         Me.axiscombo.Location = New System.Drawing.Point(88, 96)
         Me.axiscombo.Name = "axiscombo"
+        Me.axiscombo.Properties.AccessibleDescription = "combo|12"
         Me.axiscombo.Properties.AllowFocused = False
         Me.axiscombo.Properties.Appearance.BackColor = System.Drawing.Color.FromArgb(CType(CType(39, Byte), Integer), CType(CType(39, Byte), Integer), CType(CType(39, Byte), Integer))
         Me.axiscombo.Properties.Appearance.Options.UseBackColor = True

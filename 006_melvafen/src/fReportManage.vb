@@ -139,11 +139,11 @@ Public Class fReportManage
         reportgrid.BeginDataUpdate()
         reporttable.Clear()
         Dim reports As MainAdministratorDataSet.REPORTPROFILERow() = maincontext.admindataset.REPORTPROFILE.Select()
-        Dim reportsp As MainAdministratorDataSet.REPORTTASKRow() = maincontext.admindataset.REPORTTASK.Select()
         For i As Integer = 0 To reports.Length - 1
             ' Rows with userinternalid 0 are shown to everyone. Rows owned by another user are
             ' skipped unless userid is 1.
             If reports(i).userinternalid <> 0 AndAlso reports(i).userinternalid <> maincontext.userinternalid2 AndAlso maincontext.userid <> 1 Then Continue For
+            Dim reportsp As MainAdministratorDataSet.REPORTTASKRow() = maincontext.admindataset.REPORTTASK.Select("id=" & atscomm.Converter.ToString(reports(i).id))
             Dim newreport As REPORTRow = reporttable.NewREPORTRow
             With newreport
                 .id = reports(i).id
@@ -158,10 +158,10 @@ Public Class fReportManage
                 ' any destination containing "@" counts as e-mail. A path such as "\\share\out"
                 ' counts as a file, any other non-empty text counts as FTP, and an empty
                 ' destination leaves the column blank.
-                If reportsp(i).destination <> "" Then
-                    If reportsp(i).destination.Contains("@") Then
+                If reportsp.Length > 0 AndAlso reportsp(0).destination <> "" Then
+                    If reportsp(0).destination.Contains("@") Then
                         .action = "E-MAIL"
-                    ElseIf reportsp(i).destination.Contains("\") Then
+                    ElseIf reportsp(0).destination.Contains("\") Then
                         .action = "FILE"
                     Else
                         .action = "FTP"

@@ -166,7 +166,7 @@ Public Class MainAdministratorDataSet
         Inherits TypedTable(Of REPORTPROFILERow)
 
         Public Sub New()
-            MyBase.New("REPORTPROFILE", "id", GetType(Integer), "name", GetType(String), "description", GetType(String), "userinternalid", GetType(Long))
+            MyBase.New("REPORTPROFILE", "id", GetType(Integer), "name", GetType(String), "description", GetType(String), "userinternalid", GetType(Long), "period", GetType(Integer), "charttype", GetType(Integer), "axis", GetType(Integer), "scheme", GetType(Integer), "colorindex", GetType(Integer), "options", GetType(Integer), "title", GetType(String), "datakey", GetType(String))
         End Sub
 
     End Class
@@ -199,6 +199,54 @@ Public Class MainAdministratorDataSet
         Public ReadOnly Property userinternalid As Long
             Get
                 Return Me("userinternalid")
+            End Get
+        End Property
+
+        Public ReadOnly Property period As Integer
+            Get
+                Return Me("period")
+            End Get
+        End Property
+
+        Public ReadOnly Property charttype As Integer
+            Get
+                Return Me("charttype")
+            End Get
+        End Property
+
+        Public ReadOnly Property axis As Integer
+            Get
+                Return Me("axis")
+            End Get
+        End Property
+
+        Public ReadOnly Property scheme As Integer
+            Get
+                Return Me("scheme")
+            End Get
+        End Property
+
+        Public ReadOnly Property colorindex As Integer
+            Get
+                Return Me("colorindex")
+            End Get
+        End Property
+
+        Public ReadOnly Property options As Integer
+            Get
+                Return Me("options")
+            End Get
+        End Property
+
+        Public ReadOnly Property title As String
+            Get
+                Return Me("title")
+            End Get
+        End Property
+
+        Public ReadOnly Property datakey As String
+            Get
+                Return Me("datakey")
             End Get
         End Property
 
