@@ -72,6 +72,8 @@ Partial Public Class SuiteServer
                 Return mediacommand(servercontext, command)
             Case "metadata"
                 Return metadatacommand(servercontext, command)
+            Case "report"
+                Return reportcommand(command)
         End Select
         Return False
     End Function
