@@ -4,6 +4,7 @@ Imports System.Windows.Forms
 Imports atsobservercommon
 Imports DevExpress.XtraCharts
 Imports NUnit.Framework
+Imports tests.ReplayScreensTests
 
 ' fChart opened as fReplay2's chart button opens it, the suite's stand-in (stubs/suite) answering its
 ' commands from a data folder: device 3 with the sources Line, seen twice on the first day, and
@@ -17,18 +18,6 @@ Public Class ChartTests
     Private replay As melvafen.fReplay2
     Private server As replayhost.SuiteServer
     Private ReadOnly day As New Date(2024, 3, 4, 0, 0, 0, DateTimeKind.Local)
-
-    Private Shared Function find(Of T As Control)(host As Control, name As String) As T
-        Return DirectCast(host.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Sub pumpuntil(done As Func(Of Boolean))
-        Dim limit As Date = Date.Now.AddSeconds(20)
-        While Not done() AndAlso Date.Now < limit
-            Application.DoEvents()
-            Thread.Sleep(10)
-        End While
-    End Sub
 
     ' once a form of type T (and of the type name given) shows, a modal dialog holding the thread,
     ' action answers it

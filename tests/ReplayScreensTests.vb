@@ -8,11 +8,11 @@ Imports NUnit.Framework
 <TestFixture>
 Public Class ReplayScreensTests
 
-    Private Shared Function find(Of T As Control)(host As Control, name As String) As T
+    Friend Shared Function find(Of T As Control)(host As Control, name As String) As T
         Return DirectCast(host.Controls.Find(name, True)(0), T)
     End Function
 
-    Private Shared Sub pumpuntil(done As Func(Of Boolean))
+    Friend Shared Sub pumpuntil(done As Func(Of Boolean))
         Dim limit As Date = Date.Now.AddSeconds(10)
         While Not done() AndAlso Date.Now < limit
             Application.DoEvents()

@@ -117,15 +117,11 @@ Partial Public Class fChart
         mainchartcontrol.BackColor = backs(background)
         mainchartcontrol.OptionsPrint.Landscape = pages(orientation)
         mainchartcontrol.OptionsPrint.ImageFormat = If(quality = 1, PrintImageFormat.Metafile, PrintImageFormat.Bitmap)
-        Try
-            If target = 2 Then
-                mainchartcontrol.Print()
-            Else
-                mainchartcontrol.ExportToImage(chartsavedialog.FileName, formats(target))
-            End If
-        Catch ex As Exception
-            atsobservercommon.ats.MessageBox(Me, ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, atsobservercommon.ats.msgboxtitle)
-        End Try
+        If target = 2 Then
+            mainchartcontrol.Print()
+        Else
+            mainchartcontrol.ExportToImage(chartsavedialog.FileName, formats(target))
+        End If
         mainchartcontrol.BackColor = Color.Empty
     End Sub
 

@@ -22,7 +22,6 @@ Partial Public Class SuiteServer
         Dim task As DataRow = dataset.REPORTTASK.Select("id=" & Converter.ToString(id)).FirstOrDefault
         Select Case command(1)
             Case "save"
-                ' the columns after the id in the order of the command
                 profile = dataset.REPORTPROFILE.Select().FirstOrDefault(Function(p) p.name = command(2) AndAlso p.userinternalid = Converter.ToLong(command(4)))
                 If profile Is Nothing Then
                     id = If(dataset.REPORTPROFILE.Count = 0, 1, dataset.REPORTPROFILE.Select().Max(Function(p) p.id) + 1)
@@ -31,6 +30,7 @@ Partial Public Class SuiteServer
                     task = dataset.REPORTTASK.NewRow
                     task("id") = id
                 End If
+                ' the columns after the id in the order of the command
                 post(Sub()
                          profile.ItemArray = {profile("id")}.Concat(command.Skip(2)).ToArray
                          If profile.RowState = DataRowState.Detached Then dataset.REPORTPROFILE.Rows.Add(profile) : dataset.REPORTTASK.Rows.Add(task)
