@@ -93,7 +93,7 @@ Partial Public Class fChart
     ''' <summary>
     ''' fChartExport's codes: target 0 PNG, 1 JPEG, 2 the printer, 3 BMP; background 0 as shown,
     ''' 1 white, 2 transparent; orientation 0 as the chart is wider or higher, 1 portrait,
-    ''' 2 landscape; quality 0 the chart's pixels, 1 drawn at the printer's (or twice the) resolution.
+    ''' 2 landscape; quality 0 the chart's pixels, 1 twice as many.
     ''' </summary>
     Private Sub exportchart(ByVal forprint As Boolean)
         Dim dialog As New fChartExport
