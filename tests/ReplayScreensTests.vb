@@ -12,7 +12,7 @@ Public Class ReplayScreensTests
         Return DirectCast(host.Controls.Find(name, True)(0), T)
     End Function
 
-    Private Shared Sub pumpuntil(done As Func(Of Boolean))
+    Friend Shared Sub pumpuntil(done As Func(Of Boolean))
         Dim limit As Date = Date.Now.AddSeconds(10)
         While Not done() AndAlso Date.Now < limit
             Application.DoEvents()
