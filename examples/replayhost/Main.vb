@@ -21,6 +21,9 @@ Module Main
     <STAThread>
     Public Sub Main(ByVal args As String())
         loadtexts()
+        ' the client's look: the suite's dark skin, as the player selects it
+        DevExpress.Skins.SkinManager.Default.RegisterAssembly(GetType(DevExpress.UserSkins.ateasskins).Assembly)
+        DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName = "ateasdark"
         ats.globaltimer = New atstiming.MainTimer(60)
         ats.atslocal.maxdigitalzoom = 10
         ats.maincontext = New MasterAdminContext With {
@@ -33,7 +36,7 @@ Module Main
         server = New SuiteServer(args(0))
         server.Login(ats.maincontext)
         ats.atssystem.serverport = server.port
-        replay = New fReplay2 With {.StartPosition = FormStartPosition.Manual, .Bounds = Rectangle.Inflate(Screen.PrimaryScreen.WorkingArea, -Screen.PrimaryScreen.WorkingArea.Width \ 10, -Screen.PrimaryScreen.WorkingArea.Height \ 10)}
+        replay = New fReplay2 With {.StartPosition = FormStartPosition.CenterScreen}
         server.replay = replay
         MasterCommander.Handler = AddressOf server.SendCommand
         Application.Run(replay)
