@@ -421,6 +421,9 @@ Public Class fPrint
         ' Print are caught and dropped here.
         If Not telmevia.Skin.mastercloseflag AndAlso PrintDialog1.ShowDialog(Me) = DialogResult.OK Then
             Try
+                ' The dialog gives the document a controller with a status window, which under Mono
+                ' sends no job to the printer; the standard one prints.
+                PrintDocument1.PrintController = New StandardPrintController
                 PrintDocument1.Print()
             Catch ex As Exception
             End Try

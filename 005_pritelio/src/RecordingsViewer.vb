@@ -437,7 +437,7 @@ Public Class RecordingsViewer
         ' The base width is rounded down to a multiple of 20 so that it divides evenly by the bar
         ' counts 2, 4 and 10. For example, a factor of 1.1 gives 88, which becomes 80, and 80 / 10
         ' = 8 px.
-        barbasewidth = barbasewidth \ 20 * 20
+        barbasewidth = (barbasewidth \ 20) * 20
         'A seconda del numero di intervalli in un DOCKINTERVALO, calcola la dimensione degli intervalli interni...
         barintervalwidth = barbasewidth / barintervalcount
     End Sub

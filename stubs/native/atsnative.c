@@ -5,7 +5,8 @@
  *    FindCloseChangeNotification, WaitForSingleObject) over inotify;
  *  - the VfW AVIFile calls and winmm's mmioStringToFOURCC, writing a RIFF AVI file with
  *    uncompressed frames (no VfW compressor is to be had here) and a PCM audio stream;
- *  - uxtheme's SetWindowTheme, which has no theme to change under X11.
+ *  - uxtheme's SetWindowTheme, which has no theme to change under X11;
+ *  - Shlwapi's ColorRGBToHLS and ColorHLSToRGB: hue, luminance and saturation on a 0-240 scale.
  */
 #include <stdint.h>
 #include <stdio.h>
@@ -83,6 +84,60 @@ int SetWindowTheme(void *window, const uint16_t *subappname, const uint16_t *sub
 {
     (void)window; (void)subappname; (void)subidlist;
     return 0;
+}
+
+/* ---- Shlwapi HLS colours (0-240 scale; a COLORREF holds red in the low byte) ---- */
+
+#define HLSMAX 240
+#define RGBMAX 255
+
+void ColorRGBToHLS(uint32_t rgb, uint16_t *hue, uint16_t *luminance, uint16_t *saturation)
+{
+    int r = rgb & 0xFF, g = (rgb >> 8) & 0xFF, b = (rgb >> 16) & 0xFF;
+    int max = r > g ? (r > b ? r : b) : (g > b ? g : b);
+    int min = r < g ? (r < b ? r : b) : (g < b ? g : b);
+    int l = ((max + min) * HLSMAX + RGBMAX) / (2 * RGBMAX), h = 160, s = 0;
+    if (max != min) {
+        int d = max - min;
+        s = l <= HLSMAX / 2 ? (d * HLSMAX + (max + min) / 2) / (max + min)
+                            : (d * HLSMAX + (2 * RGBMAX - max - min) / 2) / (2 * RGBMAX - max - min);
+        int rd = ((max - r) * (HLSMAX / 6) + d / 2) / d;
+        int gd = ((max - g) * (HLSMAX / 6) + d / 2) / d;
+        int bd = ((max - b) * (HLSMAX / 6) + d / 2) / d;
+        if (r == max) h = bd - gd;
+        else if (g == max) h = HLSMAX / 3 + rd - bd;
+        else h = 2 * HLSMAX / 3 + gd - rd;
+        if (h < 0) h += HLSMAX;
+        if (h > HLSMAX) h -= HLSMAX;
+    }
+    *hue = (uint16_t)h; *luminance = (uint16_t)l; *saturation = (uint16_t)s;
+}
+
+static int huetorgb(int n1, int n2, int hue)
+{
+    if (hue < 0) hue += HLSMAX;
+    if (hue > HLSMAX) hue -= HLSMAX;
+    if (hue < HLSMAX / 6) return n1 + ((n2 - n1) * hue + HLSMAX / 12) / (HLSMAX / 6);
+    if (hue < HLSMAX / 2) return n2;
+    if (hue < HLSMAX * 2 / 3) return n1 + ((n2 - n1) * (HLSMAX * 2 / 3 - hue) + HLSMAX / 12) / (HLSMAX / 6);
+    return n1;
+}
+
+static int clampbyte(int v) { return v < 0 ? 0 : v > 255 ? 255 : v; }
+
+uint32_t ColorHLSToRGB(uint16_t hue, uint16_t luminance, uint16_t saturation)
+{
+    int h = hue, l = luminance, s = saturation, r, g, b;
+    if (s == 0) {
+        r = g = b = l * RGBMAX / HLSMAX;
+    } else {
+        int m2 = l <= HLSMAX / 2 ? (l * (HLSMAX + s) + HLSMAX / 2) / HLSMAX : l + s - (l * s + HLSMAX / 2) / HLSMAX;
+        int m1 = 2 * l - m2;
+        r = (huetorgb(m1, m2, h + HLSMAX / 3) * RGBMAX + HLSMAX / 2) / HLSMAX;
+        g = (huetorgb(m1, m2, h) * RGBMAX + HLSMAX / 2) / HLSMAX;
+        b = (huetorgb(m1, m2, h - HLSMAX / 3) * RGBMAX + HLSMAX / 2) / HLSMAX;
+    }
+    return (uint32_t)clampbyte(r) | (uint32_t)clampbyte(g) << 8 | (uint32_t)clampbyte(b) << 16;
 }
 
 /* ---- AVI file writer ---- */
