@@ -447,6 +447,13 @@ Public Class fPrint
     '   page printing
     '   =============
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics draw shapes in hundredths of an inch but place text in points,
+        ' which moves text off its place and out of its layout rectangles. Drawing in points scaled
+        ' to hundredths of an inch puts both in place (the text at 72 % of its size).
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
         '   delegate printing
         Select Case report
             ' report, set by the Prepare method called before the form loads, selects the page
