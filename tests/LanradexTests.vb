@@ -149,4 +149,50 @@ Public Class LanradexTests
         Assert.That(viewer.IsDeviceMarked(7), [Is].False)
     End Sub
 
+    ''' <summary>Raises a label's protected mouse handler, as the pointer there would.</summary>
+    Private Shared Sub mouse(control As Control, handler As String, x As Integer, y As Integer)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    <Test>
+    Public Sub PTZPadAndZoomStripGiveTheDraggedValuesAndSnapBack()
+        Using form As New Form
+            Dim ptz As New ucPTZ()
+            form.Controls.Add(ptz)
+            form.Show()
+            Dim values As New List(Of String)
+            AddHandler ptz.PanTiltChanged, Sub(pan, tilt, source) values.Add(pan & "," & tilt & "," & source)
+            AddHandler ptz.ZoomChanged, Sub(zoom, source) values.Add("z" & zoom)
+            ' 41 cells of 120 / 41 pixels across the pad: the top right corner is pan 20, tilt 20.
+            mouse(ptz.mainlabel, "OnMouseDown", 60, 60)
+            mouse(ptz.mainlabel, "OnMouseMove", 119, 0)
+            mouse(ptz.mainlabel, "OnMouseUp", 119, 0)
+            mouse(ptz.zoomlabel, "OnMouseDown", 10, 119)
+            mouse(ptz.zoomlabel, "OnMouseUp", 10, 119)
+            Assert.That(values, [Is].EqualTo({"20,20,2", "0,0,2", "z-20", "z0"}))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub PresetsPageByTwelveUpToTheHundredth()
+        Dim data As New MainServerDataSet()
+        data.PRESETS.Rows.Add(1S, 14, "Road")
+        data.PRESETS.Rows.Add(1S, 100, "Last")
+        Dim presets As New ucPresets()
+        Dim raised As New List(Of Integer)
+        AddHandler presets.Preset, Sub(id, edit, button) raised.Add(id)
+        presets.Open(data.PRESETS.Select())
+        presets.nextbutton.PerformClick()
+        mouse(presets.presetlabel2, "OnMouseDown", 5, 5)
+        For n = 1 To 9
+            presets.nextbutton.PerformClick()
+        Next
+        ' The last page shows 97 to 100 and blanks.
+        Assert.That(presets.presetlabel4.Text & "|" & presets.presetlabel5.Text, [Is].EqualTo("100|"))
+        mouse(presets.presetlabel4, "OnMouseDown", 5, 5)
+        presets.previousbutton.PerformClick()
+        mouse(presets.presetlabel4, "OnMouseDown", 5, 5)
+        Assert.That(raised, [Is].EqualTo({14, 100}))
+    End Sub
+
 End Class

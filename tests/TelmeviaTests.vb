@@ -218,4 +218,65 @@ Public Class TelmeviaTests
         End Using
     End Sub
 
+    Private Class TestMenuTree
+        Inherits SkinMenuTreeList
+        Public Function Row(node As DevExpress.XtraTreeList.Nodes.TreeListNode) As Integer
+            Return Enumerable.Range(0, Height).First(Function(y) CalcHitInfo(New Point(60, y)).Node Is node)
+        End Function
+        Public Sub Click(node As DevExpress.XtraTreeList.Nodes.TreeListNode)
+            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, 60, Row(node), 0))
+        End Sub
+    End Class
+
+    <Test>
+    Public Sub MenuTreeFindsNodesByKeyAndReportsTheClickedNodesContext()
+        Using form As New Form
+            Dim tree As New TestMenuTree With {.Size = New Size(200, 200)}
+            tree.Columns.Add(New DevExpress.XtraTreeList.Columns.TreeListColumn With {.VisibleIndex = 0, .Width = 180, .SortOrder = DevExpress.Data.ColumnSortOrder.Ascending})
+            form.Controls.Add(tree)
+            form.Show()
+            Dim server = tree.AppendNode(New Object() {"North"}, Nothing, New NodeContext("s1", "server"))
+            Dim gate = tree.AppendNode(New Object() {"Gate"}, server, New NodeContext("s1d1", 2))
+            Dim yard = tree.AppendNode(New Object() {"Yard"}, server, New NodeContext("s1d2", 1))
+            Dim clicked As New List(Of String)
+            AddHandler tree.NodeClicked, Sub(sender, context) clicked.Add(context.nodekey & If(context.node.Expanded, "+", "-"))
+
+            tree.Click(server)
+            Assert.That(tree.GetExpandedNodes("s1"), [Is].Empty)
+            tree.Click(tree.FindNodeByNodeKey("s1d1", True))
+            ' A click toggles the node before it is reported.
+            Assert.That(clicked, [Is].EqualTo({"s1+", "s1d1+"}))
+            ' Children sort by their sort value before their text.
+            Assert.That(tree.Row(yard), [Is].LessThan(tree.Row(gate)))
+            tree.ClearNode(server)
+            Assert.That(tree.FindNodeByNodeKey("s1d1", True), [Is].Null)
+            Assert.That(tree.FindNodeByNodeKey("s1", True), [Is].SameAs(server))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TransitionFadesToTheStopColourInEightSteps()
+        Using form As New Form
+            Dim label As New Label
+            form.Controls.Add(label)
+            form.Show()
+            Dim transition As New Transition
+            Dim colours As New List(Of Color)
+            Dim id As Long
+            transition.RunColorTransition(id, label, Color.FromArgb(0, 0, 0), Color.FromArgb(200, 80, 16), Sub(c) colours.Add(c))
+            Dim watch = Diagnostics.Stopwatch.StartNew()
+            Do While colours.Count < 8 AndAlso watch.ElapsedMilliseconds < 5000
+                Application.DoEvents()
+                Threading.Thread.Sleep(5)
+            Loop
+            Threading.Thread.Sleep(100)
+            Application.DoEvents()
+            transition.Close()
+            Assert.That(id, [Is].EqualTo(1L))
+            Assert.That(colours.Count, [Is].EqualTo(8))
+            Assert.That(colours(0), [Is].EqualTo(Color.FromArgb(25, 10, 2)))
+            Assert.That(colours.Last(), [Is].EqualTo(Color.FromArgb(200, 80, 16)))
+        End Using
+    End Sub
+
 End Class

@@ -15,14 +15,14 @@ Partial Public Class fControls
     Private Sub addtimelinepage()
         Dim page = addpage("Timeline, events, wall, chart, map")
         place(page, recordings, "RecordingsViewer: Gate and Yard today (drag to move the time, wheel to zoom; hover an event or bookmark)", 8, 6, 990, 110)
-        place(page, eventmanager, "EventManager: pick a device, tick it, set its responses", 8, 140, 330, 444)
-        place(page, videowall, "VideoWallControl: 4 x 2 monitors (click one)", 350, 140, 420, 230)
-        place(page, mapholder, "MapHolder with the site map", 350, 394, 420, 190)
-        Dim chartpanel = place(page, New Panel With {.AutoScroll = True}, "BarChartControl: recorded data per camera", 782, 140, 216, 400)
+        place(page, eventmanager, "EventManager: pick a device, tick it, set its responses", 8, 140, 456, 444)
+        place(page, videowall, "VideoWallControl: 4 x 2 monitors (click one)", 476, 140, 300, 200)
+        place(page, mapholder, "MapHolder with the site map", 476, 364, 300, 220)
+        Dim chartpanel = place(page, New Panel With {.AutoScroll = True}, "BarChartControl: data per camera", 788, 140, 200, 400)
         chartpanel.Controls.Add(barchart)
-        barchart.Width = 196
-        addbutton(page, "Sort by device", 782, 558, 106, Sub() sortchart(BarChartControl.SORTTYPE.XVALUES, True))
-        addbutton(page, "Sort by count", 892, 558, 106, Sub() sortchart(BarChartControl.SORTTYPE.YVALUES, False))
+        barchart.Width = 180
+        addbutton(page, "Sort by camera", 788, 558, 98, Sub() sortchart(BarChartControl.SORTTYPE.XVALUES, True))
+        addbutton(page, "Sort by size", 890, 558, 98, Sub() sortchart(BarChartControl.SORTTYPE.YVALUES, False))
 
         ' The recordings of the day: Gate recorded from 8 to 18 o'clock (one bit for each two
         ' minutes of an hour), Yard in extended rows (a hex digit for each minute, two bits for
@@ -100,7 +100,7 @@ Partial Public Class fControls
 
         mapholder.SetCaptionText("Site map: North")
         Dim map As New Form With {.TopLevel = False, .FormBorderStyle = FormBorderStyle.None, .BackColor = Color.FromArgb(70, 90, 70)}
-        For Each device In New Object() {New Object() {1S, 40, 30}, New Object() {2S, 200, 90}, New Object() {4S, 320, 40}}
+        For Each device In New Object() {New Object() {1S, 20, 30}, New Object() {2S, 120, 110}, New Object() {4S, 200, 40}}
             Dim id As Short = device(0)
             Dim pin As New Button With {.Text = ats.GetDeviceTextSimple(ats.maincontext, 0, id), .Location = New Point(device(1), device(2)), .AutoSize = True, .BackColor = Color.Goldenrod}
             AddHandler pin.Click, Sub() report("MapHolder", "map click on camera " & id)
