@@ -421,8 +421,8 @@ Public Class fPrint
         ' Print are caught and dropped here.
         If Not telmevia.Skin.mastercloseflag AndAlso PrintDialog1.ShowDialog(Me) = DialogResult.OK Then
             Try
-                ' The preview leaves its own controller on the document (under Mono), which prints
-                ' to no printer.
+                ' The dialog gives the document a controller with a status window, which under Mono
+                ' sends no job to the printer; the standard one prints.
                 PrintDocument1.PrintController = New StandardPrintController
                 PrintDocument1.Print()
             Catch ex As Exception
@@ -447,6 +447,13 @@ Public Class fPrint
     '   page printing
     '   =============
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics draw shapes in hundredths of an inch but place text in points,
+        ' which moves text off its place and out of its layout rectangles. Drawing in points scaled
+        ' to hundredths of an inch puts both in place (the text at 72 % of its size).
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
         '   delegate printing
         Select Case report
             ' report, set by the Prepare method called before the form loads, selects the page
@@ -673,8 +680,6 @@ Public Class fPrint
         columnwidth(3) = (20 * (e.MarginBounds.Width - columnwidth(4))) / columnsum
         '   calculate last pageline
         Dim maxy As Integer = (e.MarginBounds.Top + e.MarginBounds.Height - CInt(fontfooter.GetHeight(e.Graphics)))
-        ' Unclipped: libgdiplus drops a printed line its layout rectangle would clip.
-        Dim rowformat As New StringFormat(StringFormatFlags.NoClip)
         '   print data rows
         For row As Integer = statusoffset To alarmreportrecordlist.Count - 1
             '   background
@@ -685,28 +690,28 @@ Public Class fPrint
             '   alarmtime
             logosize.Width = columnwidth(0)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmtime, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmtime, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   alarmdevice
             x += columnwidth(0)
             logosize.Width = columnwidth(1)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdevice, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdevice, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   alarmsource
             x += columnwidth(1)
             logosize.Width = columnwidth(2)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmsource, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmsource, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   alarmdata
             x += columnwidth(2)
             logosize.Width = columnwidth(3)
             logosize.Height = captionheight
-            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdata, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
+            e.Graphics.DrawString(alarmreportrecordlist(row).alarmdata, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   alarmcomment
             x += columnwidth(3)
             logosize.Width = columnwidth(4)
             logosize.Height = captionheight
             ' Prints only the last comment entry, shortened by getalarmcommentshort.
-            e.Graphics.DrawString(getalarmcommentshort(alarmreportrecordlist(row).alarmcomment), fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize), rowformat)
+            e.Graphics.DrawString(getalarmcommentshort(alarmreportrecordlist(row).alarmcomment), fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   finalize line
             y += captionheight
             ' Advanced once per drawn row, so the next page resumes at the first row not yet
