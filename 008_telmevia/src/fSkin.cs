@@ -49,6 +49,8 @@ namespace telmevia
         public fSkin()
         {
             FormBorderStyle = FormBorderStyle.None;
+            // the text colour of the skin's controls, which the labels of a screen take from it
+            ForeColor = Color.FromArgb(227, 227, 227);
             SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer | ControlStyles.AllPaintingInWmPaint, true);
         }
 
