@@ -19,17 +19,6 @@ Public Class ChartTests
     Private server As replayhost.SuiteServer
     Private ReadOnly day As New Date(2024, 3, 4, 0, 0, 0, DateTimeKind.Local)
 
-    ' once a form of type T (and of the type name given) shows, a modal dialog holding the thread,
-    ' action answers it
-    Private Shared Sub answer(Of T As Form)(action As Action(Of T), Optional typename As String = Nothing)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (typename Is Nothing OrElse f.GetType().Name = typename))
-                                   If form IsNot Nothing Then timer.Dispose() : action(form)
-                               End Sub
-        timer.Start()
-    End Sub
-
     <SetUp>
     Public Sub openchart()
         ats.textresource("fChart") = New SortedList(Of Integer, String) From {{10, "Hours|Days"}, {11, "Bars|Pie|Doughnut"}, {12, "By source|By device"}, {13, "All"}, {14, "Default|Office|Verve|Grayscale"}, {24, "Total"}}
@@ -82,11 +71,8 @@ Public Class ChartTests
     Public Sub ExportWritesAnImageOfTheChart()
         Dim file As String = Path.Combine(Path.GetTempPath(), "chart19.png")
         IO.File.Delete(file)
-        answer(Of melvafen.fChartExport)(Sub(dialog) find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick())
-        answer(Of Form)(Sub(dialog)
-                            dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = file
-                            dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                        End Sub, "DialogForm")
+        answerwhen(Function() ondialog(Of melvafen.fChartExport)(Sub(dialog) find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick()))
+        answerwhen(Function() answerdialog(file))
         find(Of telmevia.SkinButton)(chart, "exportbutton").PerformClick()
         Using image As Drawing.Image = Drawing.Image.FromFile(file)
             Assert.That(image.Size, [Is].EqualTo(control.Size))
@@ -99,7 +85,7 @@ Public Class ChartTests
         Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Directory.CreateDirectory(folder)
         Dim before As Integer = Directory.GetFiles(folder, "*.pdf").Length
-        answer(Of melvafen.fChartExport)(Sub(dialog) find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick())
+        answerwhen(Function() ondialog(Of melvafen.fChartExport)(Sub(dialog) find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick()))
         find(Of telmevia.SkinButton)(chart, "printbutton").PerformClick()
         pumpuntil(Function() Directory.GetFiles(folder, "*.pdf").Length > before)
         Assert.That(Directory.GetFiles(folder, "*.pdf").Length, [Is].GreaterThan(before))
@@ -108,10 +94,10 @@ Public Class ChartTests
     <Test>
     Public Sub ADataKeyGroupsTheRecordsByItsValues()
         find(Of CheckBox)(chart, "datacheckbox").Checked = True
-        answer(Of melvafen.fSelectColumn)(Sub(dialog)
-                                              find(Of RadioButton)(dialog, "firstradio").Checked = True
-                                              find(Of telmevia.SkinButton)(dialog, "confirmbutton").PerformClick()
-                                          End Sub)
+        answerwhen(Function() ondialog(Of melvafen.fSelectColumn)(Sub(dialog)
+                                                                      find(Of RadioButton)(dialog, "firstradio").Checked = True
+                                                                      find(Of telmevia.SkinButton)(dialog, "confirmbutton").PerformClick()
+                                                                  End Sub))
         find(Of telmevia.SkinButton)(chart, "databutton").PerformClick()
         pumpuntil(Function() control.Visible)
         Assert.That(control.Series.Select(Function(s) s.Name), [Is].EquivalentTo({"Line - blue", "Line - red", "Zone - red"}))
@@ -121,10 +107,10 @@ Public Class ChartTests
     Public Sub ASavedProfileIsListedAndAppliesItsSettings()
         Dim type = find(Of telmevia.SkinComboBox)(chart, "typecombo")
         type.SelectedIndex = 1
-        answer(Of melvafen.fReportSave)(Sub(dialog)
-                                            find(Of Control)(dialog, "TextBox1").Text = "Pies"
-                                            find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick()
-                                        End Sub)
+        answerwhen(Function() ondialog(Of melvafen.fReportSave)(Sub(dialog)
+                                                                    find(Of Control)(dialog, "TextBox1").Text = "Pies"
+                                                                    find(Of telmevia.SkinButton)(dialog, "SButton1").PerformClick()
+                                                                End Sub))
         find(Of telmevia.SkinButton)(chart, "savebutton").PerformClick()
         Dim profiles = find(Of telmevia.SkinComboBox)(chart, "profilecombo")
         pumpuntil(Function() profiles.Properties.Items.Count = 1)
@@ -142,25 +128,25 @@ Public Class ChartTests
         ats.maincontext.admindataset.REPORTPROFILE.Rows.Add(6, "Daily", "", 0L)
         ats.maincontext.admindataset.REPORTTASK.Rows.Add(6)
         Dim actions As New List(Of String)
-        answer(Of melvafen.fReportManage)(Sub(dialog)
-                                              Dim grid = find(Of DevExpress.XtraGrid.GridControl)(dialog, "reportgridcontrol")
-                                              Dim view = DirectCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
-                                              Dim table = DirectCast(grid.DataSource, DataTable)
-                                              view.SelectRow(view.LocateByValue("id", 6))
-                                              answer(Of melvafen.fReportAction)(Sub(action)
-                                                                                    find(Of telmevia.SkinButton)(action, "filebutton").PerformClick()
-                                                                                    find(Of Control)(action, "filepathtext").Text = "C:\reports"
-                                                                                    find(Of telmevia.SkinButton)(action, "SButton1").PerformClick()
-                                                                                End Sub)
-                                              find(Of telmevia.SkinButton)(dialog, "SButton4").PerformClick()
-                                              pumpuntil(Function() table.Select("action = 'FILE'").Length = 1)
-                                              actions.AddRange(table.Select().Select(Function(r) $"{r("name")}={r("action")}"))
-                                              answer(Of fMessageBox)(Sub(box) box.AcceptButton.PerformClick())
-                                              find(Of telmevia.SkinButton)(dialog, "SButton5").PerformClick()
-                                              pumpuntil(Function() table.Rows.Count = 1)
-                                              actions.AddRange(table.Select().Select(Function(r) $"{r("name")}={r("action")}"))
-                                              dialog.Close()
-                                          End Sub)
+        answerwhen(Function() ondialog(Of melvafen.fReportManage)(Sub(dialog)
+                                                                      Dim grid = find(Of DevExpress.XtraGrid.GridControl)(dialog, "reportgridcontrol")
+                                                                      Dim view = DirectCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                                                                      Dim table = DirectCast(grid.DataSource, DataTable)
+                                                                      view.SelectRow(view.LocateByValue("id", 6))
+                                                                      answerwhen(Function() ondialog(Of melvafen.fReportAction)(Sub(action)
+                                                                                                                                    find(Of telmevia.SkinButton)(action, "filebutton").PerformClick()
+                                                                                                                                    find(Of Control)(action, "filepathtext").Text = "C:\reports"
+                                                                                                                                    find(Of telmevia.SkinButton)(action, "SButton1").PerformClick()
+                                                                                                                                End Sub))
+                                                                      find(Of telmevia.SkinButton)(dialog, "SButton4").PerformClick()
+                                                                      pumpuntil(Function() table.Select("action = 'FILE'").Length = 1)
+                                                                      actions.AddRange(table.Select().Select(Function(r) $"{r("name")}={r("action")}"))
+                                                                      answerwhen(Function() ondialog(Of fMessageBox)(Sub(box) box.AcceptButton.PerformClick()))
+                                                                      find(Of telmevia.SkinButton)(dialog, "SButton5").PerformClick()
+                                                                      pumpuntil(Function() table.Rows.Count = 1)
+                                                                      actions.AddRange(table.Select().Select(Function(r) $"{r("name")}={r("action")}"))
+                                                                      dialog.Close()
+                                                                  End Sub))
         find(Of telmevia.SkinButton)(chart, "managebutton").PerformClick()
         Assert.That(actions, [Is].EquivalentTo({"Weekly=", "Daily=FILE", "Weekly="}))
     End Sub

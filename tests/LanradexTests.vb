@@ -149,11 +149,6 @@ Public Class LanradexTests
         Assert.That(viewer.IsDeviceMarked(7), [Is].False)
     End Sub
 
-    ''' <summary>Raises a label's protected mouse handler, as the pointer there would.</summary>
-    Private Shared Sub mouse(control As Control, handler As String, x As Integer, y As Integer)
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
-
     <Test>
     Public Sub PTZPadAndZoomStripGiveTheDraggedValuesAndSnapBack()
         Using form As New Form

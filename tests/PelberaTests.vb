@@ -55,55 +55,6 @@ Public Class PelberaTests
     End Sub
 
     <Test>
-    Public Sub EMailSenderDeliversToSmtpListener()
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port = CType(listener.LocalEndpoint, IPEndPoint).Port
-        Dim mails As New Concurrent.BlockingCollection(Of String)
-        ' A minimal SMTP listener: accepts one mail and keeps its data.
-        Dim smtp As New Threading.Thread(
-            Sub()
-                Using client = listener.AcceptTcpClient(), stream = client.GetStream(),
-                      reader As New IO.StreamReader(stream), writer As New IO.StreamWriter(stream)
-                    writer.AutoFlush = True
-                    writer.Write("220 test" & vbCrLf)
-                    Dim data As New Text.StringBuilder
-                    Do
-                        Dim line = reader.ReadLine()
-                        If line Is Nothing Then Exit Do
-                        If line.StartsWith("EHLO") Then
-                            writer.Write("250 test" & vbCrLf)
-                        ElseIf line = "DATA" Then
-                            writer.Write("354 go" & vbCrLf)
-                            Do
-                                line = reader.ReadLine()
-                                If line = "." Then Exit Do
-                                data.AppendLine(line)
-                            Loop
-                            mails.Add(data.ToString())
-                            writer.Write("250 queued" & vbCrLf)
-                        ElseIf line = "QUIT" Then
-                            writer.Write("221 bye" & vbCrLf)
-                            Exit Do
-                        Else
-                            writer.Write("250 ok" & vbCrLf)
-                        End If
-                    Loop
-                End Using
-            End Sub) With {.IsBackground = True}
-        smtp.Start()
-
-        Dim mailer As New pelbera.EMailSender
-        mailer.QueueMessage("to@example.com", "Alarm 12", "Camera 3 moved", "127.0.0.1:" & port, "from@example.com", "", "", "", False, 0)
-        Dim mail As String = Nothing
-        Assert.That(mails.TryTake(mail, 20000), [Is].True)
-        Assert.That(mail, Does.Contain("Subject: Alarm 12"))
-        Assert.That(mail, Does.Contain(Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("Camera 3 moved"))))
-        mailer.Close()
-        listener.Stop()
-    End Sub
-
-    <Test>
     Public Sub EMailSenderLogsInSendsItsFolderAsAttachmentsAndDeletesIt()
         Dim root = IO.Path.Combine(IO.Path.GetTempPath(), "pelberamail" & Guid.NewGuid().ToString("N"))
         Dim folder = IO.Path.Combine(root, "attach")

@@ -125,7 +125,7 @@ Public Class PlayerTests
                   Function(p)
                       ' nothing is open, nor selected: a click on the refused recording asks again
                       Assert.That(p.UcBaseViewer1.Visible, [Is].False)
-                      Assert.That(p.timelabel.Text, [Is].EqualTo("--:--:--"))
+                      Assert.That(p.timelabel.Text & " " & p.durationlabel.Text, [Is].EqualTo("--:--:-- --:--:--"))
                       Assert.That(p.playtreelist.FocusedNode, [Is].Null)
                       Return True
                   End Function,
@@ -168,7 +168,7 @@ Public Class PlayerTests
                   Function(p) p.SProgressBar1.Value = p.SProgressBar1.Maximum,
                   Function(p)
                       ' a click on the span label offers the spans of the skips
-                      GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spanlabel(p), {EventArgs.Empty})
+                      raise(spanlabel(p), "OnClick", EventArgs.Empty)
                       Return True
                   End Function,
                   Function(p) ondialog(Of fSpanSetup)(Sub(d)
@@ -433,10 +433,8 @@ Public Class PlayerTests
     ' where the drop is taken. Returns the effect DragEnter chose.
     Private Shared Function drop(target As Control, data As DataObject) As DragDropEffects
         Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
-        GetType(Control).GetMethod("OnDragEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
-        If args.Effect <> DragDropEffects.None Then
-            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
-        End If
+        raise(target, "OnDragEnter", args)
+        If args.Effect <> DragDropEffects.None Then raise(target, "OnDragDrop", args)
         Return args.Effect
     End Function
 

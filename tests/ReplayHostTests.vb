@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Security.Cryptography.Pkcs
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Windows.Forms
@@ -47,10 +46,15 @@ Public Class ReplayHostTests
                End Function
     End Function
 
-    ' A user's mouse on a control: its protected On... method with the event's arguments.
-    Private Shared Sub raise(control As Control, method As String, e As EventArgs)
-        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
-    End Sub
+    ' The distances of a control from the right and the bottom of its window's client area.
+    Private Shared Function fromcorner(control As Control) As Size
+        Dim corner As New Point(control.Width, control.Height)
+        Do Until TypeOf control Is Form
+            corner.Offset(control.Location)
+            control = control.Parent
+        Loop
+        Return control.ClientSize - New Size(corner)
+    End Function
 
     Private Shared Sub doubleclick(view As GridView, row As Integer, column As Integer)
         view.FocusedRowHandle = row
@@ -61,23 +65,6 @@ Public Class ReplayHostTests
     Private Shared Sub doubleclickvideo(viewer As pritelio.BaseViewer)
         raise(viewer.Controls.Cast(Of Control)().First(Function(c) c.GetType().Name = "VideoDIBSurface"), "OnDoubleClick", EventArgs.Empty)
     End Sub
-
-    ' Answers the open dialog of Windows Forms itself (file or print dialog), a file name typed
-    ' into a file dialog.
-    Private Shared Function answerdialog(Optional file As String = Nothing) As Boolean
-        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Assembly Is GetType(Form).Assembly)
-        If dialog Is Nothing OrElse Not dialog.Visible Then Return False
-        If file IsNot Nothing Then
-            Dim boxes As New List(Of Control) From {dialog}
-            For n = 0 To Integer.MaxValue
-                If n = boxes.Count Then Exit For
-                boxes.AddRange(boxes(n).Controls.Cast(Of Control)())
-            Next
-            boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        End If
-        dialog.AcceptButton.PerformClick()
-        Return True
-    End Function
 
     Private Shared Function alarmsloaded(count As Integer) As Func(Of fReplay2, Boolean)
         Return Function(r) r.alarmgrid.RowCount = count AndAlso r.todaybutton.Enabled
@@ -215,6 +202,13 @@ Public Class ReplayHostTests
                     Return True
                 End Function,
                 Function(r) r.recordviewer3.GetRenderTimestamp() = stamp(8.2055555555555557),
+                Function(r)
+                    ' the list of bookmarks where the designer anchored it, at the bottom of the window
+                    Using designed As New fReplay2
+                        Assert.That(fromcorner(r.bookmarkpanel), [Is].EqualTo(fromcorner(designed.bookmarkpanel)))
+                    End Using
+                    Return True
+                End Function,
                 Function(r) act(AddressOf r.deletebookmarkbutton.PerformClick)(r),
                 Function(r) r.bookmarkgrid.RowCount = 1 AndAlso r.bookmarkgrid.GetDataRow(0)("name").Equals("Visitor")}).ToArray())
     End Sub

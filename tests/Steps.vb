@@ -63,6 +63,44 @@ Public Module Steps
         Return True
     End Function
 
+    ' Runs answer on the message loop every 50 ms until it returns True: the answer to a dialog that
+    ' the caller opens next, which holds the thread.
+    Public Sub answerwhen(answer As Func(Of Boolean))
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   If answer() Then timer.Dispose() Else timer.Start()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ' Answers the open dialog of Windows Forms itself (file or print dialog), a file name typed
+    ' into a file dialog.
+    Public Function answerdialog(Optional file As String = Nothing) As Boolean
+        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Assembly Is GetType(Form).Assembly)
+        If dialog Is Nothing OrElse Not dialog.Visible Then Return False
+        If file IsNot Nothing Then
+            Dim boxes As New List(Of Control) From {dialog}
+            For n = 0 To Integer.MaxValue
+                If n = boxes.Count Then Exit For
+                boxes.AddRange(boxes(n).Controls.Cast(Of Control)())
+            Next
+            boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        End If
+        dialog.AcceptButton.PerformClick()
+        Return True
+    End Function
+
+    ' A user's mouse or drag on a control: its protected On... method with the event's arguments.
+    Public Sub raise(control As Control, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    ' A press, move or release of a mouse button at x, y.
+    Public Sub mouse(control As Control, method As String, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left, Optional clicks As Integer = 1)
+        raise(control, method, New MouseEventArgs(button, clicks, x, y, 0))
+    End Sub
+
     ' Answers the open message box, whose text holds contains; False while there is none.
     Public Function answermessage(contains As String) As Boolean
         Return ondialog(Of fMessageBox)(Sub(d)

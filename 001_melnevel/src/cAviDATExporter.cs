@@ -1850,8 +1850,8 @@ namespace melnevel
 			bitmapdata = image.LockBits(new Rectangle(Point.Empty, image.Size), ImageLockMode.ReadWrite, image.PixelFormat);
 			IntPtr origin = bitmapdata.Scan0 + area.Y * bitmapdata.Stride + area.X * 4;
 
-			// From here, area means coordinates inside the locked copy. The window is clipped
-			// against it, and the divider shrinks at the edges.
+			// From here, area means coordinates inside the area's copy in imagedata. The window is
+			// clipped against it, and the divider shrinks at the edges.
 			area.X = 0;
 			area.Y = 0;
 

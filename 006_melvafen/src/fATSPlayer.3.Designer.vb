@@ -938,6 +938,7 @@ Partial Class fATSPlayer
         '
         'durationlabel
         '
+        Me.durationlabel.AccessibleDescription = "text|100"
         Me.durationlabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.durationlabel.Location = New System.Drawing.Point(524, 22)
         Me.durationlabel.Name = "durationlabel"

@@ -181,7 +181,7 @@ Partial Public Class fATSPlayer
         notebutton.Visible = False
         SProgressBar1.Value = SProgressBar1.Minimum
         timelabel.Text = ats.GetText(Name, 100)
-        durationlabel.Text = ""
+        durationlabel.Text = ats.GetText(Name, 100)
         activepanel.Refresh()
     End Sub
     Private Sub setpasswordkeys(password As String)

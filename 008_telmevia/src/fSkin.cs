@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -486,8 +487,65 @@ namespace telmevia
             Invalidate();
         }
 
+        // Mono lays out no hidden control: when its parent is resized, an anchored control that is
+        // hidden keeps its place, and takes that place as its anchor once its parent's layout is
+        // resumed or a control is added to it. Windows moves it with its anchors; under Mono the form
+        // moves each control that still stands where it stood by the change of its parent's size
+        // since the form's last layout.
+        private static readonly bool mono = Type.GetType("Mono.Runtime") != null;
+        private readonly Dictionary<Control, Size> laidoutsizes = new Dictionary<Control, Size>();
+        private readonly Dictionary<Control, Rectangle> laidoutbounds = new Dictionary<Control, Rectangle>();
+        private bool anchoring;
+
+        protected override void OnLayout(LayoutEventArgs levent)
+        {
+            base.OnLayout(levent);
+            anchorhidden();
+        }
+
+        private void anchorhidden()
+        {
+            if (mono && !anchoring)
+            {
+                anchoring = true;
+                anchorhidden(this);
+                anchoring = false;
+            }
+        }
+
+        private void anchorhidden(Control parent)
+        {
+            Size size = parent.DisplayRectangle.Size, last;
+            int dx = 0, dy = 0;
+            if (laidoutsizes.TryGetValue(parent, out last))
+            {
+                dx = size.Width - last.Width;
+                dy = size.Height - last.Height;
+            }
+            laidoutsizes[parent] = size;
+            foreach (Control child in parent.Controls)
+            {
+                Rectangle bounds = child.Bounds, before;
+                if ((dx != 0 || dy != 0) && child.Dock == DockStyle.None && laidoutbounds.TryGetValue(child, out before) && before == bounds)
+                {
+                    if ((child.Anchor & AnchorStyles.Right) != 0)
+                    {
+                        if ((child.Anchor & AnchorStyles.Left) != 0) bounds.Width += dx; else bounds.X += dx;
+                    }
+                    if ((child.Anchor & AnchorStyles.Bottom) != 0)
+                    {
+                        if ((child.Anchor & AnchorStyles.Top) != 0) bounds.Height += dy; else bounds.Y += dy;
+                    }
+                    child.Bounds = bounds;
+                }
+                laidoutbounds[child] = child.Bounds;
+                anchorhidden(child);
+            }
+        }
+
         protected override void OnLoad(EventArgs e)
         {
+            anchorhidden();
             formloadstatus = (int)FormStates.Loading;
             base.OnLoad(e);
             formloadstatus = (int)FormStates.Loaded;

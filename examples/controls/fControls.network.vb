@@ -4,8 +4,8 @@ Imports pelbera
 
 ''' <summary>
 ''' pelbera's network classes against listeners on this machine that the example opens: the mail
-''' server (stubs/smtp), a camera's web port for the reachability probe, a UDP receiver and a
-''' server that takes a TCP client's samples.
+''' server (stubs/smtp), a camera's web port for the reachability probe, a UDP receiver and the
+''' server that takes a TCP client's samples (stubs/streamserver).
 ''' </summary>
 Partial Public Class fControls
 
@@ -21,7 +21,7 @@ Partial Public Class fControls
     Private probelabel As New Label With {.Text = "not started", .Font = New Font(FontFamily.GenericSansSerif, 14, FontStyle.Bold), .ForeColor = Color.White}
     Private udpreceiver As cMediaReceiver
     Private udpsender As cMediaSender
-    Private tcpserver As TcpListener
+    Private tcpserver As StreamServer
     Private tcpclient As cTCPClientSender
     Private streamview As New pritelio.BitmapSurface With {.BackColor = Color.Black}
     Private sent As Integer
@@ -52,8 +52,9 @@ Partial Public Class fControls
         IO.Directory.CreateDirectory(folder)
         IO.File.WriteAllBytes(IO.Path.Combine(folder, "gate.jpg"), makepicture("Gate " & Now.ToLongTimeString()))
         IO.File.WriteAllText(IO.Path.Combine(folder, "event.txt"), "Server North, camera 1 Gate: motion at " & Now.ToString())
+        Dim files = IO.Directory.GetFiles(folder).Length
         mailer.QueueMessage("guard@example.com", "Alarm: Gate", "<p>Motion at the <b>Gate</b>.</p>", "127.0.0.1:" & mailserver.Port, "nvr@example.com", MAILUSER, MAILPASSWORD, folder, True, 0)
-        report("EMailSender", "QueueMessage with " & folder & " (2 files, deleted after sending)")
+        report("EMailSender", "QueueMessage with " & folder & " (" & files & " files, deleted after sending)")
     End Sub
 
     Private Sub mailreceived(mail As SmtpListener.ReceivedMail)
@@ -136,18 +137,17 @@ Partial Public Class fControls
     End Sub
 
     ''' <summary>
-    ''' The server the client pushes to: it reads the client's 17-byte control block, answers
-    ''' with the connection id, then reads the samples the client sends.
+    ''' The client pushes to the server, which answers its control block with the connection id,
+    ''' then takes the samples the client sends.
     ''' </summary>
     Private Sub sendtcp()
         If tcpclient IsNot Nothing Then tcpclient.Close()
-        If tcpserver IsNot Nothing Then tcpserver.Stop()
-        tcpserver = New TcpListener(IPAddress.Loopback, 0)
-        tcpserver.Start()
-        Dim server = tcpserver
-        Dim serverthread As New Threading.Thread(Sub() serve(server)) With {.IsBackground = True}
-        serverthread.Start()
-        tcpclient = New cTCPClientSender(IPAddress.Loopback, CType(tcpserver.LocalEndpoint, IPEndPoint).Port, 0)
+        If tcpserver Is Nothing Then
+            tcpserver = New StreamServer
+            AddHandler tcpserver.Connected, Sub(id, group) report("TCP server", "control block, group " & group & ", connection id " & id)
+            AddHandler tcpserver.SampleReceived, Sub(sample) showsample("TCP server", sample)
+        End If
+        tcpclient = New cTCPClientSender(IPAddress.Loopback, tcpserver.Port, 0)
         tcpclient.RegisterEventHandlers(Sub(id, u)
                                             report("cTCPClientSender", "connection id " & id)
                                             For n = 1 To 3
@@ -156,37 +156,6 @@ Partial Public Class fControls
                                         End Sub, Nothing, Nothing, Nothing)
         tcpclient.Connect(5)
     End Sub
-
-    Private Sub serve(server As TcpListener)
-        Try
-            Using client = server.AcceptTcpClient(), stream = client.GetStream()
-                Dim control = readexactly(stream, 17)
-                report("TCP server", "control block, group " & control(16))
-                Dim reply(39) As Byte
-                reply(1) = 1 : reply(12) = 1 : reply(13) = 2 : reply(14) = 3 : reply(15) = 4
-                BitConverter.GetBytes(7001L).CopyTo(reply, 32)
-                stream.Write(reply, 0, reply.Length)
-                Do
-                    Dim header = readexactly(stream, 28)
-                    Dim sample = MediaSample.FromHeader(header, SAMPLEMEDIATYPE.VIDEO, 0)
-                    Array.Copy(readexactly(stream, sample.encryptsize - 28), 0, sample.samplebuffer, 28, sample.encryptsize - 28)
-                    showsample("TCP server", sample)
-                Loop
-            End Using
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    Private Shared Function readexactly(stream As IO.Stream, count As Integer) As Byte()
-        Dim data(count - 1) As Byte
-        Dim offset = 0
-        Do While offset < count
-            Dim n = stream.Read(data, offset, count - offset)
-            If n = 0 Then Throw New IO.EndOfStreamException
-            offset += n
-        Loop
-        Return data
-    End Function
 
     Private Function makesample(caption As String) As MediaSample
         Dim jpeg = makepicture(caption)
@@ -207,6 +176,7 @@ Partial Public Class fControls
         If tcpclient IsNot Nothing Then tcpclient.Close()
         If udpreceiver IsNot Nothing Then udpreceiver.Close()
         If udpsender IsNot Nothing Then udpsender.Close()
+        If tcpserver IsNot Nothing Then tcpserver.Close()
         mailer.Close()
         mailserver.Close()
     End Sub

@@ -36,7 +36,9 @@ Module Main
         server = New SuiteServer(args(0))
         server.Login(ats.maincontext)
         ats.atssystem.serverport = server.port
-        replay = New fReplay2
+        ' the window takes most of the screen, as the client shows it
+        Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
+        replay = New fReplay2 With {.StartPosition = FormStartPosition.Manual, .Bounds = Rectangle.Inflate(area, -area.Width \ 20, -area.Height \ 20)}
         server.replay = replay
         MasterCommander.Handler = AddressOf server.SendCommand
         Application.Run(replay)
@@ -69,15 +71,6 @@ Module Main
             If fields.Length > 1 Then texts(Converter.ToInteger(fields(0), True)) = fields(1)
         Next
         ats.textresource(table) = texts
-    End Sub
-
-    ''' <summary>
-    ''' The window takes most of the screen, as the client shows it. Set once it is shown: Mono
-    ''' lays out the anchored panels that are still hidden only from then on.
-    ''' </summary>
-    Private Sub replay_Shown(ByVal sender As telmevia.fSkin) Handles replay.Shown
-        Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
-        replay.Bounds = Rectangle.Inflate(area, -area.Width \ 20, -area.Height \ 20)
     End Sub
 
     Private Sub tell(ByVal text As String)
