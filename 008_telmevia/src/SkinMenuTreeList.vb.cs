@@ -96,7 +96,7 @@ namespace telmevia
         public void RemoveNode(TreeListNode node)
         {
             removenodefrommap(node);
-            Nodes.Remove(node);
+            (node.ParentNode is null ? Nodes : node.ParentNode.Nodes).Remove(node);
         }
         public TreeListNode AppendNode(object nodedata, TreeListNode parentnode, NodeContext context)
         {
