@@ -167,7 +167,7 @@ public class SkinComboBox : ComboBoxEdit
         Properties.AutoHeight = false;
         Properties.ShowPopupShadow = false;
         Properties.MaskBoxPadding = new System.Windows.Forms.Padding(4, 0, 4, 0);
-        ((RepositoryItemButtonEdit)Properties).TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor;
+        Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor;
         Properties.DropDownItemHeight = (int)Math.Round(22f * Skin.monitordpiyfactor);
         Properties.Items.CollectionChanged += collectionchangedhandler;
     }

@@ -103,7 +103,7 @@ namespace telmevia
             // The map entry is stored before the base call because the base append may raise
             // events that look the node up. A duplicate key replaces the older entry.
             contextmap[context.nodekey] = context;
-            context.node = base.AppendNode(nodedata, parentnode, (object)context);
+            context.node = base.AppendNode(nodedata, parentnode, context);
             return context.node;
         }
         public TreeListNode FindNodeByNodeKey(string search, bool exact)
