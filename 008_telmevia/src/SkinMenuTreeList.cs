@@ -88,7 +88,7 @@ namespace telmevia
             if (node.HasChildren)
             {
                 // Only the children are removed from the map; the node itself stays registered.
-                for (int Index = node.Nodes.Count - 1, loopTo = 0; Index >= loopTo; Index -= 1)
+                for (int Index = node.Nodes.Count - 1; Index >= 0; Index -= 1)
                     removenodefrommap(node.Nodes[Index]);
             }
             node.Nodes.Clear();
@@ -260,7 +260,7 @@ namespace telmevia
             var context = (NodeContext)node.Tag;
             if (node.HasChildren)
             {
-                for (int Index = node.Nodes.Count - 1, loopTo = 0; Index >= loopTo; Index -= 1)
+                for (int Index = node.Nodes.Count - 1; Index >= 0; Index -= 1)
                     removenodefrommap(node.Nodes[Index]);
             }
             // Children are removed before their parent, going from the last index down, so every
@@ -270,7 +270,7 @@ namespace telmevia
         private void appendexpandednodes(List<string> nodelist, TreeListNode node)
         {
             NodeContext context = null;
-            for (int Index = 0, loopTo = node.Nodes.Count - 1; Index <= loopTo; Index += 1)
+            for (int Index = 0, lastindex = node.Nodes.Count - 1; Index <= lastindex; Index += 1)
             {
                 if (node.Nodes[Index].Expanded)
                 {

@@ -198,7 +198,7 @@ namespace telmevia
                 return false;
             // Characters 0 through 31 are the control range, which includes tab, carriage return
             // and line feed, so a paste holding any line break is rejected as well.
-            for (int Index = 0, loopTo = 31; Index <= loopTo; Index++)
+            for (int Index = 0; Index <= 31; Index++)
             {
                 if (source.Contains(Conversions.ToString((char)Index)))
                     return true;
