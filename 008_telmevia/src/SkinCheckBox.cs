@@ -103,15 +103,15 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
         g.FillRectangle(backbrush, checkbounds);
         if (enabled)
         {
-            var p0 = new System.Drawing.Pen(Skin.KNOWNCOLORS.SKINFACELIGHTERCOLOR);
-            g.DrawRectangle(p0, checkbounds);
-            p0.Dispose();
+            var pen = new System.Drawing.Pen(Skin.KNOWNCOLORS.SKINFACELIGHTERCOLOR);
+            g.DrawRectangle(pen, checkbounds);
+            pen.Dispose();
         }
         else
         {
-            var p0 = new System.Drawing.Pen(Skin.KNOWNCOLORS.SKINFACELIGHTCOLOR);
-            g.DrawRectangle(p0, checkbounds);
-            p0.Dispose();
+            var pen = new System.Drawing.Pen(Skin.KNOWNCOLORS.SKINFACELIGHTCOLOR);
+            g.DrawRectangle(pen, checkbounds);
+            pen.Dispose();
         }
 
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
@@ -119,29 +119,29 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
         {
             case System.Windows.Forms.CheckState.Checked:
                 {
-                    var p1 = new System.Drawing.Pen(forebrush, CHECKPENWIDTH * Skin.monitordpixfactor);
-                    var p0 = new System.Drawing.Point(checkbounds.X + (int)Math.Round(1f * Skin.monitordpixfactor), checkbounds.Y + (int)Math.Round(7f * Skin.monitordpiyfactor));
+                    var pen = new System.Drawing.Pen(forebrush, CHECKPENWIDTH * Skin.monitordpixfactor);
+                    var p1 = new System.Drawing.Point(checkbounds.X + (int)Math.Round(1f * Skin.monitordpixfactor), checkbounds.Y + (int)Math.Round(7f * Skin.monitordpiyfactor));
                     var p2 = new System.Drawing.Point(checkbounds.X + (int)Math.Round(5f * Skin.monitordpixfactor), checkbounds.Y + (int)Math.Round(11f * Skin.monitordpiyfactor));
                     var p3 = new System.Drawing.Point(checkbounds.X + (int)Math.Round(13f * Skin.monitordpixfactor), checkbounds.Y + (int)Math.Round(3f * Skin.monitordpiyfactor));
-                    g.DrawLines(p1, new[] { p0, p2, p3 });
-                    p1.Dispose();
-                    p1 = new System.Drawing.Pen(backbrush);
+                    g.DrawLines(pen, new[] { p1, p2, p3 });
+                    pen.Dispose();
+                    pen = new System.Drawing.Pen(backbrush);
                     g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.Default;
-                    var r0 = checkbounds;
-                    r0.Inflate(-1, -1);
-                    g.DrawRectangle(p1, r0);
-                    p1.Dispose();
+                    var inner = checkbounds;
+                    inner.Inflate(-1, -1);
+                    g.DrawRectangle(pen, inner);
+                    pen.Dispose();
                     break;
                 }
             case System.Windows.Forms.CheckState.Indeterminate:
                 {
                     g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.Default;
-                    var r0 = new System.Drawing.Rectangle();
-                    r0.Width = (int)Math.Round(SQUARESMALL * Skin.monitordpixfactor);
-                    r0.Height = (int)Math.Round(SQUARESMALL * Skin.monitordpiyfactor);
-                    r0.X = checkbounds.X + (int)Math.Round((checkbounds.Width - r0.Width) / 2.0) + (int)Math.Round(1f * Skin.monitordpixfactor);
-                    r0.Y = checkbounds.Y + (int)Math.Round((checkbounds.Height - r0.Height) / 2.0) + (int)Math.Round(1f * Skin.monitordpiyfactor);
-                    g.FillRectangle(forebrush, r0);
+                    var square = new System.Drawing.Rectangle();
+                    square.Width = (int)Math.Round(SQUARESMALL * Skin.monitordpixfactor);
+                    square.Height = (int)Math.Round(SQUARESMALL * Skin.monitordpiyfactor);
+                    square.X = checkbounds.X + (int)Math.Round((checkbounds.Width - square.Width) / 2.0) + (int)Math.Round(1f * Skin.monitordpixfactor);
+                    square.Y = checkbounds.Y + (int)Math.Round((checkbounds.Height - square.Height) / 2.0) + (int)Math.Round(1f * Skin.monitordpiyfactor);
+                    g.FillRectangle(forebrush, square);
                     break;
                 }
         }
@@ -149,49 +149,49 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
 
     protected override void OnPaint(System.Windows.Forms.PaintEventArgs pevent)
     {
-        var b0 = new System.Drawing.SolidBrush(BackColor);
-        pevent.Graphics.FillRectangle(b0, ClientRectangle);
-        b0.Dispose();
-        int l0 = 0;
-        var y0 = (int)Math.Round((double)((Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f));
-        if (y0 > 0)
+        var background = new System.Drawing.SolidBrush(BackColor);
+        pevent.Graphics.FillRectangle(background, ClientRectangle);
+        background.Dispose();
+        int left = 0;
+        var top = (int)Math.Round((double)((Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f));
+        if (top > 0)
         {
-            y0 -= 1;
+            top -= 1;
         }
-        var r0 = new System.Drawing.Rectangle(l0, y0, (int)Math.Round((double)(SQUARESIZE * Skin.monitordpixfactor)), (int)Math.Round((double)(SQUARESIZE * Skin.monitordpiyfactor)));
+        var checkbounds = new System.Drawing.Rectangle(left, top, (int)Math.Round((double)(SQUARESIZE * Skin.monitordpixfactor)), (int)Math.Round((double)(SQUARESIZE * Skin.monitordpiyfactor)));
         System.Drawing.SolidBrush backbrush = getcheckbackbrush();
         System.Drawing.SolidBrush forebrush = getcheckforebrush();
-        DrawCheckBox(pevent.Graphics, r0, CheckState, Enabled, backbrush, forebrush);
+        DrawCheckBox(pevent.Graphics, checkbounds, CheckState, Enabled, backbrush, forebrush);
         System.Drawing.SolidBrush textbrush = Skin.skintextbrush;
         if (!Enabled)
         {
             textbrush = _AllowSkin ? Skin.skinselectgreybrush : Skin.skinfacelightbrush;
         }
 
-        var r1 = new System.Drawing.Rectangle();
-        r1.X = r0.Right + (int)Math.Round((double)(8f * Skin.monitordpixfactor));
-        r1.Width = Width - r1.X;
-        r1.Height = Height;
+        var textbounds = new System.Drawing.Rectangle();
+        textbounds.X = checkbounds.Right + (int)Math.Round((double)(8f * Skin.monitordpixfactor));
+        textbounds.Width = Width - textbounds.X;
+        textbounds.Height = Height;
         if (Enabled)
         {
             if (ishighlighted)
             {
-                pevent.Graphics.FillRectangle(Skin.skinselectbrushmodernhigh, r1);
+                pevent.Graphics.FillRectangle(Skin.skinselectbrushmodernhigh, textbounds);
                 textbrush = Skin.skinfacedarkbrush;
             }
         }
 
-        var w0 = new System.Drawing.StringFormat();
-        w0.Alignment = System.Drawing.StringAlignment.Near;
-        w0.LineAlignment = System.Drawing.StringAlignment.Center;
-        w0.FormatFlags = w0.FormatFlags | System.Drawing.StringFormatFlags.NoWrap;
+        var format = new System.Drawing.StringFormat();
+        format.Alignment = System.Drawing.StringAlignment.Near;
+        format.LineAlignment = System.Drawing.StringAlignment.Center;
+        format.FormatFlags = format.FormatFlags | System.Drawing.StringFormatFlags.NoWrap;
         if (AutoEllipsis)
         {
-            w0.Trimming = System.Drawing.StringTrimming.EllipsisCharacter;
+            format.Trimming = System.Drawing.StringTrimming.EllipsisCharacter;
         }
 
-        pevent.Graphics.DrawString(Text, Font, textbrush, r1, w0);
-        w0.Dispose();
+        pevent.Graphics.DrawString(Text, Font, textbrush, textbounds, format);
+        format.Dispose();
     }
 
     protected override void OnTextChanged(System.EventArgs e)
@@ -288,7 +288,7 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
 
     private System.Drawing.Size getautosize()
     {
-        int d0 = (int)Math.Round(DEFAULTSIZEINT * Skin.monitordpiyfactor);
+        int height = (int)Math.Round(DEFAULTSIZEINT * Skin.monitordpiyfactor);
         var g = CreateGraphics();
         System.Drawing.SizeF szgraph = new System.Drawing.SizeF();
         if ((Text ?? "") != "")
@@ -296,9 +296,9 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
             szgraph = g.MeasureString(Text, Font);
         }
 
-        var d1 = (int)Math.Round(SQUARESIZE * Skin.monitordpixfactor) + (int)Math.Round(10f * Skin.monitordpixfactor) + (int)Math.Round(szgraph.Width);
+        var width = (int)Math.Round(SQUARESIZE * Skin.monitordpixfactor) + (int)Math.Round(10f * Skin.monitordpixfactor) + (int)Math.Round(szgraph.Width);
         g.Dispose();
-        return new System.Drawing.Size(d1, d0);
+        return new System.Drawing.Size(width, height);
     }
 }
 }

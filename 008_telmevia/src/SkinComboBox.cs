@@ -81,8 +81,8 @@ public class SkinComboBox : ComboBoxEdit
 
     public int FindString(string item)
     {
-        int lo = Properties.Items.Count - 1;
-        for (int i = 0; i <= lo; i++)
+        int last = Properties.Items.Count - 1;
+        for (int i = 0; i <= last; i++)
         {
             if (Conversions.ToString(Properties.Items[i]).StartsWith(item, System.StringComparison.OrdinalIgnoreCase))
             {
@@ -96,8 +96,8 @@ public class SkinComboBox : ComboBoxEdit
     public int FindStringExact(string item, int startindex = 0)
     {
         int start = startindex;
-        int lo = Properties.Items.Count - 1;
-        for (int i = start; i <= lo; i++)
+        int last = Properties.Items.Count - 1;
+        for (int i = start; i <= last; i++)
         {
             if (string.Compare(Conversions.ToString(Properties.Items[i]), item, true) == 0)
             {
@@ -244,46 +244,46 @@ public class SkinComboBox : ComboBoxEdit
         base.OnPaint(e);
         if (Operators.CompareString(_Separator, "", false) != 0)
         {
-            int i0 = Text.IndexOfAny(_Separator.ToCharArray());
-            if (i0 > -1)
+            int separatorindex = Text.IndexOfAny(_Separator.ToCharArray());
+            if (separatorindex > -1)
             {
                 InvokePaintBackground(this, e);
-                var w0 = new StringFormat();
-                w0.Alignment = System.Drawing.StringAlignment.Near;
-                w0.LineAlignment = System.Drawing.StringAlignment.Center;
-                w0.Trimming = StringTrimming.EllipsisCharacter;
-                w0.FormatFlags = w0.FormatFlags | StringFormatFlags.NoWrap;
-                var r0 = ClientRectangle;
+                var format = new StringFormat();
+                format.Alignment = System.Drawing.StringAlignment.Near;
+                format.LineAlignment = System.Drawing.StringAlignment.Center;
+                format.Trimming = StringTrimming.EllipsisCharacter;
+                format.FormatFlags = format.FormatFlags | StringFormatFlags.NoWrap;
+                var textbounds = ClientRectangle;
                 if (Properties.Buttons.Count > 0)
                 {
-                    r0.Width -= (int)Math.Round(15f * Skin.monitordpixfactor);
+                    textbounds.Width -= (int)Math.Round(15f * Skin.monitordpixfactor);
                 }
 
-                e.Graphics.FillRectangle(Skin.skintextbackbrush, r0);
-                string l0 = Text.Substring(0, i0);
-                r0.X += (int)Math.Round(4f * Skin.monitordpixfactor);
-                r0.Width -= 2 * (int)Math.Round(4f * Skin.monitordpixfactor);
-                e.Graphics.DrawString(l0, Font, Skin.skintextbrush, r0, w0);
-                int d0 = (int)Math.Round(e.Graphics.MeasureString(l0, Font).Width);
-                if (d0 < r0.Width)
+                e.Graphics.FillRectangle(Skin.skintextbackbrush, textbounds);
+                string head = Text.Substring(0, separatorindex);
+                textbounds.X += (int)Math.Round(4f * Skin.monitordpixfactor);
+                textbounds.Width -= 2 * (int)Math.Round(4f * Skin.monitordpixfactor);
+                e.Graphics.DrawString(head, Font, Skin.skintextbrush, textbounds, format);
+                int headwidth = (int)Math.Round(e.Graphics.MeasureString(head, Font).Width);
+                if (headwidth < textbounds.Width)
                 {
-                    r0.X += d0;
-                    r0.Width -= d0;
-                    e.Graphics.DrawString(Text.Substring(i0), Font, Skin.skintextlowbrush, r0, w0);
+                    textbounds.X += headwidth;
+                    textbounds.Width -= headwidth;
+                    e.Graphics.DrawString(Text.Substring(separatorindex), Font, Skin.skintextlowbrush, textbounds, format);
                 }
 
-                w0.Dispose();
+                format.Dispose();
             }
         }
 
         if (_AllowSkin)
         {
-            var p0 = new Pen(bordertransitioncolor);
-            var r0 = ClientRectangle;
-            r0.Width -= 1;
-            r0.Height -= 1;
-            e.Graphics.DrawRectangle(p0, r0);
-            p0.Dispose();
+            var pen = new Pen(bordertransitioncolor);
+            var border = ClientRectangle;
+            border.Width -= 1;
+            border.Height -= 1;
+            e.Graphics.DrawRectangle(pen, border);
+            pen.Dispose();
         }
     }
 
@@ -305,8 +305,8 @@ public class SkinComboBox : ComboBoxEdit
         }
 
         var s = Conversions.ToString(e.Item);
-        int i0 = s.IndexOfAny(_Separator.ToCharArray());
-        if (i0 == -1)
+        int separatorindex = s.IndexOfAny(_Separator.ToCharArray());
+        if (separatorindex == -1)
         {
             e.DefaultDraw();
             return;
@@ -318,12 +318,12 @@ public class SkinComboBox : ComboBoxEdit
             e.Appearance.BackColor = Skin.KNOWNCOLORS.SKINSELECTGREYCOLOR;
         }
 
-        var r0 = e.Bounds;
-        r0.X += (int)Math.Round(4f * Skin.monitordpixfactor);
-        r0.Width -= 2 * (int)Math.Round(4f * Skin.monitordpixfactor);
+        var textbounds = e.Bounds;
+        textbounds.X += (int)Math.Round(4f * Skin.monitordpixfactor);
+        textbounds.Width -= 2 * (int)Math.Round(4f * Skin.monitordpixfactor);
         e.Appearance.DrawBackground(e.Cache, e.Bounds);
-        string v = s.Substring(i0);
-        DevExpress.Utils.Paint.XPaint.Graphics.DrawMultiColorString(e.Cache, r0, s, v, e.Appearance, e.Appearance.GetStringFormat(), Skin.KNOWNCOLORS.SKINTEXTLOWCOLOR, e.Appearance.BackColor, false, i0);
+        string tail = s.Substring(separatorindex);
+        DevExpress.Utils.Paint.XPaint.Graphics.DrawMultiColorString(e.Cache, textbounds, s, tail, e.Appearance, e.Appearance.GetStringFormat(), Skin.KNOWNCOLORS.SKINTEXTLOWCOLOR, e.Appearance.BackColor, false, separatorindex);
         e.Handled = true;
     }
 }

@@ -16,32 +16,32 @@ public class SkinGDILabel : System.Windows.Forms.Label
 
     protected override void OnPaint(PaintEventArgs e)
     {
-        var b0 = new System.Drawing.SolidBrush(BackColor);
-        e.Graphics.FillRectangle(b0, ClientRectangle);
-        b0.Dispose();
+        var backbrush = new System.Drawing.SolidBrush(BackColor);
+        e.Graphics.FillRectangle(backbrush, ClientRectangle);
+        backbrush.Dispose();
         // Only the middle alignments are handled. Top and bottom alignments fall through with no
         // horizontal flag, so they draw left-aligned and stay vertically centred.
-        TextFormatFlags tf0 = TextFormatFlags.SingleLine | TextFormatFlags.VerticalCenter;
+        TextFormatFlags textflags = TextFormatFlags.SingleLine | TextFormatFlags.VerticalCenter;
         switch (TextAlign)
         {
             case System.Drawing.ContentAlignment.MiddleLeft:
                 {
                     // The Default flag is zero, so this leaves the text left-aligned.
-                    tf0 |= TextFormatFlags.Default;
+                    textflags |= TextFormatFlags.Default;
                     break;
                 }
             case System.Drawing.ContentAlignment.MiddleCenter:
                 {
-                    tf0 |= TextFormatFlags.HorizontalCenter;
+                    textflags |= TextFormatFlags.HorizontalCenter;
                     break;
                 }
             case System.Drawing.ContentAlignment.MiddleRight:
                 {
-                    tf0 |= TextFormatFlags.Right;
+                    textflags |= TextFormatFlags.Right;
                     break;
                 }
         }
-        TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, ForeColor, tf0);
+        TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, ForeColor, textflags);
     }
 }
 }
