@@ -33,7 +33,7 @@ namespace telmevia
 
         public SkinMenuTreeList()
         {
-            this.CustomDrawNodeCell += SkinTreeList_CustomDrawNodeCell;
+            this.CustomDrawNodeCell += SkinMenuTreeList_CustomDrawNodeCell;
             this.CustomColumnSort += SkinMenuTreeList_CustomColumnSort;
             imagenormalstore = new Dictionary<string, Bitmap>();
             imagehoverstore = new Dictionary<string, Bitmap>();
@@ -196,7 +196,7 @@ namespace telmevia
                 }
             }
         }
-        private void SkinTreeList_CustomDrawNodeCell(object sender, CustomDrawNodeCellEventArgs e)
+        private void SkinMenuTreeList_CustomDrawNodeCell(object sender, CustomDrawNodeCellEventArgs e)
         {
             if (TextIndent > 0 && !string.IsNullOrEmpty(e.CellText))
             {
