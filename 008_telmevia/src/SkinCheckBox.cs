@@ -199,8 +199,7 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
         base.OnTextChanged(e);
         if (AutoSize)
         {
-            System.Drawing.Size csz = getautosize();
-            Size = csz;
+            Size = getautosize();
         }
     }
 

@@ -95,9 +95,8 @@ public class SkinComboBox : ComboBoxEdit
 
     public int FindStringExact(string item, int startindex = 0)
     {
-        int start = startindex;
         int last = Properties.Items.Count - 1;
-        for (int i = start; i <= last; i++)
+        for (int i = startindex; i <= last; i++)
         {
             if (string.Compare(Conversions.ToString(Properties.Items[i]), item, true) == 0)
             {
