@@ -369,7 +369,7 @@ namespace telnotro
 
             // The info header is copied right after the 14-byte file header, and the pixels follow
             // at size2.
-            System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, 14, Constants.BITMAPINFOHEADERSIZE);
+            System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, Constants.BITMAPFILEHEADERSIZE, Constants.BITMAPINFOHEADERSIZE);
             System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, size2, pointerstate.datasize);
 
             return state;
@@ -595,7 +595,7 @@ namespace telnotro
             System.Buffer.BlockCopy(BitConverter.GetBytes(size1), 0, state.bufferdata, 2, sizeof(int)); // SIZE
             System.Buffer.BlockCopy(BitConverter.GetBytes(size2), 0, state.bufferdata, 10, sizeof(int)); // OFFSETTOBITS
 
-            System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, 14, Constants.BITMAPINFOHEADERSIZE);
+            System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, Constants.BITMAPFILEHEADERSIZE, Constants.BITMAPINFOHEADERSIZE);
             System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, size2, pointerstate.datasize);
 
             return state;
