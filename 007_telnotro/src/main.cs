@@ -349,10 +349,10 @@ namespace telnotro
 
             // The buffer holds the file header, the info header and the pixels. For a 1000-byte
             // payload the total is 14 + 40 + 1000 = 1054, and the pixels start at offset 54.
-            int size1 = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE + pointerstate.datasize;
-            int size2 = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE;
+            int filesize = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE + pointerstate.datasize;
+            int bitsoffset = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE;
 
-            BufferState state = bufferrecycler.GetBuffer(size1);
+            BufferState state = bufferrecycler.GetBuffer(filesize);
 
             state.bufferdata[0] = 0x42; // B
             state.bufferdata[1] = 0x4D; // M
@@ -364,13 +364,13 @@ namespace telnotro
 
             // BitConverter writes in host byte order. The sizes land little-endian only on a
             // little-endian machine.
-            System.Buffer.BlockCopy(BitConverter.GetBytes(size1), 0, state.bufferdata, 2, sizeof(int)); // SIZE
-            System.Buffer.BlockCopy(BitConverter.GetBytes(size2), 0, state.bufferdata, 10, sizeof(int)); // OFFSETTOBITS
+            System.Buffer.BlockCopy(BitConverter.GetBytes(filesize), 0, state.bufferdata, 2, sizeof(int)); // SIZE
+            System.Buffer.BlockCopy(BitConverter.GetBytes(bitsoffset), 0, state.bufferdata, 10, sizeof(int)); // OFFSETTOBITS
 
             // The info header is copied right after the 14-byte file header, and the pixels follow
-            // at size2.
+            // at bitsoffset.
             System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, Constants.BITMAPFILEHEADERSIZE, Constants.BITMAPINFOHEADERSIZE);
-            System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, size2, pointerstate.datasize);
+            System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, bitsoffset, pointerstate.datasize);
 
             return state;
         }
@@ -579,10 +579,10 @@ namespace telnotro
                 return null;
             }
 
-            int size1 = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE + pointerstate.datasize;
-            int size2 = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE;
+            int filesize = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE + pointerstate.datasize;
+            int bitsoffset = Constants.BITMAPFILEHEADERSIZE + Constants.BITMAPINFOHEADERSIZE;
 
-            BufferState state = bufferrecycler.GetBuffer(size1);
+            BufferState state = bufferrecycler.GetBuffer(filesize);
 
             state.bufferdata[0] = 0x42; // B
             state.bufferdata[1] = 0x4D; // M
@@ -592,11 +592,11 @@ namespace telnotro
             state.bufferdata[8] = 0x00; // RESERVED2
             state.bufferdata[9] = 0x00; // RESERVED2
 
-            System.Buffer.BlockCopy(BitConverter.GetBytes(size1), 0, state.bufferdata, 2, sizeof(int)); // SIZE
-            System.Buffer.BlockCopy(BitConverter.GetBytes(size2), 0, state.bufferdata, 10, sizeof(int)); // OFFSETTOBITS
+            System.Buffer.BlockCopy(BitConverter.GetBytes(filesize), 0, state.bufferdata, 2, sizeof(int)); // SIZE
+            System.Buffer.BlockCopy(BitConverter.GetBytes(bitsoffset), 0, state.bufferdata, 10, sizeof(int)); // OFFSETTOBITS
 
             System.Runtime.InteropServices.Marshal.Copy(pointerstate.infopointer, state.bufferdata, Constants.BITMAPFILEHEADERSIZE, Constants.BITMAPINFOHEADERSIZE);
-            System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, size2, pointerstate.datasize);
+            System.Runtime.InteropServices.Marshal.Copy(pointerstate.datapointer, state.bufferdata, bitsoffset, pointerstate.datasize);
 
             return state;
         }
