@@ -411,7 +411,6 @@ namespace telnotro
             currentmediatype = new BaseMediaType { mediatypeid = videotypeid };
             optionusegpu = forcecpu ? 0 : usegpu;
             optionhighfps = highfps;
-            optionhighfps = highfps;
             optiongpuwidth = gpuwidth;
             optiongpuheight = gpuheight;
             optioncudaindex = cudaindex;
