@@ -1906,26 +1906,26 @@ namespace melnevel
 				{
 					blurdivider = effective.Width * effective.Height;
 
-					int r = totalcolor.B / blurdivider;
+					int b = totalcolor.B / blurdivider;
 					int g = totalcolor.G / blurdivider;
-					int b = totalcolor.R / blurdivider;
+					int r = totalcolor.R / blurdivider;
 
-					if (r > 0xFF)
+					if (b > 0xFF)
 					{
-						r = 0xFF;
+						b = 0xFF;
 					}
 					if (g > 0xFF)
 					{
 						g = 0xFF;
 					}
-					if (b > 0xFF)
+					if (r > 0xFF)
 					{
-						b = 0xFF;
+						r = 0xFF;
 					}
 
-					resultdata[offset] = (byte)r;
+					resultdata[offset] = (byte)b;
 					resultdata[offset + 1] = (byte)g;
-					resultdata[offset + 2] = (byte)b;
+					resultdata[offset + 2] = (byte)r;
 
 					// Move the area
 					if(u < area.Width - 1)
