@@ -1664,7 +1664,7 @@ namespace melnevel
 			int imagestepoffset;
 			int colorwidth;
 			int colorheight;
-			int arraylength;
+			int cellindex;
 			int sumr;
 			int sumg;
 			int sumb;
@@ -1752,8 +1752,8 @@ namespace melnevel
 						sumb += palette[k].B;
 					}
 
-					arraylength = cy * colorwidth + cx;
-					colordata[arraylength] = Color.FromArgb(sumr / 4, sumg / 4, sumb / 4);
+					cellindex = cy * colorwidth + cx;
+					colordata[cellindex] = Color.FromArgb(sumr / 4, sumg / 4, sumb / 4);
 				}
 			}
 
@@ -1791,11 +1791,11 @@ namespace melnevel
 					for (int j = 0; j < area.Width; j++)
 					{
 						poscx = j / imagestep;
-						arraylength = poscy * colorwidth + poscx;
+						cellindex = poscy * colorwidth + poscx;
 
-						imagedata[pospix] = colordata[arraylength].B;
-						imagedata[pospix + 1] = colordata[arraylength].G;
-						imagedata[pospix + 2] = colordata[arraylength].R;
+						imagedata[pospix] = colordata[cellindex].B;
+						imagedata[pospix + 1] = colordata[cellindex].G;
+						imagedata[pospix + 2] = colordata[cellindex].R;
 
 						pospix += 4;
 					}
