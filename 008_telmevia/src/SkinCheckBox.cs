@@ -153,12 +153,12 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
         pevent.Graphics.FillRectangle(background, ClientRectangle);
         background.Dispose();
         int left = 0;
-        var top = (int)Math.Round((double)((Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f));
+        var top = (int)Math.Round((Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f);
         if (top > 0)
         {
             top -= 1;
         }
-        var checkbounds = new System.Drawing.Rectangle(left, top, (int)Math.Round((double)(SQUARESIZE * Skin.monitordpixfactor)), (int)Math.Round((double)(SQUARESIZE * Skin.monitordpiyfactor)));
+        var checkbounds = new System.Drawing.Rectangle(left, top, (int)Math.Round(SQUARESIZE * Skin.monitordpixfactor), (int)Math.Round(SQUARESIZE * Skin.monitordpiyfactor));
         System.Drawing.SolidBrush backbrush = getcheckbackbrush();
         System.Drawing.SolidBrush forebrush = getcheckforebrush();
         DrawCheckBox(pevent.Graphics, checkbounds, CheckState, Enabled, backbrush, forebrush);
@@ -169,7 +169,7 @@ public class SkinCheckBox : System.Windows.Forms.CheckBox
         }
 
         var textbounds = new System.Drawing.Rectangle();
-        textbounds.X = checkbounds.Right + (int)Math.Round((double)(8f * Skin.monitordpixfactor));
+        textbounds.X = checkbounds.Right + (int)Math.Round(8f * Skin.monitordpixfactor);
         textbounds.Width = Width - textbounds.X;
         textbounds.Height = Height;
         if (Enabled)

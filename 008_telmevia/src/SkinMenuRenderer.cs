@@ -117,22 +117,22 @@ public class SkinMenuRenderer : ToolStripRenderer
                 int left = (int)Math.Round(1f * Skin.monitordpixfactor * 6f);
                 // Centres the box vertically, then moves it up 1 px when there is room. With
                 // height 22 and factor 1: (22-14)/2 = 4, which becomes 3.
-                var top = (int)Math.Round((double)((e.Item.Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f));
+                var top = (int)Math.Round((e.Item.Height - (SQUARESIZE * Skin.monitordpiyfactor)) / 2f);
                 if (top > 0)
                 {
                     top -= 1;
                 }
 
-                var box = new Rectangle(left, top, (int)Math.Round((double)(SQUARESIZE * Skin.monitordpixfactor)), (int)Math.Round((double)(SQUARESIZE * Skin.monitordpiyfactor)));
+                var box = new Rectangle(left, top, (int)Math.Round(SQUARESIZE * Skin.monitordpixfactor), (int)Math.Round(SQUARESIZE * Skin.monitordpiyfactor));
                 var p1 = new Point();
-                p1.X = box.X + (int)Math.Round((double)(1f * Skin.monitordpixfactor));
-                p1.Y = box.Y + (int)Math.Round((double)(7f * Skin.monitordpiyfactor));
+                p1.X = box.X + (int)Math.Round(1f * Skin.monitordpixfactor);
+                p1.Y = box.Y + (int)Math.Round(7f * Skin.monitordpiyfactor);
                 var p2 = new Point();
-                p2.X = box.X + (int)Math.Round((double)(5f * Skin.monitordpixfactor));
-                p2.Y = box.Y + (int)Math.Round((double)(11f * Skin.monitordpiyfactor));
+                p2.X = box.X + (int)Math.Round(5f * Skin.monitordpixfactor);
+                p2.Y = box.Y + (int)Math.Round(11f * Skin.monitordpiyfactor);
                 var p3 = new Point();
-                p3.X = box.X + (int)Math.Round((double)(13f * Skin.monitordpixfactor));
-                p3.Y = box.Y + (int)Math.Round((double)(3f * Skin.monitordpiyfactor));
+                p3.X = box.X + (int)Math.Round(13f * Skin.monitordpixfactor);
+                p3.Y = box.Y + (int)Math.Round(3f * Skin.monitordpiyfactor);
                 // The Graphics is shared with the rest of the strip, so its smoothing mode is put
                 // back once the tick is drawn.
                 var mode = e.Graphics.SmoothingMode;
