@@ -346,12 +346,12 @@ Public Class LiveViewer
 
      If Me.viewercontent = 2 Then
       Dim data As Integer = userdata
-      Dim wsource As Short = 0
-      Dim wsouce1 As Short = 0
+      Dim sourceserverid As Short = 0
+      Dim sourcedeviceid As Short = 0
       Dim source As DEVICESOURCE
       ' Complex sources are numbered from 131 and other sources from 201; both map to a 1-based
       ' sourceid, so source 133 becomes sourceid 3.
-      CommonShared.ParseDeviceEventSource(data, wsource, wsouce1, source)
+      CommonShared.ParseDeviceEventSource(data, sourceserverid, sourcedeviceid, source)
       If SourceHelper.IsComplexSource(source) Then
        Dim complexevent_array As MainServerDataSet.COMPLEXEVENTRow() = Me.vieweradmincontext.servers(servercontext).serverdataset.COMPLEXEVENT.SelectNO("deviceid=" + Converter.ToString(deviceid) + " AND sourceid=" + Converter.ToString(CInt(source) - 131 + 1))
        If complexevent_array.Length > 0 Then
