@@ -1565,18 +1565,18 @@ Public Class ZoneSurface
     Private Function fastisvisible(path As Drawing2D.GraphicsPath, p As Point) As Boolean
 
         Dim points() As PointF = path.PathPoints
-        Dim covenvisible As Boolean = False
+        Dim isinside As Boolean = False
         Dim j As Integer = points.Length - 1
         For i As Integer = 0 To points.Length - 1
             ' Dividing by the two Y values is safe because the first test only passes when they
             ' lie on opposite sides of p.Y, so they differ. Every crossing flips the result,
             ' even-odd style, with all PathPoints treated as one polygon.
             If (points(i).Y > p.Y) <> (points(j).Y > p.Y) AndAlso (p.X < (points(j).X - points(i).X) * (p.Y - points(i).Y) / (points(j).Y - points(i).Y) + points(i).X) Then
-                covenvisible = Not covenvisible
+                isinside = Not isinside
             End If
             j = i
         Next
-        Return covenvisible
+        Return isinside
 
     End Function
 
