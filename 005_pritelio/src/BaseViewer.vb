@@ -1296,14 +1296,14 @@ Public Class BaseViewer
             Dim dessize As Size = dibsurface.Size
             ' This is source pixels per surface pixel. With a source width of 1920 shown on a 960
             ' pixel surface, the ratio is 2.
-            Dim mmpertixelx As Double = videosource.Width / dessize.Width
-            Dim mmpertixely As Double = videosource.Height / dessize.Height
+            Dim sourceperpixelx As Double = videosource.Width / dessize.Width
+            Dim sourceperpixely As Double = videosource.Height / dessize.Height
             ' The object coordinates are mapped onto the whole native frame, shifted so the zoomed
             ' source area lines up with the surface. Native 1920x1080 with source
             ' (480,270,960,540) on a 960x540 surface gives location (-480,-270) and size
             ' 1920x1080.
-            Dim coorlocation As New Point(-(videosource.X / mmpertixelx), -(videosource.Y / mmpertixely))
-            Dim coorsize As New Size(nativewidth / mmpertixelx, nativeheight / mmpertixely)
+            Dim coorlocation As New Point(-(videosource.X / sourceperpixelx), -(videosource.Y / sourceperpixely))
+            Dim coorsize As New Size(nativewidth / sourceperpixelx, nativeheight / sourceperpixely)
 
             'Reset and make the overlay control
             If metaoverlay Is Nothing Then attachoverlay(deslocation, dessize)
