@@ -50,8 +50,7 @@ Partial Public Class fColorDialog
 		' shows the latest saved colour.
 		Dim data As atsasqlnet.SQLiteResultSet = galvefen.observerdata.RunResult("SELECT value FROM CUSTOMCOLOR ORDER BY id")
 		While data.Read()
-			Dim customcolor As Color = colorfromhex(data.Item(0))
-			customcolorlist.Add(customcolor)
+			customcolorlist.Add(colorfromhex(data.Item(0)))
 		End While
 		showcustomcolors()
 		' Pickers are seeded from selectedcolor, so SetSelectedColor must run before the form
@@ -115,8 +114,7 @@ Partial Public Class fColorDialog
 	''' fully rewritten with ids 1..n so the load order matches the list.
 	''' </summary>
 	Private Sub savebutton_Click(sender As Object, e As EventArgs) Handles savebutton.Click
-		Dim currentcolor As Color = samplebox.BackColor
-		customcolorlist.Insert(0, currentcolor)
+		customcolorlist.Insert(0, samplebox.BackColor)
 		If customcolorlist.Count > CUSTOMCOUNT Then
 			customcolorlist.RemoveAt(CUSTOMCOUNT)
 		End If
@@ -137,8 +135,7 @@ Partial Public Class fColorDialog
 			Dim red As Integer = CType(rspinedit.Value, Integer)
 			Dim green As Integer = CType(gspinedit.Value, Integer)
 			Dim blue As Integer = CType(bspinedit.Value, Integer)
-			Dim newcolor As Color = Color.FromArgb(red, green, blue)
-			samplebox.BackColor = newcolor
+			samplebox.BackColor = Color.FromArgb(red, green, blue)
 			updatehsbfromsamplecolor()
 		End If
 	End Sub
@@ -262,8 +259,7 @@ Partial Public Class fColorDialog
 		' Saturation never reaches ColorHLSToRGB as 0; the lowest value passed is 1.
 		If saturation = 0 Then saturation = 1
 
-		Dim colorref As UInteger = ColorHLSToRGB(hue, luminance, saturation)
-		samplebox.BackColor = colorfromcolorref(colorref)
+		samplebox.BackColor = colorfromcolorref(ColorHLSToRGB(hue, luminance, saturation))
 
 		updatergbfromsamplecolor()
 	End Sub
@@ -314,8 +310,7 @@ Partial Public Class fColorDialog
 		ReDim lumgradient(h - 1)
 		For i As Integer = 0 To h - 1
 			Dim luminance As UShort = (i / h) * 240
-			Dim colorref As UInteger = ColorHLSToRGB(hue, luminance, saturation)
-			lumgradient(i) = colorfromcolorref(colorref)
+			lumgradient(i) = colorfromcolorref(ColorHLSToRGB(hue, luminance, saturation))
 		Next
 	End Sub
 
