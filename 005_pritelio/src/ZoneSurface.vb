@@ -1483,8 +1483,7 @@ Public Class ZoneSurface
 
         ' The box is centred on the relative centre 50000. A size of 10000x10000 on an 800x600
         ' control gives an 80x60 rectangle at (360,270).
-        Dim result As Rectangle = New Rectangle(COORBASE \ 2 - CInt(objectsize.Width / 2), COORBASE \ 2 - CInt(objectsize.Height / 2), CInt(objectsize.Width), CInt(objectsize.Height))
-        Return makerectabsolute(result)
+        Return makerectabsolute(New Rectangle(COORBASE \ 2 - CInt(objectsize.Width / 2), COORBASE \ 2 - CInt(objectsize.Height / 2), CInt(objectsize.Width), CInt(objectsize.Height)))
 
     End Function
 
