@@ -86,7 +86,7 @@ Public Class ATSWriter
             header(3) = &HC
         End If
         If multiplemode = 1 Then
-            header(3) = header(3) Or ATSHEADERSIZE
+            header(3) = header(3) Or &H10
         End If
         If dewarpinfodata IsNot Nothing Then
             header(3) = header(3) Or &H20

@@ -487,7 +487,7 @@ Public Class FileReplayEngine
             Return -1
         End If
 
-        If atsvidheader(0) <> CALLBACKRESOLUTION OrElse atsvidheader(1) <> CALLBACKRESOLUTION OrElse atsvidheader(2) <> CALLBACKRESOLUTION Then
+        If atsvidheader(0) <> &HA OrElse atsvidheader(1) <> &HA OrElse atsvidheader(2) <> &HA Then
             safefileclose(mediastream) ' close the media file stream
             Return -1
         End If
@@ -497,7 +497,7 @@ Public Class FileReplayEngine
         Dim filecode As Byte = atsvidheader(3) And 15
         Dim fileflags As Byte = atsvidheader(3) >> 4
 
-        If filecode < CALLBACKRESOLUTION OrElse filecode > 12 Then
+        If filecode < 10 OrElse filecode > 12 Then
             safefileclose(mediastream) ' close the media file stream
             Return -1
         End If

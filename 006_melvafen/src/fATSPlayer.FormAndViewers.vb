@@ -209,7 +209,7 @@ Partial Public Class fATSPlayer
 
         ' load language texts
         ats.LoadTexts(Me)
-        droptext = ats.GetText(Name, VIDEOVIEWPADDING)
+        droptext = ats.GetText(Name, 12)
         searchtext = ats.GetText(Name, 13)
 
         mainreplaycontroller.SetText("1 min")
@@ -228,7 +228,7 @@ Partial Public Class fATSPlayer
 
         ' conext menus
         videomenu.Renderer = New SkinMenuRenderer()
-        videomenu.Items.Add(New SkinMenuItem(ats.GetText(Name, MAXAUDIOVOLUMELEVEL), 0, False))
+        videomenu.Items.Add(New SkinMenuItem(ats.GetText(Name, 20), 0, False))
         videomenu.Items.Add(New SkinMenuItem(ats.GetText(Name, 21), 1, False))
         videomenu.Items.Add(New SkinMenuItem(ats.GetText(Name, 22), 2, False))
         ' Menu items 0, 1 and 2 map to upsampling, ratio and fullscreen; the Escape handler relies
@@ -314,7 +314,7 @@ Partial Public Class fATSPlayer
     ' signal warning signature
     Private Sub videosignatureerror()
         signbutton.Image = My.Resources.mon_signred
-        ats.MessageBox(Me, ats.GetText(Name, VIDEOMINIMUMWIDTH), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical,
+        ats.MessageBox(Me, ats.GetText(Name, 200), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical,
                ats.msgboxtitle)
     End Sub
     ' audio adjust

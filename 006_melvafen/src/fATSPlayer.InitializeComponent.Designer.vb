@@ -120,7 +120,7 @@ Partial Class fATSPlayer
         Me.hidesidebutton.Image = Global.melvafen.My.Resources.Resources.mon_menu
         Me.hidesidebutton.ImageOff = Nothing
         Me.hidesidebutton.Index = 0
-        Me.hidesidebutton.Location = New System.Drawing.Point(300, MAXAUDIOVOLUMELEVEL)
+        Me.hidesidebutton.Location = New System.Drawing.Point(300, 20)
         Me.hidesidebutton.Name = "hidesidebutton"
         Me.hidesidebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.hidesidebutton.Size = New System.Drawing.Size(32, 28)
@@ -148,7 +148,7 @@ Partial Class fATSPlayer
         Me.autobutton.Image = Global.melvafen.My.Resources.Resources.mon_autoplay
         Me.autobutton.ImageOff = Nothing
         Me.autobutton.Index = 0
-        Me.autobutton.Location = New System.Drawing.Point(VIDEOVIEWPADDING, MAXAUDIOVOLUMELEVEL)
+        Me.autobutton.Location = New System.Drawing.Point(12, 20)
         Me.autobutton.Name = "autobutton"
         Me.autobutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.autobutton.Size = New System.Drawing.Size(32, 28)
@@ -194,7 +194,7 @@ Partial Class fATSPlayer
         Me.playtreelist.Size = New System.Drawing.Size(332, 428)
         Me.playtreelist.TabIndex = 0
         Me.playtreelist.TextPadding = 8
-        Me.playtreelist.TreeLevelWidth = VIDEOVIEWPADDING
+        Me.playtreelist.TreeLevelWidth = 12
         '
         'treecolumn1
         '
@@ -252,7 +252,7 @@ Partial Class fATSPlayer
         Me.videocorepanel.DesignRow = 0
         Me.videocorepanel.DesignRowCount = 0
         Me.videocorepanel.DesignStartOffset = New System.Drawing.Size(0, 0)
-        Me.videocorepanel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 8)
+        Me.videocorepanel.Location = New System.Drawing.Point(16, 8)
         Me.videocorepanel.Name = "videocorepanel"
         Me.videocorepanel.RoundedCorners = lanradex.CoreFixPanel.ROUNDMODE.TOP
         Me.videocorepanel.Size = New System.Drawing.Size(640, 592)
@@ -370,7 +370,7 @@ Partial Class fATSPlayer
         Me.UcBaseViewer13.Name = "UcBaseViewer13"
         Me.UcBaseViewer13.ShouldAdoptVideoSize = False
         Me.UcBaseViewer13.Size = New System.Drawing.Size(100, 100)
-        Me.UcBaseViewer13.TabIndex = VIDEOVIEWPADDING
+        Me.UcBaseViewer13.TabIndex = 12
         Me.UcBaseViewer13.Tag = ""
         Me.UcBaseViewer13.Visible = False
         '
@@ -518,19 +518,19 @@ Partial Class fATSPlayer
         Me.volumepanel.Location = New System.Drawing.Point(664, 328)
         Me.volumepanel.Name = "volumepanel"
         Me.volumepanel.Size = New System.Drawing.Size(160, 36)
-        Me.volumepanel.TabIndex = MAXAUDIOVOLUMELEVEL
+        Me.volumepanel.TabIndex = 20
         Me.volumepanel.Visible = False
         '
         'SSlider1
         '
         Me.SSlider1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.SSlider1.Location = New System.Drawing.Point(VIDEOVIEWPADDING, 8)
+        Me.SSlider1.Location = New System.Drawing.Point(12, 8)
         Me.SSlider1.Maximum = MAXAUDIOVOLUMELEVEL
-        Me.SSlider1.MaximumSize = New System.Drawing.Size(1000, MAXAUDIOVOLUMELEVEL)
+        Me.SSlider1.MaximumSize = New System.Drawing.Size(1000, 20)
         Me.SSlider1.Minimum = 0
-        Me.SSlider1.MinimumSize = New System.Drawing.Size(MAXAUDIOVOLUMELEVEL, MAXAUDIOVOLUMELEVEL)
+        Me.SSlider1.MinimumSize = New System.Drawing.Size(20, 20)
         Me.SSlider1.Name = "SSlider1"
-        Me.SSlider1.Size = New System.Drawing.Size(136, MAXAUDIOVOLUMELEVEL)
+        Me.SSlider1.Size = New System.Drawing.Size(136, 20)
         Me.SSlider1.Sticky = False
         Me.SSlider1.TabIndex = 0
         Me.SSlider1.Value = 0
@@ -547,7 +547,7 @@ Partial Class fATSPlayer
         Me.dewarppanel.Location = New System.Drawing.Point(664, 380)
         Me.dewarppanel.Name = "dewarppanel"
         Me.dewarppanel.Size = New System.Drawing.Size(160, 36)
-        Me.dewarppanel.TabIndex = MAXAUDIOVOLUMELEVEL
+        Me.dewarppanel.TabIndex = 20
         Me.dewarppanel.Visible = False
         '
         'dewarppanoramabutton
@@ -639,7 +639,7 @@ Partial Class fATSPlayer
         Me.dewarpnobutton.Image = Global.melvafen.My.Resources.Resources.mon_dewarpno
         Me.dewarpnobutton.ImageOff = Nothing
         Me.dewarpnobutton.Index = 0
-        Me.dewarpnobutton.Location = New System.Drawing.Point(VIDEOVIEWPADDING, 6)
+        Me.dewarpnobutton.Location = New System.Drawing.Point(12, 6)
         Me.dewarpnobutton.Name = "dewarpnobutton"
         Me.dewarpnobutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NOTSET
         Me.dewarpnobutton.Size = New System.Drawing.Size(28, 24)
@@ -651,7 +651,7 @@ Partial Class fATSPlayer
         Me.mainreplaycontroller.AllowBackward = True
         Me.mainreplaycontroller.BackColor = System.Drawing.Color.FromArgb(CType(CType(46, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(46, Byte), Integer))
         Me.mainreplaycontroller.ForeColor = System.Drawing.Color.FromArgb(CType(CType(227, Byte), Integer), CType(CType(227, Byte), Integer), CType(CType(227, Byte), Integer))
-        Me.mainreplaycontroller.Location = New System.Drawing.Point(124, MAXAUDIOVOLUMELEVEL)
+        Me.mainreplaycontroller.Location = New System.Drawing.Point(124, 20)
         Me.mainreplaycontroller.Name = "mainreplaycontroller"
         Me.mainreplaycontroller.Size = New System.Drawing.Size(464, 24)
         Me.mainreplaycontroller.TabIndex = 2
@@ -673,7 +673,7 @@ Partial Class fATSPlayer
         Me.signbutton.Image = Global.melvafen.My.Resources.Resources.mon_signbase
         Me.signbutton.ImageOff = Nothing
         Me.signbutton.Index = 0
-        Me.signbutton.Location = New System.Drawing.Point(156, MAXAUDIOVOLUMELEVEL)
+        Me.signbutton.Location = New System.Drawing.Point(156, 20)
         Me.signbutton.Name = "signbutton"
         Me.signbutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.signbutton.Size = New System.Drawing.Size(32, 28)
@@ -697,7 +697,7 @@ Partial Class fATSPlayer
         Me.volumebutton.Image = Global.melvafen.My.Resources.Resources.mon_volume
         Me.volumebutton.ImageOff = Nothing
         Me.volumebutton.Index = 0
-        Me.volumebutton.Location = New System.Drawing.Point(48, MAXAUDIOVOLUMELEVEL)
+        Me.volumebutton.Location = New System.Drawing.Point(48, 20)
         Me.volumebutton.Name = "volumebutton"
         Me.volumebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.volumebutton.Size = New System.Drawing.Size(32, 28)
@@ -722,7 +722,7 @@ Partial Class fATSPlayer
         Me.fishbutton.Image = Global.melvafen.My.Resources.Resources.mon_dewarp
         Me.fishbutton.ImageOff = Nothing
         Me.fishbutton.Index = 0
-        Me.fishbutton.Location = New System.Drawing.Point(228, MAXAUDIOVOLUMELEVEL)
+        Me.fishbutton.Location = New System.Drawing.Point(228, 20)
         Me.fishbutton.Name = "fishbutton"
         Me.fishbutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.fishbutton.Size = New System.Drawing.Size(32, 28)
@@ -746,7 +746,7 @@ Partial Class fATSPlayer
         Me.exportbutton.Image = Global.melvafen.My.Resources.Resources.mon_arrowright
         Me.exportbutton.ImageOff = Nothing
         Me.exportbutton.Index = 0
-        Me.exportbutton.Location = New System.Drawing.Point(120, MAXAUDIOVOLUMELEVEL)
+        Me.exportbutton.Location = New System.Drawing.Point(120, 20)
         Me.exportbutton.Name = "exportbutton"
         Me.exportbutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.exportbutton.Size = New System.Drawing.Size(32, 28)
@@ -770,7 +770,7 @@ Partial Class fATSPlayer
         Me.shotbutton.Image = Global.melvafen.My.Resources.Resources.mon_shot
         Me.shotbutton.ImageOff = Nothing
         Me.shotbutton.Index = 0
-        Me.shotbutton.Location = New System.Drawing.Point(84, MAXAUDIOVOLUMELEVEL)
+        Me.shotbutton.Location = New System.Drawing.Point(84, 20)
         Me.shotbutton.Name = "shotbutton"
         Me.shotbutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.shotbutton.Size = New System.Drawing.Size(32, 28)
@@ -780,9 +780,9 @@ Partial Class fATSPlayer
         'timelabel
         '
         Me.timelabel.AccessibleDescription = "text|100"
-        Me.timelabel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 22)
+        Me.timelabel.Location = New System.Drawing.Point(16, 22)
         Me.timelabel.Name = "timelabel"
-        Me.timelabel.Size = New System.Drawing.Size(180, MAXAUDIOVOLUMELEVEL)
+        Me.timelabel.Size = New System.Drawing.Size(180, 20)
         Me.timelabel.TabIndex = 1
         Me.timelabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -795,7 +795,7 @@ Partial Class fATSPlayer
         Me.activepanel.Buffered = True
         Me.activepanel.Controls.Add(Me.notebutton)
         Me.activepanel.Controls.Add(Me.dropbox)
-        Me.activepanel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 472)
+        Me.activepanel.Location = New System.Drawing.Point(16, 472)
         Me.activepanel.Name = "activepanel"
         Me.activepanel.Size = New System.Drawing.Size(308, 120)
         Me.activepanel.TabIndex = 1
@@ -817,7 +817,7 @@ Partial Class fATSPlayer
         Me.notebutton.HoverImage = Nothing
         Me.notebutton.ImageOff = Nothing
         Me.notebutton.Index = 0
-        Me.notebutton.Location = New System.Drawing.Point(212, MAXVIDEOVIEWERS)
+        Me.notebutton.Location = New System.Drawing.Point(212, 16)
         Me.notebutton.Name = "notebutton"
         Me.notebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NOTSET
         Me.notebutton.Size = New System.Drawing.Size(80, 28)
@@ -833,7 +833,7 @@ Partial Class fATSPlayer
         Me.dropbox.Enabled = False
         Me.dropbox.ImageMode = atsobservercommon.SkinImageBox.SkinImageMode.Normal
         Me.dropbox.ImageRatio = 1.0!
-        Me.dropbox.Location = New System.Drawing.Point(130, MAXVIDEOVIEWERS)
+        Me.dropbox.Location = New System.Drawing.Point(130, 16)
         Me.dropbox.Name = "dropbox"
         Me.dropbox.Size = New System.Drawing.Size(32, 32)
         Me.dropbox.SkinImage = Global.melvafen.My.Resources.Resources.player_drop_basic
@@ -883,7 +883,7 @@ Partial Class fATSPlayer
         Me.deletebutton.Image = Global.melvafen.My.Resources.Resources.mon_delete
         Me.deletebutton.ImageOff = Nothing
         Me.deletebutton.Index = 0
-        Me.deletebutton.Location = New System.Drawing.Point(264, MAXAUDIOVOLUMELEVEL)
+        Me.deletebutton.Location = New System.Drawing.Point(264, 20)
         Me.deletebutton.Name = "deletebutton"
         Me.deletebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.deletebutton.Size = New System.Drawing.Size(32, 28)
@@ -907,7 +907,7 @@ Partial Class fATSPlayer
         Me.propertiesbutton.Image = Global.melvafen.My.Resources.Resources.mon_describe
         Me.propertiesbutton.ImageOff = Nothing
         Me.propertiesbutton.Index = 0
-        Me.propertiesbutton.Location = New System.Drawing.Point(192, MAXAUDIOVOLUMELEVEL)
+        Me.propertiesbutton.Location = New System.Drawing.Point(192, 20)
         Me.propertiesbutton.Name = "propertiesbutton"
         Me.propertiesbutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.propertiesbutton.Size = New System.Drawing.Size(32, 28)
@@ -930,7 +930,7 @@ Partial Class fATSPlayer
         Me.controlpanel.DesignRow = 0
         Me.controlpanel.DesignRowCount = 0
         Me.controlpanel.DesignStartOffset = New System.Drawing.Size(0, 0)
-        Me.controlpanel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 600)
+        Me.controlpanel.Location = New System.Drawing.Point(16, 600)
         Me.controlpanel.Name = "controlpanel"
         Me.controlpanel.RoundedCorners = lanradex.CoreFixPanel.ROUNDMODE.BOTTOM
         Me.controlpanel.Size = New System.Drawing.Size(640, 64)
@@ -942,7 +942,7 @@ Partial Class fATSPlayer
         Me.durationlabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.durationlabel.Location = New System.Drawing.Point(524, 22)
         Me.durationlabel.Name = "durationlabel"
-        Me.durationlabel.Size = New System.Drawing.Size(60, MAXAUDIOVOLUMELEVEL)
+        Me.durationlabel.Size = New System.Drawing.Size(60, 20)
         Me.durationlabel.TabIndex = 4
         Me.durationlabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -964,7 +964,7 @@ Partial Class fATSPlayer
         Me.showsidebutton.Image = Global.melvafen.My.Resources.Resources.mon_menu
         Me.showsidebutton.ImageOff = Nothing
         Me.showsidebutton.Index = 0
-        Me.showsidebutton.Location = New System.Drawing.Point(600, MAXAUDIOVOLUMELEVEL)
+        Me.showsidebutton.Location = New System.Drawing.Point(600, 20)
         Me.showsidebutton.Name = "showsidebutton"
         Me.showsidebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.showsidebutton.Size = New System.Drawing.Size(32, 28)
@@ -1003,7 +1003,7 @@ Partial Class fATSPlayer
         Me.indexpanel.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.indexpanel.Controls.Add(Me.indexbutton)
         Me.indexpanel.Controls.Add(Me.indexlabel)
-        Me.indexpanel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 240)
+        Me.indexpanel.Location = New System.Drawing.Point(16, 240)
         Me.indexpanel.Name = "indexpanel"
         Me.indexpanel.Size = New System.Drawing.Size(308, 112)
         Me.indexpanel.TabIndex = 10
@@ -1039,7 +1039,7 @@ Partial Class fATSPlayer
         Me.indexlabel.AccessibleDescription = "text|28"
         Me.indexlabel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.indexlabel.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, MAXVIDEOVIEWERS)
+        Me.indexlabel.Location = New System.Drawing.Point(16, 16)
         Me.indexlabel.Name = "indexlabel"
         Me.indexlabel.Size = New System.Drawing.Size(276, 40)
         Me.indexlabel.TabIndex = 0
@@ -1063,7 +1063,7 @@ Partial Class fATSPlayer
         Me.treebutton.Image = Global.melvafen.My.Resources.Resources.mon_view_tree
         Me.treebutton.ImageOff = Nothing
         Me.treebutton.Index = 0
-        Me.treebutton.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 8)
+        Me.treebutton.Location = New System.Drawing.Point(16, 8)
         Me.treebutton.Name = "treebutton"
         Me.treebutton.PixelAlign = telmevia.SkinButton.PIXELALIGNSCALE.NONE
         Me.treebutton.Size = New System.Drawing.Size(32, 28)
@@ -1178,7 +1178,7 @@ Partial Class fATSPlayer
         Me.playgridcontrol.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.playgridcontrol.Location = New System.Drawing.Point(MAXVIDEOVIEWERS, 44)
+        Me.playgridcontrol.Location = New System.Drawing.Point(16, 44)
         Me.playgridcontrol.MainView = Me.playgrid
         Me.playgridcontrol.Name = "playgridcontrol"
         Me.playgridcontrol.Size = New System.Drawing.Size(308, 428)
@@ -1234,7 +1234,7 @@ Partial Class fATSPlayer
         '
         Me.playcolumn2.Caption = "playcolumn2"
         Me.playcolumn2.FieldName = "file"
-        Me.playcolumn2.MaxWidth = VIDEOMINIMUMWIDTH
+        Me.playcolumn2.MaxWidth = 200
         Me.playcolumn2.MinWidth = 80
         Me.playcolumn2.Name = "playcolumn2"
         Me.playcolumn2.Visible = True
@@ -1245,7 +1245,7 @@ Partial Class fATSPlayer
         '
         Me.playcolumn3.Caption = "playcolumn3"
         Me.playcolumn3.FieldName = "name"
-        Me.playcolumn3.MaxWidth = VIDEOMINIMUMWIDTH
+        Me.playcolumn3.MaxWidth = 200
         Me.playcolumn3.MinWidth = 80
         Me.playcolumn3.Name = "playcolumn3"
         Me.playcolumn3.Visible = True
@@ -1256,7 +1256,7 @@ Partial Class fATSPlayer
         '
         Me.playcolumn4.Caption = "playcolumn4"
         Me.playcolumn4.FieldName = "server"
-        Me.playcolumn4.MaxWidth = VIDEOMINIMUMWIDTH
+        Me.playcolumn4.MaxWidth = 200
         Me.playcolumn4.MinWidth = 80
         Me.playcolumn4.Name = "playcolumn4"
         Me.playcolumn4.Visible = True
@@ -1267,7 +1267,7 @@ Partial Class fATSPlayer
         '
         Me.playcolumn5.Caption = "playcolumn5"
         Me.playcolumn5.FieldName = "camera"
-        Me.playcolumn5.MaxWidth = VIDEOMINIMUMWIDTH
+        Me.playcolumn5.MaxWidth = 200
         Me.playcolumn5.MinWidth = 80
         Me.playcolumn5.Name = "playcolumn5"
         Me.playcolumn5.Visible = True
