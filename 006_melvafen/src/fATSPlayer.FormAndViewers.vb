@@ -306,8 +306,8 @@ Partial Public Class fATSPlayer
     End Sub
     Private Sub updateaudiovolumelevel(level As Integer)
         ' Convert the values
-        Dim leftChannelValue As Integer = CInt(level / 20.0 * 65535.0)
-        Dim rightChannelValue As Integer = CInt(level / 20.0 * 65535.0)
+        Dim leftChannelValue As Integer = CInt(level / MAXAUDIOVOLUMELEVEL * MAXAUDIOVOLUMELEVELLOW)
+        Dim rightChannelValue As Integer = CInt(level / MAXAUDIOVOLUMELEVEL * MAXAUDIOVOLUMELEVELLOW)
 
         audiompegplayer.SetVolume(leftChannelValue, rightChannelValue)
     End Sub
