@@ -79,7 +79,7 @@ Public Class fProperties
 
         If newpassword IsNot Nothing Then
             ' With signers present, any answer except No proceeds.
-            If mediasigners Is Nothing OrElse ats.MessageBox(Me, ats.GetText(Me.Name, 103), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, ats.msgboxtitle, CType(0, MsgBoxResult)) <> MsgBoxResult.No Then 'localized
+            If mediasigners Is Nothing OrElse ats.MessageBox(Me, ats.GetText(Me.Name, 103), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, ats.msgboxtitle) <> MsgBoxResult.No Then 'localized
                 ' Set before raising the event so FormClosing blocks closing while DoEvents runs;
                 ' okbutton is both AcceptButton and CancelButton, so Enter or Escape could
                 ' otherwise close the dialog mid-change.
@@ -116,7 +116,7 @@ Public Class fProperties
                 certbutton.Enabled = True
 
                 If result < 0 Then
-                    ats.MessageBox(Me, ats.GetText(Me.Name, 100), MsgBoxStyle.Critical, ats.msgboxtitle, CType(0, MsgBoxResult)) 'localized
+                    ats.MessageBox(Me, ats.GetText(Me.Name, 100), MsgBoxStyle.Critical, ats.msgboxtitle) 'localized
                 Else
                     ' A non-negative result closes the dialog with Retry.
                     Me.DialogResult = System.Windows.Forms.DialogResult.Retry

@@ -123,15 +123,15 @@ Public Class fReportAction
     End Sub
 
     Private Sub mailinfo1_Click(sender As Object, e As EventArgs) Handles mailinfo1.Click
-        MessageBox(Me, GetText(Me.Name, 100), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 100), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
     Private Sub infoclickhandler(sender As Object, e As EventArgs) Handles mailinfo3.Click, ftpinfo2.Click
-        MessageBox(Me, GetText(Me.Name, 102), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 102), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
     Private Sub ftpinfo1_Click(sender As Object, e As EventArgs) Handles ftpinfo1.Click
-        MessageBox(Me, GetText(Me.Name, 110), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 110), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
     Private Sub updatepanels()
@@ -164,7 +164,7 @@ Public Class fReportAction
     End Sub
 
     Private Sub infobutton1_Click(sender As Object, e As EventArgs) Handles infobutton1.Click
-        MessageBox(Me, GetText(Me.Name, 90), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 90), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
     Private Sub SButton1_Click(sender As Object, e As EventArgs) Handles SButton1.Click
@@ -224,7 +224,7 @@ Public Class fReportAction
         Dim addresslist() As String = tmpstr.Split(","c, ";"c)
         For i = 0 To addresslist.Length - 1
             If Not IsEmailValid(addresslist(i)) Then
-                MessageBox(Me, GetText(Me.Name, 103), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+                MessageBox(Me, GetText(Me.Name, 103), MsgBoxStyle.Critical, msgboxtitle)
                 TextEdit1.Focus()
                 Return False
             End If
@@ -321,11 +321,11 @@ Public Class fReportAction
     End Sub
 
     Private Sub fileinfo1_Click(sender As Object, e As EventArgs) Handles fileinfo1.Click
-        MessageBox(Me, GetText(Me.Name, 120), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 120), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
     Private Sub fileinfo2_Click(sender As Object, e As EventArgs) Handles fileinfo2.Click
-        MessageBox(Me, GetText(Me.Name, 102), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Me.Name, 102), MsgBoxStyle.Information, msgboxtitle)
     End Sub
 
 End Class

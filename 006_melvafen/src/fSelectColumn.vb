@@ -123,7 +123,7 @@ Public Class fSelectColumn
         End If
 
         If setupindex = -1 Then
-            ats.MessageBox(Me, ats.GetText(Me.Name, 100), MsgBoxStyle.Critical, ats.msgboxtitle, CType(0, MsgBoxResult))
+            ats.MessageBox(Me, ats.GetText(Me.Name, 100), MsgBoxStyle.Critical, ats.msgboxtitle)
             Exit Sub
         End If
 
@@ -139,7 +139,7 @@ Public Class fSelectColumn
             End If
         Next
         If allempty Then
-            ats.MessageBox(Me, ats.GetText(Me.Name, 101), MsgBoxStyle.Critical, ats.msgboxtitle, CType(0, MsgBoxResult))
+            ats.MessageBox(Me, ats.GetText(Me.Name, 101), MsgBoxStyle.Critical, ats.msgboxtitle)
             Exit Sub
         End If
 

@@ -127,7 +127,7 @@ Public Class fShot
     Try
       shotbitmap.Save(jpegfilename, jpeginfo, jpegparams)
     Catch ex As Exception
-      galvefen.MessageBox(Me, galvefen.GetText(Name, 4), MsgBoxStyle.Critical, galvefen.msgboxtitle, CType(0, MsgBoxResult))
+      galvefen.MessageBox(Me, galvefen.GetText(Name, 4), MsgBoxStyle.Critical, galvefen.msgboxtitle)
       Return
     End Try
 

@@ -77,7 +77,7 @@ Public Class fSign
     Private Sub SButton1_Click(sender As Object, e As System.EventArgs) Handles SButton1.Click
 
         If SComboBox1.SelectedIndex = -1 Then
-            MessageBox(Me, GetText(Name, 12), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+            MessageBox(Me, GetText(Name, 12), MsgBoxStyle.Critical, msgboxtitle)
             Return
         End If
 
@@ -99,7 +99,7 @@ Public Class fSign
         End If
 
         If signcert IsNot Nothing AndAlso Not signcert.HasPrivateKey Then
-            MessageBox(Me, GetText(Name, 11), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+            MessageBox(Me, GetText(Name, 11), MsgBoxStyle.Critical, msgboxtitle)
             Return
         End If
 
@@ -155,16 +155,16 @@ Public Class fSign
 
         Select Case result
             Case 0
-                MessageBox(Me, GetText(Name, 14), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+                MessageBox(Me, GetText(Name, 14), MsgBoxStyle.Information, msgboxtitle)
 
             Case -1
-                MessageBox(Me, GetText(Name, 17), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+                MessageBox(Me, GetText(Name, 17), MsgBoxStyle.Critical, msgboxtitle)
 
             Case -2
-                MessageBox(Me, GetText(Name, 15), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+                MessageBox(Me, GetText(Name, 15), MsgBoxStyle.Critical, msgboxtitle)
 
             Case -3
-                MessageBox(Me, GetText(Name, 16), MsgBoxStyle.Critical, msgboxtitle, CType(0, MsgBoxResult))
+                MessageBox(Me, GetText(Name, 16), MsgBoxStyle.Critical, msgboxtitle)
 
         End Select
 
@@ -177,7 +177,7 @@ Public Class fSign
 
         If cancelflag Then Return
 
-        MessageBox(Me, GetText(Name, 8), MsgBoxStyle.Information, msgboxtitle, CType(0, MsgBoxResult))
+        MessageBox(Me, GetText(Name, 8), MsgBoxStyle.Information, msgboxtitle)
 
     End Sub
 
