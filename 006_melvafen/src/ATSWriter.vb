@@ -279,7 +279,7 @@ Public Class ATSWriter
         Dim sha1crypt As Security.Cryptography.SHA1CryptoServiceProvider
         Dim sha1 As Byte()
         Dim contentinfo As ContentInfo
-        Dim singnedcms As SignedCms
+        Dim signedmessage As SignedCms
         Dim signer As CmsSigner
         Dim sigbuffer As Byte()
 
@@ -356,12 +356,12 @@ Public Class ATSWriter
         '***
 
         contentinfo = New ContentInfo(sha1)
-        singnedcms = New SignedCms(contentinfo)
+        signedmessage = New SignedCms(contentinfo)
         signer = New CmsSigner(certificate)
         signer.IncludeOption = includeoption
         hit = False
         Try
-            singnedcms.ComputeSignature(signer, False)
+            signedmessage.ComputeSignature(signer, False)
         Catch ex As Exception
             hit = True
         End Try
@@ -371,7 +371,7 @@ Public Class ATSWriter
             Return -3
         End If
 
-        sigbuffer = singnedcms.Encode()
+        sigbuffer = signedmessage.Encode()
 
         '***
 
