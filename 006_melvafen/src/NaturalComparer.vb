@@ -53,13 +53,13 @@ Public Class NaturalComparer
     Private Function getnaturalsplit(s As String) As List(Of SortContext)
         Dim outlist = New List(Of SortContext)()
         'set current to an invalid start, to force adding a marker when the index 0 has a known state
-        Dim currentfll = -1
+        Dim currenttype = -1
         For i = 0 To s.Length - 1
-            Dim fll = If(Char.IsDigit(s(i)), 0, 1)
-            If fll <> currentfll Then
+            Dim chartype = If(Char.IsDigit(s(i)), 0, 1)
+            If chartype <> currenttype Then
                 ' Example: "Lap 10" gives text "Lap " at offset 0 and number 10 at offset 4.
-                outlist.Add(New SortContext With {.sorttype = fll, .sortoffset = i})
-                currentfll = fll
+                outlist.Add(New SortContext With {.sorttype = chartype, .sortoffset = i})
+                currenttype = chartype
             End If
         Next
         Return outlist
