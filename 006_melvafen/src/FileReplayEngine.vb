@@ -1606,7 +1606,7 @@ Public Class FileReplayEngine
 
         Dim subtype As Short
         Dim synchandles As New List(Of ManualResetEvent)(4)
-        Dim autoskipbuft As Long
+        Dim autoskiptimestamp As Long
 
         For n = 0 To devicecount - 1
             If n <> skipindex AndAlso (detailindex <= -1 OrElse deviceselectedindex = n) Then
@@ -1723,10 +1723,10 @@ Public Class FileReplayEngine
         '   next new keyframe timestamp
 
         If skipindex = -1 AndAlso autoskipproperty AndAlso deviceselectedindex > -1 AndAlso videoreplayindices(deviceselectedindex) > -1 AndAlso videoreplayindices(deviceselectedindex) <= UBound(mainvideotimeaxis1(deviceselectedindex)) Then
-            autoskipbuft = mainvideotimeaxis1(deviceselectedindex)(videoreplayindices(deviceselectedindex))
-            If Math.Abs(autoskipbuft - timestamp) >= AUTOSKIPVALUE Then
+            autoskiptimestamp = mainvideotimeaxis1(deviceselectedindex)(videoreplayindices(deviceselectedindex))
+            If Math.Abs(autoskiptimestamp - timestamp) >= AUTOSKIPVALUE Then
                 ' autoskip to video
-                seekcore(autoskipbuft, -1)
+                seekcore(autoskiptimestamp, -1)
             End If
         End If
     End Sub
