@@ -369,7 +369,7 @@ Friend Class cTCPReceiver
 
                     Else
 
-                        sample = MediaSample.FromHeader(sampleheader, CType(99, SAMPLEMEDIATYPE), 0)
+                        sample = MediaSample.FromHeader(sampleheader, SAMPLEMEDIATYPE.DATA, 0)
 
                         If sample Is Nothing Then
 

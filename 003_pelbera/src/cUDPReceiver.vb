@@ -79,7 +79,7 @@ Friend Class cUDPReceiver
         ' A datagram that is no whole sample is dropped.
         If size >= 28 Then
 
-            sample = MediaSample.FromHeader(receivebuffer, CType(99, SAMPLEMEDIATYPE), 0)
+            sample = MediaSample.FromHeader(receivebuffer, SAMPLEMEDIATYPE.DATA, 0)
 
             If sample IsNot Nothing AndAlso sample.encryptsize = size Then
 
