@@ -89,14 +89,14 @@ Public Class cTCPClientSender
         If receivesocket.AddressFamily = AddressFamily.InterNetworkV6 AndAlso remoteaddress.AddressFamily = AddressFamily.InterNetwork Then remoteaddress = atscomm.mSockets.MapToIPv6(remoteaddress)
         remoteendpoint = New IPEndPoint(remoteaddress, remoteport)
 
-        Dim error1 As Boolean
+        Dim connectfailed As Boolean
         Try
             receivesocket.BeginConnect(remoteendpoint, AddressOf connectcallback, receivesocket)
         Catch ex As Exception
-            error1 = True
+            connectfailed = True
         End Try
 
-        If error1 Then
+        If connectfailed Then
             connectingproperty = 0
             closecore()
             closehandle.Set()
@@ -148,14 +148,14 @@ Public Class cTCPClientSender
     Private Sub connectcallback(ByVal ar As IAsyncResult)
         Dim currentsocket = DirectCast(ar.AsyncState, Socket)
 
-        Dim error1 As Boolean
+        Dim connectfailed As Boolean
         Try
             currentsocket.EndConnect(ar)
         Catch ex As Exception
-            error1 = True
+            connectfailed = True
         End Try
 
-        If error1 Then
+        If connectfailed Then
             connectingproperty = 0
             closecore()
             closehandle.Set()
