@@ -83,11 +83,11 @@ Friend Class cTCPSender
 
     Private Function asyncsendcore(data() As Byte, datasize As Integer) As Boolean
 
-        Dim userdata As Integer
+        Dim queuelimit As Integer
         Dim mediatype As SAMPLEMEDIATYPE
         Dim ok As Boolean
 
-        userdata = Me.bufferextracount
+        queuelimit = Me.bufferextracount
         ' Byte 3 of the sample buffer holds the media type.
         mediatype = CType(data(3), SAMPLEMEDIATYPE)
 
@@ -120,7 +120,7 @@ Friend Class cTCPSender
 
         samplehandle.Set()
 
-        ok = socketsender.SendAsync(data, datasize, userdata, CInt(mediatype), -1)
+        ok = socketsender.SendAsync(data, datasize, queuelimit, CInt(mediatype), -1)
 
         If Not ok Then
 
