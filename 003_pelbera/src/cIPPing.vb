@@ -181,15 +181,13 @@ Public Class cIPPing
       ' Check whether ping fail threshold reached
       If pingsfailed >= PINGTHRESHOLD Then
         ' Tracking failure
-        Dim mi As MetaItem = MetaItem.FromPingData(1, 0, 1)
-        metaitemlist.Add(mi)
+        metaitemlist.Add(MetaItem.FromPingData(1, 0, 1))
       End If
     Else
       ' Reset the ping failures
       pingsfailed = 0
       ' Tracking success
-      Dim mi As MetaItem = MetaItem.FromPingData(1, 1, 1)
-      metaitemlist.Add(mi)
+      metaitemlist.Add(MetaItem.FromPingData(1, 1, 1))
     End If
     ' Push data if anything needs submission
     If metaitemlist.Count > 0 Then
