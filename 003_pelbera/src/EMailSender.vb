@@ -165,7 +165,7 @@ Public Class EMailSender
 
         smtp.Timeout = TIMEOUTINTERVAL
         If mailparams.tls = 1 Then smtp.EnableSsl = True
-        If mailparams.username <> "" Then smtp.Credentials = New Net.NetworkCredential(mailparams.username, mailparams.password)    '93604
+        If mailparams.username <> "" Then smtp.Credentials = New Net.NetworkCredential(mailparams.username, mailparams.password)
         ' Send failures are swallowed and the mail is not retried.
         Try
             smtp.Send(mailobj)
