@@ -287,7 +287,7 @@ Public Class fPrint
         ' printpairingreport decodes rows with row \ 4 and row Mod 4, so the factor must match
         ' there. An empty array has UBound -1 and gives 0 rows. rows must not be Nothing, because
         ' UBound throws on it.
-        pairingreportrowcount = 4 * (UBound(rows) + 1)
+        pairingreportrowcount = ROWSPERDEVICE * (UBound(rows) + 1)
     End Sub
     Public Sub PrepareSystemLogReport(ByVal username As String,
     ByVal firstdate As Date, ByVal lastdate As Date,
@@ -1113,8 +1113,8 @@ pagefinished:
         '   print data rows
         For row As Integer = statusoffset To pairingreportrowcount - 1
             ' For example, row 9 is device 2 (9 \ 4) at offset 1, the detail line.
-            Dim devicerow As Integer = row \ 4
-            Dim offset As Integer = row Mod 4
+            Dim devicerow As Integer = row \ ROWSPERDEVICE
+            Dim offset As Integer = row Mod ROWSPERDEVICE
             ' print device name
             Select Case offset
                 Case 0
