@@ -538,10 +538,10 @@ Public Class fPrint
         topline.Dispose()
         '   prepare rownumber
         Dim captionheight As Integer = CInt(fontcommonregular.GetHeight(e.Graphics)) + 2
-        Dim mybrush1 As New SolidBrush(Color.FromArgb(232, 232, 232))
+        Dim mybrush As New SolidBrush(Color.FromArgb(232, 232, 232))
         '   print from
         y += 40
-        e.Graphics.FillRectangle(mybrush1, New Rectangle(x, y, e.MarginBounds.Width, captionheight))
+        e.Graphics.FillRectangle(mybrush, New Rectangle(x, y, e.MarginBounds.Width, captionheight))
         Dim s As String = atsobservercommon.galvefen.GetText(Name, 2)
         e.Graphics.DrawString(s, fontcommonregular, Brushes.Black, x + 5, y + 1)
         ' Zero server or device ids, as set by the short PrepareShotReport overload, leave only
@@ -560,7 +560,7 @@ Public Class fPrint
         End If
         '   print time
         y += captionheight
-        e.Graphics.FillRectangle(mybrush1, New Rectangle(x, y, e.MarginBounds.Width, captionheight))
+        e.Graphics.FillRectangle(mybrush, New Rectangle(x, y, e.MarginBounds.Width, captionheight))
         s = atsobservercommon.galvefen.GetText(Name, 4)
         e.Graphics.DrawString(s, fontcommonregular, Brushes.Black, x + 5, y + 1)
         If shotreporttimestamp > 0 Then
@@ -569,7 +569,7 @@ Public Class fPrint
             s = Format(Date.FromFileTimeUtc(shotreporttimestamp).ToLocalTime, "d.M.yyyy HH:mm:ss")
             e.Graphics.DrawString(s, fontcommonbold, Brushes.Black, x + CInt(e.MarginBounds.Width / 4), y + 1)
         End If
-        mybrush1.Dispose()
+        mybrush.Dispose()
         '   print image
         y += 60
         Dim shotbitmap As Image
