@@ -519,7 +519,7 @@ Public Class fPrint
         Dim fontcommonregular As New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point)
         Dim fontcommonbold As New Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Point)
         Dim fontsmallregular As New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
-        Dim fontsmallbold As New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
+        Dim fontfooter As New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
         '   draw logo
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' The logo is drawn at one eighth of its pixel size, flush with the right margin; for
@@ -600,7 +600,7 @@ Public Class fPrint
             shotbitmap.Dispose()
             '   draw bottomline
             x = e.MarginBounds.Left
-            y = e.MarginBounds.Top + e.MarginBounds.Height - CInt(fontsmallbold.GetHeight(e.Graphics))
+            y = e.MarginBounds.Top + e.MarginBounds.Height - CInt(fontfooter.GetHeight(e.Graphics))
             '   draw note
             s = atsobservercommon.galvefen.GetText(Name, 5)
             e.Graphics.DrawString(s, fontcommonregular, Brushes.Black, x + 5, y - 220)
@@ -617,17 +617,17 @@ Public Class fPrint
             '   print timestamp
             Dim mytime As DateTime = Now
             ' No page number on this report, unlike the multi-page ones.
-            e.Graphics.DrawString("Printed: " & mytime.ToShortDateString & " " & mytime.ToShortTimeString, fontsmallbold, Brushes.Gray, x, y - 5)
+            e.Graphics.DrawString("Printed: " & mytime.ToShortDateString & " " & mytime.ToShortTimeString, fontfooter, Brushes.Gray, x, y - 5)
             '   print user
             s = "Printed by: " & shotreportusername
-            x = e.MarginBounds.Left + e.MarginBounds.Width - CInt(e.Graphics.MeasureString(s, fontsmallbold).Width)
-            e.Graphics.DrawString(s, fontsmallbold, Brushes.Gray, x, y - 5)
+            x = e.MarginBounds.Left + e.MarginBounds.Width - CInt(e.Graphics.MeasureString(s, fontfooter).Width)
+            e.Graphics.DrawString(s, fontfooter, Brushes.Gray, x, y - 5)
         End If
         '   clear fonts
         fontcommonregular.Dispose()
         fontcommonbold.Dispose()
         fontsmallregular.Dispose()
-        fontsmallbold.Dispose()
+        fontfooter.Dispose()
         '   clear data
         memorystream.Close()
         '   finish
