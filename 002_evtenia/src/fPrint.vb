@@ -1006,26 +1006,26 @@ Public Class fPrint
                         '   target
                         x = e.MarginBounds.Left + 40
                         rect = New Rectangle(x, y + 1, e.MarginBounds.Width - 40, captionheight)
-                        Dim s2 As String
+                        Dim targettext As String
                         ' The handle's serverid is passed one lower, in the same argument position
                         ' where the device and source rows pass eventsreportcontext.
-                        s2 = atsobservercommon.galvefen.GetDeviceTextSimple(atsobservercommon.galvefen.maincontext, eventsreporteventdevicelist(devicecount).eventsourcelist(sourcecount).eventhandlelist(handlecount).serverid - 1, eventsreporteventdevicelist(devicecount).eventsourcelist(sourcecount).eventhandlelist(handlecount).deviceid)
+                        targettext = atsobservercommon.galvefen.GetDeviceTextSimple(atsobservercommon.galvefen.maincontext, eventsreporteventdevicelist(devicecount).eventsourcelist(sourcecount).eventhandlelist(handlecount).serverid - 1, eventsreporteventdevicelist(devicecount).eventsourcelist(sourcecount).eventhandlelist(handlecount).deviceid)
                         With eventsreporteventdevicelist(devicecount).eventsourcelist(sourcecount).eventhandlelist(handlecount)
-                            s2 &= " - "
-                            If .haslive Then s2 &= eventlive & ", "
-                            If .hasrecord Then s2 &= eventrecord & ", "
-                            If .haspreset Then s2 &= eventpreset & ", "
-                            If .hasprogram Then s2 &= eventprogram & ", "
-                            If .hasoutput Then s2 &= eventoutput & ", "
-                            If .hasemail Then s2 &= eventemail & ", "
-                            If .hasurl Then s2 &= eventurl & ", "
-                            If .hascounter Then s2 &= eventcounter & ", "
+                            targettext &= " - "
+                            If .haslive Then targettext &= eventlive & ", "
+                            If .hasrecord Then targettext &= eventrecord & ", "
+                            If .haspreset Then targettext &= eventpreset & ", "
+                            If .hasprogram Then targettext &= eventprogram & ", "
+                            If .hasoutput Then targettext &= eventoutput & ", "
+                            If .hasemail Then targettext &= eventemail & ", "
+                            If .hasurl Then targettext &= eventurl & ", "
+                            If .hascounter Then targettext &= eventcounter & ", "
                             ' Strips the trailing ", " left after the last flag, so "Cam - Live,
                             ' Record, " becomes "Cam - Live, Record". With no flags set, the text
                             ' ends as "Cam -" because the space after the dash is trimmed too.
-                            s2 = s2.TrimEnd(New Char() {" "c, ","c})
+                            targettext = targettext.TrimEnd(New Char() {" "c, ","c})
                         End With
-                        e.Graphics.DrawString(s2, fontregular, Brushes.Black, rect)
+                        e.Graphics.DrawString(targettext, fontregular, Brushes.Black, rect)
                         '   finalize line
                         y += captionheight
                         '   check right to print next line
