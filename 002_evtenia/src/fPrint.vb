@@ -1770,11 +1770,11 @@ pagefinished:
     Private Function getalarmcommentshort(ByVal comment As String) As String
         If comment = "" Then Return ""
         '   split comments
-        Const prepare As String = "<ateascomment>"
+        Const marker As String = "<ateascomment>"
         Const delimiter As String = "|"
         ' Empty pieces between markers are dropped. Text before the first marker counts as an
         ' entry of its own.
-        Dim alarmcommentlist() As String = comment.Split(New String() {prepare}, StringSplitOptions.RemoveEmptyEntries)
+        Dim alarmcommentlist() As String = comment.Split(New String() {marker}, StringSplitOptions.RemoveEmptyEntries)
         '   split last comment
         Dim alarmcommentitems() As String = alarmcommentlist(UBound(alarmcommentlist)).Split(New Char() {delimiter}, 4)
         '   interpret report values
