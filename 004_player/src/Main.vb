@@ -79,17 +79,16 @@ Module Main
          If(realname.StartsWith("DevExpress"), My.Resources.devexpress_libs, My.Resources.managed_libs)
       Dim dllms = New IO.MemoryStream(arr)
       Dim zfile = New IO.Compression.ZipArchive(dllms, ZipArchiveMode.Read)
-      Dim dllms2 As IO.Stream, dllms3 As IO.MemoryStream
+      Dim entrystream As IO.Stream, dllstream As IO.MemoryStream
       Dim tdll As System.Reflection.Assembly
       ' Entry names must match the list names exactly; GetEntry returns Nothing for an absent
       ' entry.
-      Dim zfile2 = zfile.GetEntry(realname)
-      dllms2 = zfile2.Open
-      dllms3 = New IO.MemoryStream
-      dllms2.CopyTo(dllms3)
-      tdll = Assembly.Load(dllms3.ToArray)
-      dllms3.Close()
-      dllms2.Close()
+      entrystream = zfile.GetEntry(realname).Open
+      dllstream = New IO.MemoryStream
+      entrystream.CopyTo(dllstream)
+      tdll = Assembly.Load(dllstream.ToArray)
+      dllstream.Close()
+      entrystream.Close()
       zfile.Dispose()
       dllms.Close()
       Return tdll
