@@ -98,8 +98,7 @@ Module Main
                                     ByVal args As ResolveEventArgs) As System.Reflection.Assembly
       ' args.Name is a display name such as "melvafen, Version=..."; the part before the first
       ' comma plus ".dll" is the entry name.
-      Dim ctpos = args.Name.IndexOf(",")
-      Return loadassembly(args.Name.Substring(0, ctpos) & ".dll")
+      Return loadassembly(args.Name.Substring(0, args.Name.IndexOf(",")) & ".dll")
    End Function
 
    Private Sub separatemain()
