@@ -161,11 +161,10 @@ Module Main
          ats.monitorhresolution = Screen.PrimaryScreen.Bounds.Width
       Else
          ' single screen: number of monitors is inferred from the 16:9 aspect ratio
-         Dim tmps1float As Double = szallscreens(0).Bounds.Width / szallscreens(0).Bounds.Height
          ' E.g. 3840x1080 gives 2 monitors of 1920 width; portrait 1080x1920 gives 0.32, rounding
          ' to 0, hence the fallback to 1.
-         Dim tmps2 As Integer = CInt(tmps1float / 1.7777777777777777)
-         ats.atslocal.monitors = If(tmps2 > 0, tmps2, 1)
+         Dim monitorcount As Integer = CInt(szallscreens(0).Bounds.Width / szallscreens(0).Bounds.Height / 1.7777777777777777)
+         ats.atslocal.monitors = If(monitorcount > 0, monitorcount, 1)
          ats.monitorhresolution = CInt(Screen.PrimaryScreen.Bounds.Width / ats.atslocal.monitors)
       End If
       ats.monitorvresolution = Screen.PrimaryScreen.Bounds.Height
