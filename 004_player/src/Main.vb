@@ -144,10 +144,10 @@ Module Main
       cgr.Dispose()
 
       '' compute bordersize for width and height of generic form
-      Dim size1 = ctmpform.Size, size2 = ctmpform.ClientSize
+      Dim formsize = ctmpform.Size, clientsize = ctmpform.ClientSize
       telmevia.fSkin.bordercompensation =
-         New Size(size1.Width - size2.Width,
-                  size1.Height - size2.Height)
+         New Size(formsize.Width - clientsize.Width,
+                  formsize.Height - clientsize.Height)
       ctmpform.Dispose()
 
       ' Clamped so nothing is scaled below its 96-DPI size.
