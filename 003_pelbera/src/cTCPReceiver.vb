@@ -178,7 +178,7 @@ Friend Class cTCPReceiver
 
         Dim socket As Socket
         Dim bytes As Integer
-        Dim bytesoffset As Integer
+        Dim controllength As Integer
 
         socket = DirectCast(ar.AsyncState, Socket)
 
@@ -201,10 +201,10 @@ Friend Class cTCPReceiver
             If Not controlflag Then
 
                 ' Bytes past CONTROLSIZE2 in this read are not passed to handlereceivebuffer.
-                bytesoffset = Math.Min(CONTROLSIZE2 - controloffset, bytes)
+                controllength = Math.Min(CONTROLSIZE2 - controloffset, bytes)
 
-                Buffer.BlockCopy(receivebuffer, 0, controlreceivedata, controloffset, bytesoffset)
-                controloffset += bytesoffset
+                Buffer.BlockCopy(receivebuffer, 0, controlreceivedata, controloffset, controllength)
+                controloffset += controllength
 
                 parsecontroldata()
 
