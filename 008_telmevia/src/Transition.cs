@@ -39,7 +39,6 @@ namespace telmevia
         private long transitionid;
         public Transition()
         {
-            transitiontimer = new Timer();
             transitions = new Dictionary<long, TransitionContext>();
             transitiontimer = new Timer() { Enabled = false, Interval = TRANSITIONSPEED };
         }
