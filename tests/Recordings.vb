@@ -41,18 +41,28 @@ Public Module Recordings
     End Sub
 
     ' A self-signed certificate with its private key, put into the current user's store as
-    ' certmgr puts a PKCS#12 file there; removed again by the caller.
+    ' certmgr puts a PKCS#12 file there; removed again by the caller. Mono's store reads no key
+    ' with a value shorter than its size (a leading zero byte, a few keys in a hundred): such a
+    ' certificate is made again.
     Public Function makesigner(folder As String) As X509Certificate2
         Dim pfx = Path.Combine(folder, "signer.pfx")
-        For Each command As String In {"openssl req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=Test\ Signer -keyout signer.key -out signer.crt",
-                             "openssl pkcs12 -export -in signer.crt -inkey signer.key -out signer.pfx -passout pass:test -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1",
-                             "certmgr -add -c -p test My signer.pfx"}
-            Using run = Process.Start(New ProcessStartInfo("bash", "-c """ & command & " >/dev/null 2>&1""") With {.WorkingDirectory = folder, .UseShellExecute = False})
-                run.WaitForExit()
-                Assert.That(run.ExitCode, [Is].EqualTo(0), command)
-            End Using
-        Next
-        Return New X509Certificate2(pfx, "test")
+        Do
+            For Each command As String In {"openssl req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=Test\ Signer -keyout signer.key -out signer.crt",
+                                 "openssl pkcs12 -export -in signer.crt -inkey signer.key -out signer.pfx -passout pass:test -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1",
+                                 "certmgr -add -c -p test My signer.pfx"}
+                Using run = Process.Start(New ProcessStartInfo("bash", "-c """ & command & " >/dev/null 2>&1""") With {.WorkingDirectory = folder, .UseShellExecute = False})
+                    run.WaitForExit()
+                    Assert.That(run.ExitCode, [Is].EqualTo(0), command)
+                End Using
+            Next
+            Dim signer As New X509Certificate2(pfx, "test")
+            Dim store As New X509Store(StoreName.My, StoreLocation.CurrentUser)
+            store.Open(OpenFlags.ReadOnly)
+            Dim stored = store.Certificates.Find(X509FindType.FindByThumbprint, signer.Thumbprint, False)
+            store.Close()
+            If stored.Count = 1 AndAlso stored(0).HasPrivateKey Then Return signer
+            removesigner(signer)
+        Loop
     End Function
 
     Public Sub removesigner(signer As X509Certificate2)
