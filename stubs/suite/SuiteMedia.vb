@@ -196,10 +196,11 @@ Partial Public Class SuiteServer
         Dim answer(23) As Byte
         answer(0) = 1
         BitConverter.GetBytes(id).CopyTo(answer, 16)
-        socket.Send(answer)
+        ' the sender is there before the receiver learns its id and names it in a command
         SyncLock senders
             senders(id) = ats.netmanager.CreateTCPSender(socket, True, id, AddressOf disconnectedhandler)
         End SyncLock
+        socket.Send(answer)
     End Sub
 
     Private Sub disconnectedhandler(ByVal sender As pelbera.cMediaSender, ByVal id As Long)
