@@ -1393,7 +1393,7 @@ pagefinished:
             e.Graphics.DrawString(serverreportlist(row).maxdevices, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   activedevices
             x += columnwidth(4)
-            logosize.Width = columnwidth(4)
+            logosize.Width = columnwidth(5)
             logosize.Height = captionheight
             e.Graphics.DrawString(serverreportlist(row).actualdevices, fontregular, Brushes.Black, New Rectangle(New Point(x, y + 1), logosize))
             '   finalize line
