@@ -116,7 +116,19 @@ Public Class EMailSender
     End Sub
 
     Private Sub sendemail(ByVal mailparams As SendMailParams)
-        Dim mailobj As New System.Net.Mail.MailMessage(mailparams.addressfrom, mailparams.addressto)
+        Dim mailobj As System.Net.Mail.MailMessage
+        Try
+            mailobj = New System.Net.Mail.MailMessage(mailparams.addressfrom, mailparams.addressto)
+        Catch ex As Exception
+            ' A bad address fails like a send: the mail is dropped and the folder still goes.
+            If mailparams.attachments <> "" AndAlso mailparams.autodelete Then
+                Try
+                    System.IO.Directory.Delete(mailparams.attachments, True)
+                Catch
+                End Try
+            End If
+            Return
+        End Try
 
         mailobj.Subject = mailparams.subject
         mailobj.Body = mailparams.body
@@ -133,7 +145,7 @@ Public Class EMailSender
                 ReDim files(-1)
             End Try
 
-            If UBound(files) > 1 Then Array.Sort(files)
+            If UBound(files) > 0 Then Array.Sort(files)
             For i = 0 To UBound(files)
                 Dim att As Net.Mail.Attachment
                 ' A file that cannot be attached is skipped, and the remaining files are still
@@ -171,6 +183,7 @@ Public Class EMailSender
             smtp.Send(mailobj)
         Catch ex As Exception
         End Try
+        smtp.Dispose()
 
         ' Attachments hold their files open, so they are released before the folder is deleted.
         If mailobj.Attachments IsNot Nothing Then
