@@ -69,25 +69,31 @@ Public MustInherit Class cMediaReceiver
     Protected Sub fireconnection(ByVal id As Long)
         eventhandle.WaitOne()
 
-        If eventflag Then RaiseEvent ConnectionCreated(id, userobject)
-
-        eventhandle.Set()
+        Try
+            If eventflag Then RaiseEvent ConnectionCreated(id, userobject)
+        Finally
+            eventhandle.Set()
+        End Try
     End Sub
 
     Protected Sub firesample(ByVal sample As atscommon.MediaSample)
         eventhandle.WaitOne()
 
-        If eventflag Then RaiseEvent SampleReceived(sample, userobject)
-
-        eventhandle.Set()
+        Try
+            If eventflag Then RaiseEvent SampleReceived(sample, userobject)
+        Finally
+            eventhandle.Set()
+        End Try
     End Sub
 
     Protected Sub firestatus(ByVal id As Integer)
         eventhandle.WaitOne()
 
-        If eventflag Then RaiseEvent Status(id, userobject)
-
-        eventhandle.Set()
+        Try
+            If eventflag Then RaiseEvent Status(id, userobject)
+        Finally
+            eventhandle.Set()
+        End Try
     End Sub
 
     ''' <summary>
