@@ -28,6 +28,7 @@ Public Class cNetManager
     Public Sub Close()
         initialized = False
         If mediatimer IsNot Nothing Then mediatimer.Close()
+        mediatimer = Nothing
     End Sub
 
     Public Function CreateTCPSender(ByVal sendsocket As Socket, ByVal synchronous As Boolean, ByVal connectionid As Long, ByVal ondisconnected As Action(Of cMediaSender, Long)) As cMediaSender
