@@ -71,6 +71,17 @@ Public Class cTCPClientSender
     End Sub
 
     Public Overrides Sub Connect(ByVal group As Integer)
+        If threadhandle.WaitOne(0) Then
+            sendthread.Join()
+            threadhandle.Reset()
+            sendhandle.Reset()
+            firstsample = 0
+            lastsample = -1
+            samplecount = 0
+            sendthread = New Thread(AddressOf sendthreadwork)
+            sendthread.Start()
+        End If
+
         connectiongroup = group
         connectingproperty = 1
 
@@ -271,8 +282,8 @@ Public Class cTCPClientSender
 
     Private Sub sendthreadwork()
         While True
-            ' threadhandle comes first, so a close wins over pending samples. A failed Send also
-            ' ends the thread.
+            ' threadhandle comes first, so a close wins over pending samples. A failed Send tears
+            ' the connection down and ends the thread; the next Connect starts it again.
             If WaitHandle.WaitAny(waithandles) = 0 Then
                 Exit While
             End If
@@ -280,6 +291,8 @@ Public Class cTCPClientSender
             Try
                 receivesocket.Send(samplebuffer(firstsample).bytes, samplebuffer(firstsample).bytes.Length, SocketFlags.None)
             Catch ex As Exception
+                closecore()
+                closehandle.Set()
                 Exit While
             End Try
 
