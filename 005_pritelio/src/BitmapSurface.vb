@@ -26,7 +26,10 @@ Public Class BitmapSurface
     Protected Overrides Sub Dispose(disposing As Boolean)
 
         If disposing Then
+            refreshhandle.WaitOne()
             currentbitmap?.Dispose()
+            currentbitmap = Nothing
+            refreshhandle.Set()
 
         End If
 
@@ -41,32 +44,34 @@ Public Class BitmapSurface
     Public Sub RenderBitmap(bitmap As Bitmap)
 
         refreshhandle.WaitOne()
+        Try
+            Dim g = CreateGraphics()
+            renderbitmapcore(g, bitmap)
+            g.Dispose()
 
-        Dim g = CreateGraphics()
-        renderbitmapcore(g, bitmap)
-        g.Dispose()
-
-        currentbitmap?.Dispose()
-        currentbitmap = bitmap
-
-        refreshhandle.Set()
+            currentbitmap?.Dispose()
+            currentbitmap = bitmap
+        Finally
+            refreshhandle.Set()
+        End Try
 
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         refreshhandle.WaitOne()
+        Try
+            If currentbitmap Is Nothing Then
+                Dim b As SolidBrush = New SolidBrush(BackColor)
+                e.Graphics.FillRectangle(b, New Rectangle(0, 0, Width, Height))
+                b.Dispose()
 
-        If currentbitmap Is Nothing Then
-            Dim b As SolidBrush = New SolidBrush(BackColor)
-            e.Graphics.FillRectangle(b, New Rectangle(0, 0, Width, Height))
-            b.Dispose()
+            Else
+                renderbitmapcore(e.Graphics, currentbitmap)
 
-        Else
-            renderbitmapcore(e.Graphics, currentbitmap)
-
-        End If
-
-        refreshhandle.Set()
+            End If
+        Finally
+            refreshhandle.Set()
+        End Try
 
     End Sub
 
