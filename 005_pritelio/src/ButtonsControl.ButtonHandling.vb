@@ -229,7 +229,7 @@ Partial Public Class ButtonsControl
 
         ' In edit mode only one button stays checked. The previous one is cleared before the new
         ' id is recorded.
-        If buttoneditmode AndAlso selectedbuttonproperty > 0 Then buttons(selectedbuttonproperty - 1).Checked = False
+        If buttoneditmode AndAlso selectedbuttonproperty > 0 AndAlso selectedbuttonproperty <> id Then buttons(selectedbuttonproperty - 1).Checked = False
         selectedbuttonproperty = id
 
         RaiseEvent ButtonClicked(id, status)
