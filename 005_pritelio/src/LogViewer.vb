@@ -30,7 +30,7 @@ Public Class LogViewer
     Public Sub Reset()
         loggridtable.Clear()
         loggrid.ClearSorting()
-        loggrid.Columns(0).SortOrder = DevExpress.Data.ColumnSortOrder.Ascending
+        loggrid.Columns(0).SortOrder = DevExpress.Data.ColumnSortOrder.Descending
         logid = 0
     End Sub
 
