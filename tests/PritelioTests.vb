@@ -101,4 +101,14 @@ Public Class PritelioTests
         Assert.That(events, [Is].EqualTo({"direction 1", "direction 0", "1:8"}))
     End Sub
 
+    <Test>
+    Public Sub AudioPlayerEndsItsPlayThreadWhenDisposed()
+        Dim player As New ManagedAudioMPEGPlayer(STREAMSOURCE.FILE)
+        player.RenderAudioSample(MediaSample.FromParams(SAMPLEMEDIATYPE.AUDIO, 40S, 1S, 100, 637000000000000000L, 0L))
+        Dim playthread = CType(GetType(ManagedAudioMPEGPlayer).GetField("playthread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(player), Threading.Thread)
+        ' The player calls only Dispose when it closes.
+        player.Dispose()
+        Assert.That(playthread.Join(5000), [Is].True)
+    End Sub
+
 End Class

@@ -53,6 +53,13 @@ Public Class ManagedAudioMPEGPlayer
 		' *** Class Destructor ***
 		' ***************************************************************
 
+		' shutdown playthread
+		If (threadrunning = True) Then
+			exithandle.Set()
+			playthread.Join()
+			threadrunning = False
+		End If
+
 		audioplayer.Dispose()
 		If (decryptor IsNot Nothing) Then decryptor.Close()
 
@@ -321,9 +328,16 @@ Public Class ManagedAudioMPEGPlayer
 			' setup render volume
 			If (audiostatus = True) Then
 				audioplayer.SetVolume(leftvolumelevel, rightvolumelevel)
+			Else
+				' open failed: clear state so the next sample tries to open again
+				audiosubtype = 0
+				audiosamplesize = 0
 			End If
 
 		End If
+
+		' skip rendering while the decoder is not open
+		If (audiostatus = False) Then Exit Sub
 
 		' render audio data
 		audioplayer.RenderMPEGAudioSample(sample.samplebuffer, sample.encryptsize - 28, 28, sample.absolutetimestamp)
