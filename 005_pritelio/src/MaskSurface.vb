@@ -56,9 +56,14 @@ Public Class MaskSurface
 
         ' The stream stays referenced because a GDI+ Bitmap reads from its source stream for as
         ' long as it lives. A failed decode is swallowed and nothing is repainted.
-        bitmapstream = New MemoryStream(bitmap)
+        Dim newstream As MemoryStream = New MemoryStream(bitmap)
         Try
-            bitmapimage = New Bitmap(bitmapstream)
+            Dim newimage As Bitmap = New Bitmap(newstream)
+            bitmapimage?.Dispose()
+            bitmapstream?.Close()
+            bitmapstream = newstream
+            bitmapimage = newimage
+            Invalidate()
 
         Catch ex As Exception
 
