@@ -950,6 +950,7 @@ Public Class RecordingsViewer
         ' Leaves a 100 px margin on both sides; on a control narrower than 200 px, start falls
         ' after stop.
         Me.selectionactive = True : Me.selectionstartdate = getdateforposition(100) : Me.selectionstopdate = getdateforposition(Me.Width - 100)
+        Me.Invalidate()
     End Sub
 
     Private Sub activateselection()
