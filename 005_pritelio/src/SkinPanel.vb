@@ -182,8 +182,8 @@ Public Class SkinPanel
     End Sub
 
     Private Sub updatecaptionsize()
-        Me.smallimage.Visible = Me.captionsizeproperty = SkinEnum.CAPTIONSIZE.Small
-        Me.largeimage.Visible = Me.captionsizeproperty = SkinEnum.CAPTIONSIZE.Large
+        Me.smallimage.Visible = Me.captionsizeproperty = SkinEnum.CAPTIONSIZE.Small AndAlso Me.smallimage.Image IsNot Nothing
+        Me.largeimage.Visible = Me.captionsizeproperty = SkinEnum.CAPTIONSIZE.Large AndAlso Me.largeimage.Image IsNot Nothing
         Dim hite As Integer
         If Me.captionsizeproperty = SkinEnum.CAPTIONSIZE.Small Then
             hite = Me.smallimage.Height
