@@ -25,6 +25,7 @@ Public Class VerticalMenuBar
     Private menuitemcount As Integer
     Private menuactivelink As Integer = -1
     Private menuforceevent As Boolean
+    Private itemwidthscaled As Boolean
 
     Private backgroundbasecolor As Color = Skin.KNOWNCOLORS.SKINFACEDARKERCOLOR
     Private backgroundhovercolor As Color = Skin.KNOWNCOLORS.SKINSELECTCOLORMODERNHOVER
@@ -105,9 +106,12 @@ Public Class VerticalMenuBar
 
         MyBase.OnHandleCreated(e)
 
-        ' Runs on every handle creation; a width of 200 with factor 1.5 becomes 300. Call Draw
+        ' Runs on the first handle creation only; a width of 200 with factor 1.5 becomes 300. Call Draw
         ' afterwards to use it.
-        _ItemWidth = (_ItemWidth * Skin.monitordpixfactor)
+        If Not itemwidthscaled Then
+            _ItemWidth = (_ItemWidth * Skin.monitordpixfactor)
+            itemwidthscaled = True
+        End If
     End Sub
     Private Sub collectreferences()
         For index = 0 To MAXITEMS - 1
