@@ -63,9 +63,12 @@ Public Class VideoDIBSurface
         usecomposition = dewarpcomposition
 
         ' Dewarp setup is applied on the next rendered sample and then cleared. Without a lens
-        ' profile no dewarp is attached for this setup, but dewarpcomposition keeps its value.
+        ' profile no dewarp is attached for this setup, and dewarpcomposition is cleared.
         If dewarpconfigflag Then
-            If dewarplensprofiledata Is Nothing Then usecomposition = 0
+            If dewarplensprofiledata Is Nothing Then
+                usecomposition = 0
+                dewarpcomposition = 0
+            End If
             dewarpconfigflag = False
 
             ' Detached first so a repeated setup never leaves two renderers attached.
