@@ -17,7 +17,7 @@ Public Class ZoneSurface
     Public Event ZoneCreated(id As Integer, ByRef name As String)
     ''' <summary>
     ''' effect 1 means a zone was created (how 0) or deleted (how 1). effect 0 means a geometry
-    ''' edit: how 0 vertex drag, 1 size box drag, 2 zone move.
+    ''' edit: how 0 vertex drag or removal, 1 size box drag, 2 zone move.
     ''' </summary>
     Public Event ZoneChanged(effect As Integer, how As Integer)
     ''' <summary>
@@ -157,18 +157,20 @@ Public Class ZoneSurface
         zonepath.Dispose()
 
         ' The PNG is re-encoded when nothing is cached or a mask is requested. Otherwise the last
-        ' encoded array is returned. Every SetBitmap clears it.
-        If currentpngdata Is Nothing OrElse mask Then
+        ' full-frame array is returned; a masked crop is not kept. Every SetBitmap clears it.
+        Dim pngdata As Byte() = currentpngdata
+        If pngdata Is Nothing OrElse mask Then
             Dim debugstream As New System.IO.MemoryStream
             debugimage.Save(debugstream, Imaging.ImageFormat.Png)
-            currentpngdata = debugstream.ToArray
+            pngdata = debugstream.ToArray
             debugstream.Close()
+            If Not mask Then currentpngdata = pngdata
         End If
 
         ' Only the masked crop is disposed; the full-frame image is the live bitmap.
         If mask Then debugimage.Dispose()
 
-        Return currentpngdata
+        Return pngdata
 
     End Function
 
@@ -225,6 +227,9 @@ Public Class ZoneSurface
         Try
             bitmapimage = New Bitmap(bitmapstream)
         Catch ex As Exception
+            bitmapimage = Nothing
+            currentpngdata = Nothing
+            Invalidate()
             Return
         End Try
 
@@ -656,7 +661,7 @@ Public Class ZoneSurface
                 Dim objectpointsize As New SizeF(POINTSIZE * Skin.monitordpixfactor, POINTSIZE * Skin.monitordpiyfactor)
                 For j = 0 To zonepath.PathPoints.Length - 1
                     Dim currentpoint As PointF = zonepath.PathPoints(j)
-                    Dim ellipse As New RectangleF(currentpoint.X - POINTSIZE \ 2 * Skin.monitordpixfactor, currentpoint.Y - POINTSIZE \ 2 * Skin.monitordpiyfactor, objectpointsize.Width, objectpointsize.Height)
+                    Dim ellipse As New RectangleF(currentpoint.X - (POINTSIZE \ 2) * Skin.monitordpixfactor, currentpoint.Y - (POINTSIZE \ 2) * Skin.monitordpiyfactor, objectpointsize.Width, objectpointsize.Height)
                     If j = mouseactivehoverpoint OrElse j = mouseactiveselectedpoint Then
                         e.Graphics.DrawEllipse(paintpenactive, ellipse)
                     Else
@@ -1063,7 +1068,10 @@ Public Class ZoneSurface
 
         Select Case e.KeyCode
             Case Keys.Delete
-                If DeleteCommand() Then RaiseEvent ZoneChanged(1, 1)
+                Dim pointdeleted As Boolean = mouseactiveselectedpoint > -1
+                If DeleteCommand() Then
+                    If pointdeleted Then RaiseEvent ZoneChanged(0, 0) Else RaiseEvent ZoneChanged(1, 1)
+                End If
         End Select
 
     End Sub
@@ -1193,8 +1201,8 @@ Public Class ZoneSurface
         tempbounds.Height = diameter * Skin.monitordpiyfactor
         For i As Integer = 0 To path.PathPoints.Length - 1
             Dim pointlocation As PointF = path.PathPoints(i)
-            tempbounds.X = pointlocation.X - diameter \ 2 * Skin.monitordpixfactor
-            tempbounds.Y = pointlocation.Y - diameter \ 2 * Skin.monitordpiyfactor
+            tempbounds.X = pointlocation.X - (diameter \ 2) * Skin.monitordpixfactor
+            tempbounds.Y = pointlocation.Y - (diameter \ 2) * Skin.monitordpiyfactor
             ' The first vertex whose hit box contains the point wins; -1 means none.
             If tempbounds.Contains(p) Then Return i
         Next
