@@ -248,6 +248,7 @@ Public Class icFolderViewer
                     bitmap = My.Resources.collapsed
                 End If
                 e.Graphics.DrawImage(bitmap, New Rectangle(x, (y + (e.Bounds.Height - Me.drawsize.Height) / 2), Me.drawsize.Width, Me.drawsize.Height), 0, 0, bitmap.Width, bitmap.Height, GraphicsUnit.Pixel, iattr)
+                bitmap.Dispose()
             End If
             x += (Me.drawsize.Width + Me.drawspacer)
         End If
@@ -259,6 +260,7 @@ Public Class icFolderViewer
             bm = Me.getimageforindex(e.Node.ImageIndex)
         End If
         e.Graphics.DrawImage(bm, New Rectangle(x, y + (e.Bounds.Height - Me.drawimagesize.Height) / 2, Me.drawimagesize.Width, Me.drawimagesize.Height), 0, 0, bm.Width, bm.Height, GraphicsUnit.Pixel, iattr)
+        bm.Dispose()
         x += (Me.drawimagesize.Width + Me.drawspacer)
 
         Dim w As Integer = CInt(e.Graphics.MeasureString(e.Node.Text, Me.Font).Width) + Me.drawspacer * 2
