@@ -313,7 +313,7 @@ Partial Public Class icDSHOWSurface
 
         'get configheader length
         configheaderlength = BitConverter.ToInt16(sampledata, 32 + mediatypelength)
-        If (configheaderlength <= 0) Or (configheaderlength >= (samplesize - 28 - 2 - 2 - mediatypelength)) Then
+        If (configheaderlength <= 0) Or (configheaderlength > (samplesize - 28 - 2 - 2 - mediatypelength - 2)) Then
             Return -1
         End If
 
