@@ -86,7 +86,9 @@ Public Class icMaskSurface
                 Exit Sub
         End Select
 
+        Dim oldbitmap As Bitmap = maskbitmap
         maskbitmap = New Bitmap(width, height, bitmapformat)
+        If oldbitmap IsNot Nothing Then oldbitmap.Dispose()
         Dim mybitmapdata As Imaging.BitmapData = maskbitmap.LockBits(New Rectangle(0, 0, width, height), Imaging.ImageLockMode.ReadWrite, bitmapformat)
 
         ' Raw bytes are copied straight to Scan0. datasize must fit stride*height, and rows must
