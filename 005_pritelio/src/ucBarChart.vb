@@ -108,7 +108,11 @@ Public Class ucBarChart
         Dim sf2 As New StringFormat
         MyBase.OnPaint(e)
         'Exit function if we have no data
-        If Me.chartxvalues Is Nothing Then Exit Sub
+        If Me.chartxvalues Is Nothing Then
+            sf1.Dispose()
+            sf2.Dispose()
+            Exit Sub
+        End If
         'Basic Setup
         sf1.Alignment = StringAlignment.Center
         sf1.LineAlignment = StringAlignment.Center
