@@ -12,6 +12,7 @@ Partial Public Class ucCustomButtons
     Private buttons(209) As telmevia.sButton
     Private descriptions(209) As String
     Private selectionrectangle As New lanradex.cSelectionRectangle(1, Color.Yellow)
+    Private tip As New ToolTip
 
     Public Sub New()
         '
@@ -83,7 +84,7 @@ Partial Public Class ucCustomButtons
     End Sub
 
     Public Sub ResetDescriptions(ByVal textbase As Generic.Dictionary(Of Integer, String))
-        Dim tip As New ToolTip
+        tip.RemoveAll()
         Dim ord As Integer
         ReDim descriptions(209)
         tip.AutomaticDelay = 500
@@ -101,6 +102,7 @@ Partial Public Class ucCustomButtons
 
     Private Sub userdispose()
         selectionrectangle.RemoveFromContainer()
+        tip.Dispose()
         For i As Integer = 0 To UBound(buttons)
             ' If Open never ran, slot 0 is empty and no handlers are removed.
             If buttons(i) Is Nothing Then Exit For
