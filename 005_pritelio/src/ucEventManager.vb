@@ -124,6 +124,12 @@ Public Class ucEventManager
             UcPanelButton5.Visible = False
             UcPanelButton6.Visible = False
         Else
+            UcPanelButton1.Visible = True
+            UcPanelButton2.Visible = True
+            UcPanelButton3.Visible = True
+            UcPanelButton4.Visible = True
+            UcPanelButton5.Visible = True
+            UcPanelButton6.Visible = True
             ' show checkbox
             CheckBox2.Tag = 1
             ' Resetting to False first makes CheckedChanged fire when the marked state is True.
