@@ -130,6 +130,11 @@ Public Class ucJoystick
 
     End Sub
 
+    Protected Overrides Sub OnHandleDestroyed(ByVal e As System.EventArgs)
+        disposecustomgraphics()
+        MyBase.OnHandleDestroyed(e)
+    End Sub
+
     Private Sub loadcustomgraphics()
 
         Dim rect As RectangleF
@@ -162,6 +167,7 @@ Public Class ucJoystick
             brush5.Dispose()
             brush6.Dispose()
             fillbrush.Dispose()
+            brushesloaded = False
         End If
     End Sub
 
