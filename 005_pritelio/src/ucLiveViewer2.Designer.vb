@@ -8,7 +8,7 @@ Partial Class ucLiveViewer2
 #Region "Destructor"
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Me.livesynctimerhandle.WaitOne()
-        Me.livesynctimer.Dispose()
+        If Me.livesynctimer IsNot Nothing Then Me.livesynctimer.Dispose()
         Me.livesynctimer = Nothing
         Me.livesynctimerhandle.Set()
 
