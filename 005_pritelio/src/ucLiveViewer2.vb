@@ -317,7 +317,7 @@ Partial Public Class ucLiveViewer2
             Me.mediacacheused = 0
             ' The live cache is used only for streams 0 and 1 on renderer 1 with a positive buffer
             ' setting. That buffer value becomes the delay.
-            If stream < 2 And newrenderer = 1 And streamrows(0).buffer > 0 Then
+            If stream < 2 AndAlso newrenderer = 1 AndAlso UBound(streamrows) > -1 AndAlso streamrows(0).buffer > 0 Then
                 Me.mediacacheused = 1
                 Me.mediacachedelay = streamrows(0).buffer
             End If
