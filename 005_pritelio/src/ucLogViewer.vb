@@ -90,12 +90,16 @@ Public Class ucLogViewer
         SListView1.EndUpdate()
     End Sub
 
+    Private columnsscaled As Boolean
+
     Protected Overrides Sub OnHandleCreated(ByVal e As System.EventArgs)
         MyBase.OnHandleCreated(e)
+        If columnsscaled Then Return
+        columnsscaled = True
         Dim col As ColumnHeader
         For i As Integer = 0 To SListView1.Columns.Count - 1
             col = SListView1.Columns(i)
-            ' Runs on every handle creation, so a recreated handle scales the widths again. With a
+            ' Runs on the first handle creation only, so a recreated handle keeps the widths. With a
             ' factor of 1.25, the 132 column becomes 165.
             col.Width = CInt(col.Width * galvefen.monitordpixfactor)
         Next
