@@ -73,10 +73,10 @@
             imageproperty = Value
             ' While disabled, a non-empty DisabledImage stays on screen and Image is only stored.
             If Me.Enabled Then
-                Me.IcImageBox1.Image = Value
+                If Me.checkedexproperty <> -1 Then Me.IcImageBox1.Image = Value
             Else
                 ' don't set if the disabled image will take over
-                If disabledimageproperty Is Nothing Then
+                If disabledimageproperty Is Nothing AndAlso Me.checkedexproperty <> -1 Then
                     Me.IcImageBox1.Image = Value
                 End If
             End If
@@ -372,7 +372,7 @@
     End Sub
     Private Sub ucPanelButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
         If Me.Enabled Then
-            Me.IcImageBox1.Image = imageproperty
+            updateimageex()
         Else
             ' set the disabledimage
             If Me.Enabled = False And Not disabledimageproperty Is Nothing Then
