@@ -282,7 +282,11 @@ Public Class ucRecStatViewer
 
         ' This worker runs on the thread pool, so the result is handed back to the UI thread
         ' rather than written into storedstatistics here.
-        Me.BeginInvoke(New ShowStatDelegate(AddressOf Me.showstatunit), New Object() {statestate, statunit})
+        Try
+            Me.BeginInvoke(New ShowStatDelegate(AddressOf Me.showstatunit), New Object() {statestate, statunit})
+        Catch ex As InvalidOperationException
+            ' The control has no handle yet or has been disposed, so the result is dropped.
+        End Try
 
     End Sub
 
