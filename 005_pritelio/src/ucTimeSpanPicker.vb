@@ -170,7 +170,7 @@ Public Class ucTimeSpanPicker
             Me.NumericUpDown1.Minimum = Me.minimumsecondsproperty
         End If
         Me.NumericUpDown1.Maximum = Me.maximums(tag)
-        Me.NumericUpDown1.Value = cConvert.ToInteger(Me.lastfocusedbox.Text)
+        Me.NumericUpDown1.Value = Math.Max(Me.NumericUpDown1.Minimum, Math.Min(Me.NumericUpDown1.Maximum, cConvert.ToInteger(Me.lastfocusedbox.Text)))
         NumericUpDown1.Tag = 0
     End Sub
 
