@@ -168,10 +168,11 @@ Partial Public Class ucDragSlicer
         drawslicehalfwidth = 5
         ' A factor of zero or less leaves the 11-pixel marker size.
         If galvefen.monitordpixfactor > 0 Then
-            drawslicetotalwidth *= galvefen.monitordpixfactor
             drawslicetotalheight *= galvefen.monitordpiyfactor
             drawslicehalfwidth *= galvefen.monitordpixfactor
+            drawslicetotalwidth = 2 * drawslicehalfwidth + 1
         End If
+        rightarrow = Me.Width - drawslicetotalwidth
 
     End Sub
 
