@@ -63,11 +63,11 @@ Public Class ucMenuBar
             'as when disabled the link colors don't work
             For x = 0 To menuitemcount - 1
 
-                menuitems(x).link.Cursor = CType(IIf(value, Cursors.Default, Cursors.No), Cursor)
+                menuitems(x).link.Cursor = CType(IIf(value AndAlso menuitems(x).enabled, Cursors.Default, Cursors.No), Cursor)
                 noevents.Start = 0
                 ' A zero-length LinkArea removes the link look. Clicks still reach
                 ' mouseclickhandler, which checks enabledproperty and enabled itself.
-                noevents.Length = mIfI(value, menuitems(x).link.Text.Length, 0)
+                noevents.Length = mIfI(value AndAlso menuitems(x).enabled, menuitems(x).link.Text.Length, 0)
                 menuitems(x).link.LinkArea = noevents
 
             Next
