@@ -220,6 +220,7 @@ Public Class VideoDSHOWSurface
             Try
                 status = coreviewer.RenderMPEGVideoSample(If(sample.videokeyframe, 1, 0), sample.samplebuffer, sample.mediasize - offset, offset, snaptime, realtimeoverlay, sample.actiondatasize, sample.actiondataoffset)
             Catch ex As Exception
+                If blenddata IsNot Nothing Then blendbitmap.UnlockBits(blenddata)
                 savegovlist()
             End Try
 
@@ -228,11 +229,16 @@ Public Class VideoDSHOWSurface
             ' times, 250 ms apart. That can block the calling thread for about 4 s. Only a status
             ' of exactly 0 ends the loop early.
             If resetflag AndAlso status < 0 AndAlso videorenderer > 1 Then
-                For i = 0 To 15
-                    Threading.Thread.Sleep(250)
-                    status = coreviewer.RenderMPEGVideoSample(If(sample.videokeyframe, 1, 0), sample.samplebuffer, sample.mediasize - offset, offset, snaptime, realtimeoverlay, sample.actiondatasize, sample.actiondataoffset)
-                    If status = 0 Then Exit For
-                Next
+                Try
+                    For i = 0 To 15
+                        Threading.Thread.Sleep(250)
+                        status = coreviewer.RenderMPEGVideoSample(If(sample.videokeyframe, 1, 0), sample.samplebuffer, sample.mediasize - offset, offset, snaptime, realtimeoverlay, sample.actiondatasize, sample.actiondataoffset)
+                        If status = 0 Then Exit For
+                    Next
+                Catch ex As Exception
+                    If blenddata IsNot Nothing Then blendbitmap.UnlockBits(blenddata)
+                    Throw
+                End Try
             End If
 
             blendbitmap?.UnlockBits(blenddata)
@@ -291,6 +297,7 @@ Public Class VideoDSHOWSurface
         Else
             ' Without an info header, the pixel data follows the file header directly at byte 14.
             bitmapoffset -= BITMAPINFOHEADERSIZE
+            Buffer.BlockCopy(BitConverter.GetBytes(bitmapoffset), 0, framedata, 10, 4)
         End If
         Marshal.Copy(New IntPtr(bitmapdataptr), framedata, bitmapoffset, bitmapdatasize)
 
