@@ -174,19 +174,23 @@ Public Class ATSWriter
 
     End Function
 
-    Public Sub CloseFile()
+    Public Function CloseFile() As Integer
 
+        Dim result As Integer = 0
         If targetstream IsNot Nothing Then
             Try
                 targetstream.Seek(4, SeekOrigin.Begin)
                 targetstream.Write(BitConverter.GetBytes(writecounter), 0, 4)
+                targetstream.Flush()
             Catch ex As Exception
+                result = -1
             End Try
         End If
 
         safefileclose(targetstream)
+        Return result
 
-    End Sub
+    End Function
 
     Public Function Export(input As String, firstindex As Integer, lastindex As Integer, targetfilename As String, includeaudio As Boolean, dewarpinfodata As Byte()) As Integer
 
@@ -248,12 +252,15 @@ Public Class ATSWriter
                 If exportlastindex < 0 Then hit = True
             End If
             If hit Then
+                safefileclose(targetstream)
                 safefileclose(indexstream)
                 safefileclose(mediastream)
                 Return -2
             End If
         End If
 
+        exportbreakhandle.Reset()
+        exportpromiles = 0
         exportthread = New Thread(AddressOf exportthreadwork)
         exportthread.Start()
 
@@ -264,7 +271,7 @@ Public Class ATSWriter
     Public Sub CancelExport()
 
         exportbreakhandle.Set()
-        exportthread.Join()
+        If exportthread IsNot Nothing Then exportthread.Join()
 
     End Sub
 
@@ -431,6 +438,7 @@ Public Class ATSWriter
         Try
             targetstream.Write(headerbuffer, 0, ATSHEADERSIZE)
         Catch ex As Exception
+            result = -2
             GoTo closestreams
         End Try
 
@@ -440,6 +448,7 @@ Public Class ATSWriter
                 targetstream.Write(BitConverter.GetBytes(exportdewarpinfodata.Length), 0, 4)
                 targetstream.Write(exportdewarpinfodata, 0, exportdewarpinfodata.Length)
             Catch ex As Exception
+                result = -2
                 GoTo closestreams
             End Try
         End If

@@ -409,7 +409,7 @@ Partial Public Class fATSPlayer
                     callback?.Invoke(n / header.samplecount)
                 Next
             End Using
-            writer.CloseFile()
+            If writer.CloseFile() <> 0 Then result = -1
         End If
         If result = 0 Then
             IO.File.Delete(file)
