@@ -111,11 +111,19 @@ Public Class DATWriter
 
   End Function
 
-  Public Sub CloseFile()
+  Public Function CloseFile() As Integer
 
+    Dim result As Integer = 0
+    Try
+      If mediastream IsNot Nothing AndAlso mediastream.CanWrite Then mediastream.Flush()
+      If indexstream IsNot Nothing AndAlso indexstream.CanWrite Then indexstream.Flush()
+    Catch ex As Exception
+      result = -1
+    End Try
     safefileclose(mediastream)
     safefileclose(indexstream)
-  End Sub
+    Return result
+  End Function
 
   Private Sub safefileclose(ByVal filestream As System.IO.FileStream)
 

@@ -164,7 +164,7 @@ Public Class fAVIExport
         Catch ex As Exception
             count = 0
         End Try
-        writer.CloseFile()
+        If writer.CloseFile() <> 0 Then count = 0
 
         Return count
     End Function
