@@ -167,11 +167,13 @@ Public Class FileReplayEngine
 
     Public Sub Close()
         Pause()
-        mediatimer.Close()
+        If mediatimer IsNot Nothing Then
+            mediatimer.Close()
 
-        RemoveHandler clocktimer.Elapsed, AddressOf clocktimerelapsedhandler
-        clocktimer.Enabled = False
-        clocktimer.Dispose()
+            RemoveHandler clocktimer.Elapsed, AddressOf clocktimerelapsedhandler
+            clocktimer.Enabled = False
+            clocktimer.Dispose()
+        End If
     End Sub
 
     Public Sub AttachToHost(host As Form)
@@ -824,6 +826,8 @@ Public Class FileReplayEngine
 
                 ' create an entry for the new device
                 ReDim mainvideoprimaryindex(devicecount)(estimatedindex - 1)
+                ReDim mainvideosecondaryindex(devicecount)(estimatedindex - 1)
+                ReDim mainaudiosecondaryindex(devicecount)(estimatedindex - 1)
                 ReDim mainvideotimeaxis1(devicecount)(estimatedindex - 1)
                 ReDim mainvideotimeaxis2(devicecount)(estimatedindex - 1)
                 ReDim mainvideosizeaxis(devicecount)(estimatedindex - 1)
@@ -844,6 +848,7 @@ Public Class FileReplayEngine
                 If videosamplecount(deviceindex) >= estimatedindex Then Exit Do
 
                 mainvideoprimaryindex(deviceindex)(videosamplecount(deviceindex)) = offset
+                mainvideosecondaryindex(deviceindex)(videosamplecount(deviceindex)) = samplecount
                 mainvideotimeaxis1(deviceindex)(videosamplecount(deviceindex)) = sample.absolutetimestamp
                 mainvideotimeaxis2(deviceindex)(videosamplecount(deviceindex)) = sample.relativetimestamp
                 mainvideosizeaxis(deviceindex)(videosamplecount(deviceindex)) = sample.specialdatasize
@@ -854,6 +859,7 @@ Public Class FileReplayEngine
                 If audiosamplecount(deviceindex) >= estimatedindex Then Exit Do
 
                 mainaudioprimaryindex(deviceindex)(audiosamplecount(deviceindex)) = offset
+                mainaudiosecondaryindex(deviceindex)(audiosamplecount(deviceindex)) = samplecount
                 mainaudiotimeaxis(deviceindex)(audiosamplecount(deviceindex)) = sample.absolutetimestamp
                 mainaudiosizeaxis(deviceindex)(audiosamplecount(deviceindex)) = sample.specialdatasize
 
@@ -1282,7 +1288,7 @@ Public Class FileReplayEngine
     Public Function GetSelectedDevice() As Short
         Dim result As Short = 0
 
-        If deviceselectedindex > -1 Then
+        If deviceselectedindex > -1 AndAlso deviceindexdictionary.ContainsKey(deviceselectedindex) Then
             result = deviceindexdictionary(deviceselectedindex)
         End If
 
