@@ -1275,7 +1275,7 @@ Public Class cFileReplayEngine
         ' counts wraps so the elapsed time keeps growing; resetreferencetimes clears it.
         If currentstamp < systemrelativereference Then
             replaytimeoverflow = replaytimeoverflow + 1
-            currentstamp += (MAXDWORDSTAMP * 10000)
+            currentstamp += MAXDWORDSTAMP
         End If
 
         ' Synchronize clock.
