@@ -142,6 +142,9 @@ Public Class cGALVEFENWriter
         exportfirstindex = firstindex
         exportlastindex = lastindex
         exportincludeaudio = includeaudio
+        writecounter = 0
+        exportpercent = 0
+        exportbreakhandle.Reset()
         If exportlastindex = -1 Then
             Dim l As Integer
             Try
@@ -156,6 +159,7 @@ Public Class cGALVEFENWriter
             If terror = True Then
                 safefileclose(indexstream)
                 safefileclose(mediastream)
+                safefileclose(targetstream)
                 Return -2
             End If
         End If
@@ -165,7 +169,7 @@ Public Class cGALVEFENWriter
     End Function
     Sub CancelExport()
         exportbreakhandle.Set()
-        exportthread.Join()
+        If Not exportthread Is Nothing Then exportthread.Join()
     End Sub
     Function Sign(ByVal targetfilename As String, ByVal certificate As Security.Cryptography.X509Certificates.X509Certificate2, ByVal includeoption As Security.Cryptography.X509Certificates.X509IncludeOption) As Integer
         Dim digest() As Byte
@@ -328,6 +332,7 @@ Public Class cGALVEFENWriter
             Try
                 targetstream.Write(encryptedoutputarray, 0, encryptedoutputlength)
             Catch ex As Exception
+                exportcount = -2
                 Exit For
             End Try
             exportcount += 1
