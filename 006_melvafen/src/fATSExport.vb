@@ -341,6 +341,9 @@ Public Class fATSExport
 
                     End If
                 Else
+                    If Not Me.certificate Is Nothing AndAlso Me.signresult <> 0 Then
+                        ats.MsgBox2(Me, ats.GetText(Me.Name, 22), MsgBoxStyle.Exclamation, "ATEAS Security")
+                    End If
                     ' Several files are exported as a chain. Each successful result starts the
                     ' next file, and no success message is shown for them.
                     Me.continueexport()
