@@ -15,6 +15,7 @@ Partial Public Class fReplay2
 
     Private Sub addcommentbutton_Click(sender As Object, e As EventArgs) Handles addcommentbutton.Click
         Dim selectedalarm As GridData.ALARMEXRow = alarmexgridhelper.GetSingleSelectedRow
+        If selectedalarm Is Nothing Then Exit Sub
         Dim alarmid As String = selectedalarm.alarmid
         'checks
         If selectedalarm.status = 0 Then
