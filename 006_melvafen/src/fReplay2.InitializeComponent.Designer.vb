@@ -585,7 +585,7 @@ Partial Class fReplay2
 		Me.metasourcemainpanel.DesignRow = 0
 		Me.metasourcemainpanel.DesignRowCount = 0
 		Me.metasourcemainpanel.DesignStartOffset = New System.Drawing.Size(0, 0)
-		Me.metasourcemainpanel.Location = New System.Drawing.Point(0, 284)
+		Me.metasourcemainpanel.Location = New System.Drawing.Point(0, 384)
 		Me.metasourcemainpanel.Name = "metasourcemainpanel"
 		Me.metasourcemainpanel.RoundedCorners = 0
 		Me.metasourcemainpanel.Size = New System.Drawing.Size(360, 312)
