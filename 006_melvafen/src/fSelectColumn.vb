@@ -51,11 +51,11 @@ Public Class fSelectColumn
         columnitems.Add({itemtextbox40, itemtextbox41, itemtextbox42, itemtextbox43})
         ReDim columnnames(columnitems.Count - 1)
 
-        ' One expression per row; only the first four are shown. Exit Sub also skips the key
-        ' preselection below when more than four are given.
+        ' One expression per row; only the first four are shown. Further expressions are
+        ' ignored.
         For index As Integer = 0 To setupdatalist.Count - 1
             If index >= rowitems.Count Then
-                Exit Sub
+                Exit For
             End If
             Dim textbox() As SkinTextBox = rowitems(index)
             Dim expression As String = setupdatalist(index)
