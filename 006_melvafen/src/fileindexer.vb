@@ -94,76 +94,82 @@ Public Class FileIndexer
             End Try
 
             If filehandle IsNot Nothing Then
-                ' The first media sample starts with a 28-byte header at mediaoffset.
-                ReDim filebuffer(27)
+                Try
+                    ' The first media sample starts with a 28-byte header at mediaoffset.
+                    ReDim filebuffer(27)
 
-                If FileHelper.FileRead(filehandle, filehead.mediaoffset, 28, filebuffer, 0) = True Then
-                    filesample = MediaSample.FromHeader(filebuffer, SAMPLEMEDIATYPE.Invalid, True, False)
-                    If filesample IsNot Nothing Then
-                        ' The rest of the sample is read into samplebuffer after index 28, so the
-                        ' buffer holds header plus payload.
-                        If FileHelper.FileRead(filehandle, -1, filesample.datasize - 28, filesample.samplebuffer, 28) = True Then
-                            If filesample.mediatype = SAMPLEMEDIATYPE.Video Then
-                                framedata = Nothing
+                    If FileHelper.FileRead(filehandle, filehead.mediaoffset, 28, filebuffer, 0) = True Then
+                        filesample = MediaSample.FromHeader(filebuffer, SAMPLEMEDIATYPE.Invalid, True, False)
+                        If filesample IsNot Nothing Then
+                            ' The rest of the sample is read into samplebuffer after index 28, so the
+                            ' buffer holds header plus payload.
+                            If FileHelper.FileRead(filehandle, -1, filesample.datasize - 28, filesample.samplebuffer, 28) = True Then
+                                If filesample.mediatype = SAMPLEMEDIATYPE.Video Then
+                                    framedata = Nothing
 
-                                videodecoder = Nothing
+                                    videodecoder = Nothing
 
-                                Select Case filesample.mediasubtype
-                                    Case SAMPLEMEDIASUBTYPE.VideoBitmap
+                                    Select Case filesample.mediasubtype
+                                        Case SAMPLEMEDIASUBTYPE.VideoBitmap
+                                            Try
+                                                ' A bitmap sample's image bytes start straight after
+                                                ' the 28-byte header.
+                                                framedata = New Drawing.Bitmap(New IO.MemoryStream(filesample.samplebuffer, 28, filesample.datasize - 28))
+                                            Catch ex As Exception
+                                            End Try
+                                        Case SAMPLEMEDIASUBTYPE.VideoMPEG1
+                                            ' Each subtype differs only in the mode value passed here;
+                                            ' every other argument is the same.
+                                            videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 3, 0, 1, 0, 0, -1, False, False, False)
+                                        Case SAMPLEMEDIASUBTYPE.VideoMPEG4
+                                            videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 4, 0, 1, 0, 0, -1, False, False, False)
+                                        Case SAMPLEMEDIASUBTYPE.VideoMXPEG
+                                            videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 5, 0, 1, 0, 0, -1, False, False, False)
+                                        Case SAMPLEMEDIASUBTYPE.VideoH264
+                                            videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 2, 0, 1, 0, 0, -1, False, False, False)
+                                    End Select
+
+                                    If videodecoder IsNot Nothing Then
                                         Try
-                                            ' A bitmap sample's image bytes start straight after
-                                            ' the 28-byte header.
-                                            framedata = New Drawing.Bitmap(New IO.MemoryStream(filesample.samplebuffer, 28, filesample.datasize - 28))
-                                        Catch ex As Exception
-                                        End Try
-                                    Case SAMPLEMEDIASUBTYPE.VideoMPEG1
-                                        ' Each subtype differs only in the mode value passed here;
-                                        ' every other argument is the same.
-                                        videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 3, 0, 1, 0, 0, -1, False, False, False)
-                                    Case SAMPLEMEDIASUBTYPE.VideoMPEG4
-                                        videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 4, 0, 1, 0, 0, -1, False, False, False)
-                                    Case SAMPLEMEDIASUBTYPE.VideoMXPEG
-                                        videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 5, 0, 1, 0, 0, -1, False, False, False)
-                                    Case SAMPLEMEDIASUBTYPE.VideoH264
-                                        videodecoder = New VideoMPEGDecoder(globaltimer, True, gpumanager, 2, 0, 1, 0, 0, -1, False, False, False)
-                                End Select
-
-                                If videodecoder IsNot Nothing Then
-                                    frameresult = videodecoder.DecodeSampleBitmap(filesample, frameindex, outputindex)
-                                    If frameresult IsNot Nothing Then
-                                        framestream = New IO.MemoryStream(frameresult.bufferdata)
-                                        Try
-                                            framedata = New Drawing.Bitmap(framestream)
-                                        Catch ex As Exception
+                                            frameresult = videodecoder.DecodeSampleBitmap(filesample, frameindex, outputindex)
+                                            If frameresult IsNot Nothing Then
+                                                framestream = New IO.MemoryStream(frameresult.bufferdata)
+                                                Try
+                                                    framedata = New Drawing.Bitmap(framestream)
+                                                Catch ex As Exception
+                                                End Try
+                                            End If
+                                        Finally
+                                            ' A new decoder is created per file and closed once its first
+                                            ' frame is tried.
+                                            videodecoder.Close()
                                         End Try
                                     End If
-                                    ' A new decoder is created per file and closed once its first
-                                    ' frame is tried.
-                                    videodecoder.Close()
-                                End If
 
-                                If framedata IsNot Nothing Then
-                                    Dim framepreview As Bitmap
-                                    Dim framepreviewstream As IO.MemoryStream
+                                    If framedata IsNot Nothing Then
+                                        Dim framepreview As Bitmap
+                                        Dim framepreviewstream As IO.MemoryStream
 
-                                    ' The preview is stretched to 320x180 whatever the source
-                                    ' aspect ratio.
-                                    framepreview = New Bitmap(framedata, PREVIEWWIDTH, PREVIEWHEIGHT)
+                                        ' The preview is stretched to 320x180 whatever the source
+                                        ' aspect ratio.
+                                        framepreview = New Bitmap(framedata, PREVIEWWIDTH, PREVIEWHEIGHT)
 
-                                    framepreviewstream = New IO.MemoryStream
-                                    framepreview.Save(framepreviewstream, jpeginfo, jpegparams)
-                                    indexresult.indexpreview = framepreviewstream.ToArray
+                                        framepreviewstream = New IO.MemoryStream
+                                        framepreview.Save(framepreviewstream, jpeginfo, jpegparams)
+                                        indexresult.indexpreview = framepreviewstream.ToArray
 
-                                    framepreview.Dispose()
-                                    framedata.Dispose()
+                                        framepreview.Dispose()
+                                        framedata.Dispose()
+                                    End If
                                 End If
                             End If
                         End If
                     End If
-                End If
 
-                ' The file is closed whether or not any of the reads or the decode succeeded.
-                FileHelper.FileClose(filehandle)
+                Finally
+                    ' The file is closed whether or not any of the reads or the decode succeeded.
+                    FileHelper.FileClose(filehandle)
+                End Try
             End If
         End If
 
