@@ -87,6 +87,7 @@ Public Class MP4Writer
         ' The header fragment is built from this sample, so it must be a video keyframe.
         If firstvideosample.mediatype <> SAMPLEMEDIATYPE.Video OrElse (Not firstvideosample.videokeyframe) Then
             closestreams()
+            safefiledelete(targetfilename)
             If decryptor IsNot Nothing Then decryptor.Close()
             Return -2
         End If
@@ -111,11 +112,14 @@ Public Class MP4Writer
                 targetstream.Write(fileheader, 0, fileheader.Length)
             Catch ex As Exception
                 closestreams()
+                safefiledelete(targetfilename)
                 If decryptor IsNot Nothing Then decryptor.Close()
                 Return -2
             End Try
         End If
 
+        exportbreakhandle.Reset()
+        exportpromiles = 0
         exportthread = New Thread(AddressOf exportthreadwork)
         exportthread.Start()
 
@@ -130,7 +134,7 @@ Public Class MP4Writer
     Public Sub CancelExport()
 
         exportbreakhandle.Set()
-        exportthread.Join()
+        If exportthread IsNot Nothing Then exportthread.Join()
 
     End Sub
 
@@ -197,13 +201,14 @@ updateprogress:
             End If
         Loop
 
-        ' Writes what the sink still holds after the last sample. Write errors here do not change
-        ' the result.
+        ' Writes what the sink still holds after the last sample. A write error here turns a run
+        ' that was not cancelled into a failure.
         datafragment = mp4sink.FlushVideoDataFragment()
         If datafragment IsNot Nothing Then
             Try
                 targetstream.Write(datafragment, 0, datafragment.Length)
             Catch ex As Exception
+                If result = 0 Then result = -2
             End Try
         End If
         datafragment = mp4sink.FlushAudioDataFragment()
@@ -211,6 +216,7 @@ updateprogress:
             Try
                 targetstream.Write(datafragment, 0, datafragment.Length)
             Catch ex As Exception
+                If result = 0 Then result = -2
             End Try
         End If
 complete:
