@@ -135,6 +135,11 @@ Public Class JoystickControl
         loadcustomgraphics()
     End Sub
 
+    Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+        disposecustomgraphics()
+        MyBase.OnHandleDestroyed(e)
+    End Sub
+
     Private Sub collectbuttons()
         buttonlabels = New Label() {buttonlabel1, buttonlabel2, buttonlabel3, buttonlabel4, buttonlabel5, buttonlabel6, buttonlabel7, buttonlabel8, buttonlabel9, buttonlabel10,
                                     buttonlabel11, buttonlabel12, buttonlabel13, buttonlabel14, buttonlabel15, buttonlabel16, buttonlabel17, buttonlabel18, buttonlabel19, buttonlabel20}
@@ -171,6 +176,7 @@ Public Class JoystickControl
             brush5.Dispose()
             brush6.Dispose()
             fillbrush.Dispose()
+            brushesloaded = False
         End If
     End Sub
 
