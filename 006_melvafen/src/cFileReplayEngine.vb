@@ -158,13 +158,16 @@ Public Class cFileReplayEngine
         ' Suspend play thread.
         Pause()
 
-        ' Close multimedia timer.
-        mediatimer.Close()
+        ' Only mode 1 has the timers.
+        If mediatimer IsNot Nothing Then
+            ' Close multimedia timer.
+            mediatimer.Close()
 
-        ' Clear clock timer.
-        RemoveHandler clocktimer.Elapsed, AddressOf clocktimerelapsedhandler
-        clocktimer.Enabled = False
-        clocktimer.Dispose()
+            ' Clear clock timer.
+            RemoveHandler clocktimer.Elapsed, AddressOf clocktimerelapsedhandler
+            clocktimer.Enabled = False
+            clocktimer.Dispose()
+        End If
 
     End Sub
 
@@ -605,11 +608,13 @@ Public Class cFileReplayEngine
 
         ' Setup arrays.
         ReDim videoprimaryindex(samplecount - 1)
+        ReDim videosecondaryindex(samplecount - 1)
         ReDim videotimeaxis1(samplecount - 1)
         ReDim videotimeaxis2(samplecount - 1)
         ReDim videosizeaxis(samplecount - 1)
         ReDim videosubtypeaxis(samplecount - 1)
         ReDim audioprimaryindex(samplecount - 1)
+        ReDim audiosecondaryindex(samplecount - 1)
         ReDim audiotimeaxis(samplecount - 1)
         ReDim audiosizeaxis(samplecount - 1)
 
@@ -698,6 +703,7 @@ Public Class cFileReplayEngine
             ' Store axes values.
             If sampleheader.mediatype = 0 Then
                 videoprimaryindex(videosamplecount) = sampleoffset
+                videosecondaryindex(videosamplecount) = processedsamples
                 videotimeaxis1(videosamplecount) = sampleheader.absolutetimestamp
                 videotimeaxis2(videosamplecount) = sampleheader.relativetimestamp
                 videosizeaxis(videosamplecount) = sampleheader.specialdatasize
@@ -705,6 +711,7 @@ Public Class cFileReplayEngine
                 videosamplecount += 1
             ElseIf sampleheader.mediatype = 1 Then
                 audioprimaryindex(audiosamplecount) = sampleoffset
+                audiosecondaryindex(audiosamplecount) = processedsamples
                 audiotimeaxis(audiosamplecount) = sampleheader.absolutetimestamp
                 audiosizeaxis(audiosamplecount) = sampleheader.specialdatasize
                 audiosamplecount += 1
