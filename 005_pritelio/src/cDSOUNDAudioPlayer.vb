@@ -199,8 +199,15 @@ Public Class cDSOUNDAudioPlayer
             opencore()
             If audiostatus Then
                 audioplayer.SetVolume(leftvolumelevel, rightvolumelevel)
+            Else
+                ' open failed: clear state so the next sample tries to open again
+                audiosubtype = 0
+                audiosamplesize = 0
             End If
         End If
+
+        ' skip rendering while the decoder is not open
+        If Not audiostatus Then Exit Sub
 
         'continue rendering the sample...
         result = audioplayer.RenderMPEGAudioSample(framelength, samples, decryptedsamplesize - 28, 28, pts, 0, 1)
