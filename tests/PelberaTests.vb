@@ -17,35 +17,52 @@ Public Class PelberaTests
         Dim ids As New Concurrent.BlockingCollection(Of Long)
         Dim samples As New Concurrent.BlockingCollection(Of MediaSample)
         receiver.RegisterEventHandlers(Sub(id, u) ids.Add(id), Sub(s, u) samples.Add(s), Nothing, Nothing)
-        receiver.Connect(7)
-
-        ' The server side: read the 17-byte handshake, answer with the 40-byte form and the id.
-        Dim server = listener.AcceptSocket()
-        Dim handshake(16) As Byte
-        Dim n = 0
-        Do While n < 17
-            n += server.Receive(handshake, n, 17 - n, SocketFlags.None)
-        Loop
-        Assert.That(handshake(16), [Is].EqualTo(7))
-        Dim reply(39) As Byte
-        reply(1) = 1 : reply(12) = 1 : reply(13) = 2 : reply(14) = 3 : reply(15) = 4
-        Array.Copy(BitConverter.GetBytes(4242L), 0, reply, 32, 8)
-        server.Send(reply)
-        Dim got As Long
-        Assert.That(ids.TryTake(got, 5000), [Is].True)
-        Assert.That(got, [Is].EqualTo(4242L))
-
-        Dim sender = manager.CreateTCPSender(server, True, 4242, Nothing)
         Dim sample = MediaSample.FromParams(SAMPLEMEDIATYPE.Video, 1S, 3S, 100, 132000000000000000L, 0L)
         For i = 28 To 127
             sample.samplebuffer(i) = CByte(i)
         Next
-        Assert.That(sender.SendSample(sample), [Is].True)
         Dim received As MediaSample = Nothing
-        Assert.That(samples.TryTake(received, 5000), [Is].True)
-        Assert.That(received.deviceid, [Is].EqualTo(3S))
-        Assert.That(received.absolutetimestamp, [Is].EqualTo(132000000000000000L))
-        Assert.That(received.samplebuffer.Skip(28).Take(100), [Is].EqualTo(sample.samplebuffer.Skip(28).Take(100)))
+        Dim sender As pelbera.cMediaSender = Nothing
+        ' The second connection of the same receiver follows a bad sample header on the first.
+        For connection = 1 To 2
+            receiver.Connect(7)
+
+            ' The server side: read the 17-byte handshake, answer with the 40-byte form and the id.
+            Dim server = listener.AcceptSocket()
+            Dim handshake(16) As Byte
+            Dim n = 0
+            Do While n < 17
+                n += server.Receive(handshake, n, 17 - n, SocketFlags.None)
+            Loop
+            Assert.That(handshake(16), [Is].EqualTo(7))
+            Dim reply(39) As Byte
+            reply(1) = 1 : reply(12) = 1 : reply(13) = 2 : reply(14) = 3 : reply(15) = 4
+            Array.Copy(BitConverter.GetBytes(4242L), 0, reply, 32, 8)
+            ' A sample sent in the same write as the reply
+            server.Send(reply.Concat(sample.samplebuffer).ToArray())
+            Dim got As Long
+            Assert.That(ids.TryTake(got, 5000), [Is].True)
+            Assert.That(got, [Is].EqualTo(4242L))
+            Assert.That(samples.TryTake(received, 5000), [Is].True)
+            Assert.That(received.samplebuffer, [Is].EqualTo(sample.samplebuffer))
+
+            sender = manager.CreateTCPSender(server, True, 4242, Nothing)
+            Assert.That(sender.SendSample(sample), [Is].True)
+            Assert.That(samples.TryTake(received, 5000), [Is].True)
+            Assert.That(received.deviceid, [Is].EqualTo(3S))
+            Assert.That(received.absolutetimestamp, [Is].EqualTo(132000000000000000L))
+            Assert.That(received.samplebuffer.Skip(28).Take(100), [Is].EqualTo(sample.samplebuffer.Skip(28).Take(100)))
+            If connection = 2 Then Exit For
+
+            ' A header of no known form: the receiver drops the connection.
+            Dim badheader(27) As Byte
+            badheader(0) = &HCC
+            server.Send(badheader)
+            server.ReceiveTimeout = 5000
+            Assert.That(server.Receive(New Byte(0) {}), [Is].EqualTo(0))
+            receiver.Close()
+            sender.Close()
+        Next
 
         receiver.Close()
         sender.Close()

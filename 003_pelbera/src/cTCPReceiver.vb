@@ -69,6 +69,9 @@ Friend Class cTCPReceiver
 
         dataisheader = True
         dataoffset = 0
+        failed = False
+
+        keepalivetimer.Change(KEEPALIVE, KEEPALIVE)
 
         receivesocket = atscomm.mSockets.CreateSocket(True, ProtocolType.Tcp)
 
@@ -200,13 +203,30 @@ Friend Class cTCPReceiver
 
             If Not controlflag Then
 
-                ' Bytes past CONTROLSIZE2 in this read are not passed to handlereceivebuffer.
+                ' Up to CONTROLSIZE2 bytes are taken as reply. Once the reply is parsed, the bytes of
+                ' this read past its end are sample data.
                 controllength = Math.Min(CONTROLSIZE2 - controloffset, bytes)
 
                 Buffer.BlockCopy(receivebuffer, 0, controlreceivedata, controloffset, controllength)
                 controloffset += controllength
 
                 parsecontroldata()
+
+                If controlflag Then
+
+                    controllength -= controloffset - If(controlsecuritylevel = 2, CONTROLSIZE2, CONTROLSIZE1)
+
+                    If controllength < bytes AndAlso Not handlereceivebuffer(controllength, bytes) Then
+
+                        closecore()
+
+                        closehandle.Set()
+
+                        Return
+
+                    End If
+
+                End If
 
             Else
 
@@ -373,8 +393,8 @@ Friend Class cTCPReceiver
 
                         If sample Is Nothing Then
 
-                            ' Once set, every later call returns False, so the stream is never
-                            ' resynced after a bad header.
+                            ' Once set, every later call of this connection returns False, so
+                            ' the stream is never resynced after a bad header.
                             failed = True
                             Return False
 
@@ -420,10 +440,8 @@ Friend Class cTCPReceiver
         ' once.
         If Threading.Interlocked.CompareExchange(closecounter, 1, 0) = 1 Then Return
 
-        ' The timer is disposed here and only created in the constructor, so keepalives stop after
-        ' the first close.
+        ' The timer is only stopped here, because Connect starts it again.
         keepalivetimer.Change(-1, -1)
-        keepalivetimer.Dispose()
 
         If receivesocket IsNot Nothing Then
 
