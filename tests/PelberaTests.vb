@@ -82,10 +82,16 @@ Public Class PelberaTests
         Dim mails As New Concurrent.BlockingCollection(Of SmtpListener.ReceivedMail)
         AddHandler server.MailReceived, Sub(m) mails.Add(m)
         Dim mailer As New pelbera.EMailSender
-        ' A mail to a bad address is dropped with its folder, and the next mail is still sent.
+        ' A mail to a bad address, and one to a server that is not there, are dropped and keep
+        ' their folders; the next mail is still sent.
         Dim badfolder = IO.Path.Combine(root, "bad")
         IO.Directory.CreateDirectory(badfolder)
         mailer.QueueMessage("not an address", "Alarm 11", "Motion", "127.0.0.1:" & server.Port, "from@example.com", "camera", "secret", badfolder, True, 0)
+        Dim closed As New TcpListener(IPAddress.Loopback, 0)
+        closed.Start()
+        closed.Stop()
+        IO.Directory.CreateDirectory(folder & "0")
+        mailer.QueueMessage("to@example.com", "Alarm 10", "Motion", "127.0.0.1:" & CType(closed.LocalEndpoint, IPEndPoint).Port, "from@example.com", "camera", "secret", folder & "0", True, 0)
         mailer.QueueMessage("to@example.com", "Alarm 12", "Motion", "127.0.0.1:" & server.Port, "from@example.com", "camera", "secret", folder, True, 0)
         Dim mail As SmtpListener.ReceivedMail = Nothing
         Assert.That(mails.TryTake(mail, 20000), [Is].True)
@@ -94,8 +100,9 @@ Public Class PelberaTests
         Assert.That(IO.File.ReadAllBytes(mail.attachments.Single(Function(f) f.EndsWith(".jpg"))), [Is].EqualTo(New Byte() {&HFF, &HD8, 1, 2, 3}))
         Assert.That(IO.File.ReadAllText(mail.file), Does.Contain("image/jpeg"))
         mailer.Close()
-        Assert.That(IO.Directory.Exists(folder) OrElse IO.Directory.Exists(badfolder), [Is].False)
+        Assert.That({IO.Directory.Exists(folder), IO.Directory.Exists(badfolder), IO.Directory.Exists(folder & "0")}, [Is].EqualTo({False, True, True}))
         server.Close()
+        IO.Directory.Delete(root, True)
     End Sub
 
     <Test>

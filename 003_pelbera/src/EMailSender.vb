@@ -120,13 +120,7 @@ Public Class EMailSender
         Try
             mailobj = New System.Net.Mail.MailMessage(mailparams.addressfrom, mailparams.addressto)
         Catch ex As Exception
-            ' A bad address fails like a send: the mail is dropped and the folder still goes.
-            If mailparams.attachments <> "" AndAlso mailparams.autodelete Then
-                Try
-                    System.IO.Directory.Delete(mailparams.attachments, True)
-                Catch
-                End Try
-            End If
+            ' A bad address fails like a send: the mail is dropped and its folder is kept.
             Return
         End Try
 
@@ -179,8 +173,10 @@ Public Class EMailSender
         If mailparams.tls = 1 Then smtp.EnableSsl = True
         If mailparams.username <> "" Then smtp.Credentials = New Net.NetworkCredential(mailparams.username, mailparams.password)
         ' Send failures are swallowed and the mail is not retried.
+        Dim sent As Boolean
         Try
             smtp.Send(mailobj)
+            sent = True
         Catch ex As Exception
         End Try
         smtp.Dispose()
@@ -195,8 +191,8 @@ Public Class EMailSender
         mailobj.Dispose()
 
         If mailparams.attachments <> "" Then
-            ' The folder is deleted whether or not the send succeeded.
-            If mailparams.autodelete = True Then
+            ' The folder is deleted only once the mail was sent.
+            If mailparams.autodelete = True AndAlso sent Then
                 Try
                     System.IO.Directory.Delete(mailparams.attachments, True)
                 Catch ex As Exception
