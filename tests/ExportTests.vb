@@ -194,6 +194,40 @@ Public Class ExportTests
     End Sub
 
     <Test>
+    Public Sub AviExportFillsAnAudioGapWithSilenceAtTheAudiosRate()
+        ' Frames 200 ms apart; AAC blocks (1024 samples at 44100 Hz, 23.2 ms) at 0 and 23.2 ms,
+        ' then one at 500 ms after a gap of 19 blocks.
+        Dim segment = Path.Combine(folder, "segment")
+        Dim writer As New DATWriter({}, {}, {})
+        writer.CreateFile(segment)
+        For Each offset In {0L, -1L, -2L, FRAMESTEP, 2 * FRAMESTEP, -3L, 3 * FRAMESTEP}
+            Dim sample As MediaSample
+            If offset >= 0 Then
+                Using frame As New Bitmap(160, 120), jpeg As New MemoryStream
+                    frame.Save(jpeg, ImageFormat.Jpeg)
+                    sample = MediaSample.FromParams(SAMPLEMEDIATYPE.VIDEO, CShort(SAMPLEVIDEOSUBTYPE.MPEJPEG), 3S, CInt(jpeg.Length), STAMP + offset, 0L)
+                    jpeg.ToArray().CopyTo(sample.samplebuffer, 28)
+                End Using
+            Else
+                sample = MediaSample.FromParams(SAMPLEMEDIATYPE.AUDIO, CShort(SAMPLEAUDIOSUBTYPE.AAC), 3S, 100, STAMP + {0L, 232199L, 5000000L}(CInt(-offset - 1)), 0L)
+            End If
+            writer.WriteSample(sample.samplebuffer, sample.datasize)
+        Next
+        writer.CloseFile()
+
+        Dim exporter As New melnevel.cAviDATExporter
+        Dim done As New ManualResetEvent(False)
+        AddHandler exporter.Exported, Sub(sender, e) done.Set()
+        Assert.That(exporter.PreloadExport(segment, 0, 1, 6), [Is].EqualTo(0))
+        Dim target = Path.Combine(folder, "sound.avi")
+        Assert.That(exporter.Export(Native.mmioStringToFOURCC("MJPG", 0), 5000, 5, target, 2, -1, Color.White, 10), [Is].EqualTo(0))
+        Assert.That(done.WaitOne(30000), [Is].True)
+        exporter.Close()
+        Dim wav = File.ReadAllBytes(Path.ChangeExtension(target, "wav"))
+        Assert.That({BitConverter.ToInt32(wav, 24), BitConverter.ToInt32(wav, 40)}, [Is].EqualTo({44100, 22 * 2048}))
+    End Sub
+
+    <Test>
     Public Sub MaskDialogReplaysTheExportedCameraAlone()
         Dim recording = Path.Combine(folder, "four.ats")
         Recordings.writerecording(recording, {1S, 2S, 3S, 4S}, 3)

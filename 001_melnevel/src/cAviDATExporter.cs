@@ -960,15 +960,15 @@ namespace melnevel
 
 												if (audiopcmdatasize > 0)
 												{
-													// Gap filling. Each decoded block is taken as
-													// audiopcmdatasize/16 ms, which is 16 bytes per ms
-													// at 8000 Hz, 16-bit mono, and then as ticks. For
-													// example, a 320-byte block lasts 20 ms, which is
-													// 200000 ticks. If the sample lies 3 blocks later
-													// than the blocks written so far, 3 silent blocks
-													// are written first.
-													long audiodelay = absolutetimestamp - basetimestamp - (long)audioframecounterex * (audiopcmdatasize / 16) * 10000L;
-													long emptyaudiosample = audiodelay / ((audiopcmdatasize / 16) * 10000);
+													// Gap filling. Each decoded block of 16-bit mono
+													// at firstaudiosamplerate lasts audiopcmdatasize *
+													// 5000000 / firstaudiosamplerate ticks. For
+													// example, a 320-byte block at 8000 Hz lasts 20 ms,
+													// which is 200000 ticks. If the sample lies 3 blocks
+													// later than the blocks written so far, 3 silent
+													// blocks are written first.
+													long audiodelay = absolutetimestamp - basetimestamp - (long)audioframecounterex * audiopcmdatasize * 5000000L / firstaudiosamplerate;
+													long emptyaudiosample = audiodelay * firstaudiosamplerate / (audiopcmdatasize * 5000000L);
 													if (emptyaudiosample > 0)
 													{
 														// emptyaudiobuffer is shared with the decoded
@@ -1050,8 +1050,8 @@ namespace melnevel
 													{
 														if (audiopcmdatasize > 0)
 														{
-															long audiodelay = absolutetimestamp - basetimestamp - (long)audioframecounterex * (audiopcmdatasize / 16) * 10000L;
-															long emptyaudiosample = audiodelay / ((audiopcmdatasize / 16) * 10000);
+															long audiodelay = absolutetimestamp - basetimestamp - (long)audioframecounterex * audiopcmdatasize * 5000000L / firstaudiosamplerate;
+															long emptyaudiosample = audiodelay * firstaudiosamplerate / (audiopcmdatasize * 5000000L);
 															if (emptyaudiosample > 0)
 															{
 																if (emptyaudiobuffer == null)
@@ -1294,6 +1294,7 @@ namespace melnevel
 			if (apiresult != 0)
 			{
 				Native.AVIStreamRelease(audiostreamhandle);
+				audiostreamhandle = IntPtr.Zero;
 				Native.AVIStreamRelease(compressedstreamhandle);
 				Native.AVIStreamRelease(streamhandle);
 				Native.AVIFileRelease(avifile);
@@ -1467,6 +1468,7 @@ namespace melnevel
 			if (audiostreamhandle != IntPtr.Zero)
 			{
 				Native.AVIStreamRelease(audiostreamhandle);
+				audiostreamhandle = IntPtr.Zero;
 			}
 			Native.AVIStreamRelease(compressedstreamhandle);
 			Native.AVIStreamRelease(streamhandle);
